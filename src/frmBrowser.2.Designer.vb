@@ -1,0 +1,51 @@
+Partial Class frmBrowser
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NewTab As System.Windows.Forms.TabPage
+    Friend WithEvents tcFake As System.Windows.Forms.TabControl
+    Friend WithEvents pnTop As System.Windows.Forms.Panel
+    Friend WithEvents msBarFav As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsBarFavorites As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsBarAddFav As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents imgList16 As System.Windows.Forms.ImageList
+    Friend WithEvents pnRight As System.Windows.Forms.Panel
+    Friend WithEvents pnLeft As System.Windows.Forms.Panel
+    Friend WithEvents pnBar As System.Windows.Forms.Panel
+    Friend WithEvents btnSecurity As System.Windows.Forms.Button
+    Friend WithEvents btnStop As System.Windows.Forms.Button
+    Friend WithEvents btnRefresh As System.Windows.Forms.Button
+    Friend WithEvents btnFav As System.Windows.Forms.Button
+    Friend WithEvents btnFoward As System.Windows.Forms.Button
+    Friend WithEvents btnBack As System.Windows.Forms.Button
+    Friend WithEvents btnSettings As System.Windows.Forms.Button
+    Private WithEvents favContextMenu As System.Windows.Forms.ContextMenuStrip
+    Private WithEvents openToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents openInNewWindowToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AbrirEnVentanaAbajoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AbrirEnVentanaArribaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents deleteToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents renameToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator29 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CustomizeTitleWidthToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OnlyImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OnlyTextToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImageAndTextToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents linksBarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmS As System.Windows.Forms.Timer
+    Friend WithEvents tmLoading As System.Windows.Forms.Timer
+    Friend WithEvents menuImagesCenter As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents copyPictureLink As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyPictureContentToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents savePicture As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents openPicture As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator35 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents viewSource As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menNoLinksCenter As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents BackwardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FowardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReloadToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents historyTreeView As System.Windows.Forms.TreeView
+    Friend WithEvents bwTabs As System.ComponentModel.BackgroundWorker
+    Friend WithEvents scMainBrowser As System.Windows.Forms.SplitContainer
+    Friend WithEvents tcShowGallery As System.Windows.Forms.TabControl
+    Friend WithEvents tpWb As System.Windows.Forms.TabPage
+    Friend WithEvents tpList As System.Windows.Forms.TabPage
+    Friend WithEvents pnLast2 As System.Windows.Forms.Panel
+    Friend WithEvents lv5 As System.Windows.Forms.ListView
+    Friend WithEvents Panel23 As System.Windows.Forms.Panel
+    Friend WithEvents btnDelete5 As System.Windows.Forms.Button
+    Friend WithEvents lb11 As System.Windows.Forms.Label
+    Friend WithEvents pnFav2 As System.Windows.Forms.Panel
+    Friend WithEvents lv6 As System.Windows.Forms.ListView
+    Friend WithEvents Panel26 As System.Windows.Forms.Panel
+    Friend WithEvents btnDelete6 As System.Windows.Forms.Button
+    Friend WithEvents lb12 As System.Windows.Forms.Label
+    Friend WithEvents pnMost2 As System.Windows.Forms.Panel
+    Friend WithEvents lv4 As System.Windows.Forms.ListView
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+    Friend WithEvents btnDelete4 As System.Windows.Forms.Button
+    Friend WithEvents lb10 As System.Windows.Forms.Label
+    Friend WithEvents cMenuLv As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenNewTabToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator32 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AddToBookmarksToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddToGroupsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnWebSite As System.Windows.Forms.Panel
+    Friend WithEvents pnList As System.Windows.Forms.Panel
+    Friend WithEvents tsTopSignIn1 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents IniciarSesionToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiMangeUser As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents msImportExport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsNavigatorCboBar As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents pnTopBar As System.Windows.Forms.Panel
+    Friend WithEvents pnMajor1 As System.Windows.Forms.Panel
+    Friend WithEvents pnTree As System.Windows.Forms.Panel
+    Friend WithEvents pnSearch As System.Windows.Forms.Panel
+    Friend WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents groupTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents tvGroup As System.Windows.Forms.TreeView
+    Friend WithEvents pnBottom As System.Windows.Forms.Panel
+    Friend WithEvents llStartUp As System.Windows.Forms.LinkLabel
+    Friend WithEvents favTreeView As System.Windows.Forms.TreeView
+    Friend WithEvents pnFav As System.Windows.Forms.Panel
+    Friend WithEvents llManageBookmark As System.Windows.Forms.LinkLabel
+    Friend WithEvents btnCloseGroup As System.Windows.Forms.Button
+    Friend WithEvents pnFav1 As System.Windows.Forms.Panel
+End Class
