@@ -11,7 +11,6 @@ Partial Public Class ShowGalery
 #End Region
 
 #Region "Move form"
-    Const WM_NCLBUTTONDOWN As Int32 = &HA1
 	Private Sub MoveForm()
 		ReleaseCapture()
 		SendMessage(Handle, WM_NCLBUTTONDOWN, 2, 0)

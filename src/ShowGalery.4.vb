@@ -6,14 +6,6 @@ Imports System.Xml
 Partial Public Class ShowGalery
     Inherits System.Windows.Forms.UserControl
 
-    ''' <summary>
-    ''' t9 and t10 are compared with the label text to decide between collapsing and expanding, so
-    ''' they must differ from each other.
-    ''' </summary>
-    Dim t7 As String
-    Dim t8 As String
-    Dim t9 As String
-    Dim t10 As String
 
 
     Private Sub btnDelete6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete6.Click

@@ -64,7 +64,7 @@ Partial Public Class frmBrowser
         ChangeProgBarColor(pbCenter, frmBrowser.ProgressBarColor.Yellow)
         ' The UI culture is set before translation() runs, because every rm.GetString lookup there
         ' picks its language from Thread.CurrentThread.CurrentUICulture.
-        Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(getCurrentCulture())
+        Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(getCurrentCulture())
         translation()
         getList()
         showSelected()

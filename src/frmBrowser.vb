@@ -98,29 +98,10 @@ Partial Public Class frmBrowser
     Private dataSource As List(Of String)
     Private moreString As String
     Private searchOn As String
-    Private t2 As String
-    Private t3 As String
-    Private t16 As String
-    Private t17 As String
-    Private tm1 As String
-    Private tm2 As String
     Private t25 As String
     Private t24 As String
     Private t26 As String
     Private t27 As String
-    Private t5 As String
-    Private t6 As String
-    Private t7 As String
-    Private t8 As String
-    Private t9 As String
-    Private t10 As String
-    Private t11 As String
-    Private t12 As String
-    Private t13 As String
-    Private t14 As String
-    Private t15 As String
-    Private t18 As String
-    Private t19 As String
     Private timeload As String
     Private contentLoad As String
     Private valueKey As String

@@ -65,7 +65,7 @@ Public Class frmDeleteHistory
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
         Dim Buffer As Byte() = ASCIIEncoding.ASCII.GetBytes(StringImput)
-        Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return System.Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
 
     End Function
 
@@ -73,7 +73,7 @@ Public Class frmDeleteHistory
 
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
-        Dim Buffer As Byte() = Convert.FromBase64String(EncryptedString)
+        Dim Buffer As Byte() = System.Convert.FromBase64String(EncryptedString)
         Return ASCIIEncoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
 
     End Function

@@ -391,7 +391,7 @@ Partial Public Class frmMain
 		Me.scAllBrowser.Panel2Collapsed = True
 		Me.scMainBrowser.Panel2Collapsed = True
 		''CultureLanguage and Translation
-		Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(getCurrentCulture)
+		Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(getCurrentCulture)
 		translation()
 		getButList()
 		getListSCMoving()

@@ -11,10 +11,6 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     'Used in all the project.
-    ''' <summary>
-    ''' Win32 hit-test code for the top-right sizing corner.
-    ''' </summary>
-    Const HTTOPRIGHT As Int32 = 14
 
     Private Sub items_click_Search(sender As Object, e As EventArgs) 'Do a Search from the specified engines modifying a text from browser Url
         Try

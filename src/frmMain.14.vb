@@ -6,11 +6,6 @@ Imports SMWF = System.Windows.Forms
 Partial Public Class frmMain
     Inherits Form
 
-    ''' <summary>
-    ''' These are Windows hit-test results for the right edge and the top-right corner of a window.
-    ''' </summary>
-    Private Const HTRIGHT As Integer = &HB
-    Private Const HTTOPRIGHT As Integer = &HE
 
     '    <summary>
     'Creaza istoria la url-uri

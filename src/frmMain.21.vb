@@ -381,10 +381,6 @@ Me.WindowState = Windows.Forms.FormWindowState.Normal Then
     End Enum
 
 
-    ''' <summary>
-    ''' Windows message code 0xA1, followed by the standard hit-test codes for each border.
-    ''' </summary>
-    Private Const WM_NCLBUTTONDOWN As Integer = 161
 
     Private Sub MoveForm()
         ' The control that got MouseDown holds the mouse capture. Releasing it lets the window

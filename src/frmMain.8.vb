@@ -16,12 +16,6 @@ Partial Public Class frmMain
     Public WithEvents tsbStatusBar As System.Windows.Forms.ToolStripStatusLabel
     Public WithEvents oDoc As System.Windows.Forms.HtmlDocument
 
-    Public Enum ProgressBarColor ' get progress bar color
-        Blue = &H1
-        Green = &H2
-        Red = &H3
-        Yellow = &H4
-    End Enum
     Public Property treeHistory As System.Windows.Forms.TreeView
         Set(value As System.Windows.Forms.TreeView)
             Me.historyTreeView = value
@@ -147,7 +141,7 @@ Partial Public Class frmMain
 
     End Function
     Public Function GetUserName() As String
-        If TypeOf My.User.CurrentPrincipal Is Security.Principal.WindowsPrincipal Then
+        If TypeOf My.User.CurrentPrincipal Is System.Security.Principal.WindowsPrincipal Then
             Dim parts() As String = Split(My.User.Name, "\")
             Dim username As String = parts(1)
             Return username

@@ -84,7 +84,7 @@ Public Class frmShowHistory
     End Function
     'add the icon to the url
     Private Sub AddUrlIcon(ByVal pathImg As String, ByVal hostName As String)
-        Dim xmlDoc As New Xml.XmlDocument
+        Dim xmlDoc As New System.Xml.XmlDocument
         Dim bookMarkCategory As Xml.XmlElement = xmlDoc.CreateElement("Icons")
         Dim bookMarkItem As Xml.XmlElement = xmlDoc.CreateElement("item")
         If Not File.Exists(urlIConXml) Then

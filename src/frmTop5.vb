@@ -175,7 +175,7 @@ Public Class frmTop5
 
     Public Shared Function IsValidUrl(ByVal url As String) As Boolean
         Try
-            Return Text.RegularExpressions.Regex.IsMatch(url, "(http|ftp|https|file)://([\w-]+\.)+(/[\w- ./?%&=]*)?")
+            Return System.Text.RegularExpressions.Regex.IsMatch(url, "(http|ftp|https|file)://([\w-]+\.)+(/[\w- ./?%&=]*)?")
         Catch ex As Exception
             Return False
         End Try

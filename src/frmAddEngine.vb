@@ -1,0 +1,97 @@
+Imports System.IO
+Imports System.Resources
+Imports System.Security.Cryptography
+Imports System.Text
+Imports System.Xml
+
+''' <summary>
+''' Adds a search engine for the current user to Data\Sys\SearchEngine.xml, in the layout of
+''' frmMain.LoadSearchEngine: &lt;providers&gt;&lt;engine url name UserName/&gt;, where url is the
+''' address the search text is appended to and UserName is My.Settings.CurrentUser encrypted with
+''' key "outp9073" ("sys" = no one logged in). An engine of the same name for the same user gets
+''' the new address. Closes with DialogResult.OK once saved; the callers refill their engine lists.
+''' </summary>
+Public Class frmAddEngine
+    Friend EngineXml As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Data\Sys\SearchEngine.xml"
+    Private DES As New TripleDESCryptoServiceProvider
+    Private MD5 As New MD5CryptoServiceProvider
+
+    Dim t1 As String = "Enter a name for the search engine."
+    Dim t2 As String = "Enter the search address. It must start with http:// or https://."
+
+    Private Sub frmAddEngine_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Try
+            Threading.Thread.CurrentThread.CurrentUICulture = New Global.System.Globalization.CultureInfo(My.Settings.CurrentCulture)
+        Catch ex As Global.System.Globalization.CultureNotFoundException
+        End Try
+        translation()
+    End Sub
+
+    ''' <summary>The keys are the English texts; a missing table or key keeps the English text.</summary>
+    Private Sub translation()
+        Dim rm As New ResourceManager("Bellanex.AddEngine", GetType(frmAddEngine).Assembly)
+        Me.Text = tr(rm, "Add search engine")
+        lblName.Text = tr(rm, "Name:")
+        lblUrl.Text = tr(rm, "Search address:")
+        lblHint.Text = tr(rm, "The search text is added at the end, e.g. https://www.example.com/search?q=")
+        btnAdd.Text = tr(rm, "Add")
+        btnCancel.Text = tr(rm, "Cancel")
+        t1 = tr(rm, "Enter a name for the search engine.")
+        t2 = tr(rm, "Enter the search address. It must start with http:// or https://.")
+    End Sub
+
+    Private Shared Function tr(rm As ResourceManager, key As String) As String
+        Try
+            Return If(rm.GetString(key), key)
+        Catch ex As MissingManifestResourceException
+            Return key
+        End Try
+    End Function
+
+    Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
+        Dim name As String = txtName.Text.Trim()
+        Dim url As String = txtUrl.Text.Trim()
+        Dim address As Uri = Nothing
+        If name = "" Then
+            MessageBox.Show(t1, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            txtName.Focus()
+        ElseIf Not (url.StartsWith("http://", StringComparison.OrdinalIgnoreCase) OrElse url.StartsWith("https://", StringComparison.OrdinalIgnoreCase)) _
+            OrElse Not Uri.TryCreate(url, UriKind.Absolute, address) OrElse address.Host = "" Then
+            MessageBox.Show(t2, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            txtUrl.Focus()
+        Else
+            saveEngine(name, url)
+            Me.DialogResult = DialogResult.OK
+        End If
+    End Sub
+
+    ''' <summary>Adds the engine for the current user, or gives the user's engine of that name the new address.</summary>
+    Friend Sub saveEngine(name As String, url As String)
+        Dim doc As New XmlDocument
+        doc.XmlResolver = Nothing
+        If File.Exists(EngineXml) Then
+            doc.Load(EngineXml)
+        Else
+            doc.AppendChild(doc.CreateElement("providers"))
+        End If
+        ' ECB gives the same text for the same name, so entries compare encrypted.
+        Dim user As String = eUserNameXml(My.Settings.CurrentUser)
+        Dim engine As XmlElement = doc.DocumentElement.ChildNodes.OfType(Of XmlElement)().
+            FirstOrDefault(Function(x) x.GetAttribute("UserName") = user AndAlso x.GetAttribute("name") = name)
+        If engine Is Nothing Then
+            engine = doc.CreateElement("engine")
+            doc.DocumentElement.AppendChild(engine)
+        End If
+        engine.SetAttribute("url", url)
+        engine.SetAttribute("name", name)
+        engine.SetAttribute("UserName", user)
+        doc.Save(EngineXml)
+    End Sub
+
+    Private Function eUserNameXml(userName As String) As String
+        DES.Key = MD5.ComputeHash(Encoding.ASCII.GetBytes("outp9073"))
+        DES.Mode = CipherMode.ECB
+        Dim buffer As Byte() = Encoding.ASCII.GetBytes(userName)
+        Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(buffer, 0, buffer.Length))
+    End Function
+End Class
