@@ -1,11 +1,12 @@
 Imports System.IO
 Imports System.Net
 Imports System.Threading
+Imports System.Windows.Forms
 
 ''' <summary>
 ''' Downloads one file at a time (http, https, file:// or a plain path) on a background thread, with
-''' pause, resume and stop. Events are raised on the SynchronizationContext of the thread that created
-''' the downloader or called Start, so WinForms handlers may touch controls.
+''' pause, resume and stop. Events are raised on the thread that called Start (through a hidden control
+''' when it is a WinForms thread, else its SynchronizationContext), so WinForms handlers may touch controls.
 ''' </summary>
 Public Class FileDownloader
     Implements IDisposable
@@ -25,6 +26,7 @@ Public Class FileDownloader
 
     Private ReadOnly _lock As New Object
     Private _context As SynchronizationContext
+    Private _marshal As Control
     Private _thread As Thread
     Private _request As HttpWebRequest
     Private _url As String, _path As String
@@ -125,6 +127,12 @@ Public Class FileDownloader
         End SyncLock
         WaitForWorker()
         If SynchronizationContext.Current IsNot Nothing Then _context = SynchronizationContext.Current
+        ' Mono's WindowsFormsSynchronizationContext posts to the first UI thread of the process only.
+        If _marshal Is Nothing AndAlso TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
+            _marshal = New Control()
+            _marshal.CreateControl()
+            If _marshal.Handle = IntPtr.Zero Then _marshal = Nothing
+        End If
         _url = url : _path = path
         Interlocked.Exchange(_total, -1L) : Interlocked.Exchange(_done, 0L)
         _result = DownloadResult.None : _error = Nothing
@@ -169,6 +177,10 @@ Public Class FileDownloader
         If _disposed Then Return
         [Stop]()
         _disposed = True
+        Try
+            If _marshal IsNot Nothing Then _marshal.Dispose()
+        Catch
+        End Try
         GC.SuppressFinalize(Me)
     End Sub
 
@@ -331,7 +343,15 @@ Public Class FileDownloader
     Private Sub Post(ByVal action As Action)
         If _disposed Then Return
         Dim ctx As SynchronizationContext = _context
-        If ctx Is Nothing Then
+        Dim m As Control = _marshal
+        If m IsNot Nothing Then
+            Try
+                m.BeginInvoke(New MethodInvoker(Sub()
+                                                    If Not _disposed Then action()
+                                                End Sub))
+            Catch
+            End Try
+        ElseIf ctx Is Nothing Then
             action()
         Else
             ctx.Post(Sub(state)

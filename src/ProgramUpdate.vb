@@ -23,22 +23,14 @@ Public Class ProgramUpdate
     Friend Link As String
     Friend Description As String
 
-    ''' <summary>The texts frmAbout also reads (table Bellanex.About); a missing one keeps the English text.</summary>
+    ''' <summary>The texts frmAbout also reads (table Bellanex.About).</summary>
     Friend Sub translation()
         Dim rm As New ResourceManager("Bellanex.About", GetType(ProgramUpdate).Assembly)
-        t1 = tr(rm, t1)
-        t2 = tr(rm, t2)
-        t3 = tr(rm, t3)
-        t4 = tr(rm, t4)
+        t1 = rm.GetString("A new version is available:")
+        t2 = rm.GetString("Do you want to download it now?")
+        t3 = rm.GetString("Update version")
+        t4 = rm.GetString("Conection failure")
     End Sub
-
-    Private Shared Function tr(rm As ResourceManager, key As String) As String
-        Try
-            Return If(rm.GetString(key), key)
-        Catch ex As MissingManifestResourceException
-            Return key
-        End Try
-    End Function
 
     ''' <summary>Call on the UI thread: it returns at once, and the answer is shown there later.</summary>
     Friend Async Sub Main()

@@ -443,6 +443,13 @@ Public Class TabControlButton
         End Select
     End Function
 
+    ''' <summary>
+    ''' True when the strip holds at least n tabs, the new-tab tab included.
+    ''' </summary>
+    Public Function GetTotal(ByVal n As Integer) As Boolean
+        Return TabCount >= n
+    End Function
+
     Private iPaint As Integer = 0
     ''' <summary>
     ''' Each call returns the next of five colours and wraps: 0, 1, 2, 3, 4, 0 and so on.
@@ -705,6 +712,17 @@ Public Class TabControlButton
     Protected Overrides Sub OnControlRemoved(e As ControlEventArgs)
         MyBase.OnControlRemoved(e)
         If [Visible] Then Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Mono keeps showing the page it showed before another page was inserted in front of it, so
+    ''' each layout shows the selected page only (TabPage.Visible itself is a no-op there).
+    ''' </summary>
+    Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+        MyBase.OnLayout(e)
+        For Each p As TabPage In TabPages
+            DirectCast(p, Control).Visible = p Is SelectedTab
+        Next
     End Sub
 
     ''' <summary>

@@ -82,7 +82,7 @@ Public Class cPic
                 ' One file per host, so a later capture of the same host overwrites it.
                 l = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Data\Images" & "\" & m_WebBrowser.Url.Host & ".bmp"
             End If
-            m_Bitmap.Save(l)
+            m_Bitmap.Save(osPath(l))
             m_Bitmap.Dispose()
 
             ' Registers the thumbnail with whichever tab control, center or side, holds the

@@ -66,10 +66,10 @@ Public Class cboLv
 #End Region
 
     Private Function eUserNameXml(ByVal userName As String) As String
-        Return Encrypt(userName, "ENCRYPTION_KEY_PLACEHOLDER")
+        Return Encrypt(userName, "outp9073")
     End Function
     Private Function dUserNameXml(ByVal userName As String) As String
-        Return Decrypt(userName, "ENCRYPTION_KEY_PLACEHOLDER")
+        Return Decrypt(userName, "outp9073")
     End Function
 
     Friend Sub translation()
@@ -224,7 +224,7 @@ Public Class cboLv
             End If
             If Not DirSearch([file]) Then
                 If Not bm Is Nothing Then
-                    bm.Save(Path & "\" & [file])
+                    bm.Save(osPath(Path & "\" & [file]))
                 End If
                 Call AddUrlIcon(Path & "\" & [file], sIcon)
             End If
@@ -265,7 +265,7 @@ Public Class cboLv
             For Each x As XmlElement In xDoc.DocumentElement.ChildNodes
                 If x.GetAttribute("name").Contains(uri.Host) Then
                     Try
-                        imgListLv.Images.Add(uri.Host, Image.FromFile((x.GetAttribute("path"))))
+                        imgListLv.Images.Add(uri.Host, Image.FromFile(osPath((x.GetAttribute("path")))))
                         Return imgListLv.Images.IndexOfKey(uri.Host)
                     Catch
                     Finally

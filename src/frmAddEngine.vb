@@ -27,26 +27,17 @@ Public Class frmAddEngine
         translation()
     End Sub
 
-    ''' <summary>The keys are the English texts; a missing table or key keeps the English text.</summary>
     Private Sub translation()
         Dim rm As New ResourceManager("Bellanex.AddEngine", GetType(frmAddEngine).Assembly)
-        Me.Text = tr(rm, "Add search engine")
-        lblName.Text = tr(rm, "Name:")
-        lblUrl.Text = tr(rm, "Search address:")
-        lblHint.Text = tr(rm, "The search text is added at the end, e.g. https://www.example.com/search?q=")
-        btnAdd.Text = tr(rm, "Add")
-        btnCancel.Text = tr(rm, "Cancel")
-        t1 = tr(rm, "Enter a name for the search engine.")
-        t2 = tr(rm, "Enter the search address. It must start with http:// or https://.")
+        Me.Text = rm.GetString("Add search engine")
+        lblName.Text = rm.GetString("Name:")
+        lblUrl.Text = rm.GetString("Search address:")
+        lblHint.Text = rm.GetString("The search text is added at the end, e.g. https://www.example.com/search?q=")
+        btnAdd.Text = rm.GetString("Add")
+        btnCancel.Text = rm.GetString("Cancel")
+        t1 = rm.GetString("Enter a name for the search engine.")
+        t2 = rm.GetString("Enter the search address. It must start with http:// or https://.")
     End Sub
-
-    Private Shared Function tr(rm As ResourceManager, key As String) As String
-        Try
-            Return If(rm.GetString(key), key)
-        Catch ex As MissingManifestResourceException
-            Return key
-        End Try
-    End Function
 
     Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
         Dim name As String = txtName.Text.Trim()

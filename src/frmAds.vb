@@ -68,7 +68,7 @@ Public Class frmAds
             ' Matching is by substring of the host, so the first entry whose name contains it
             ' wins.
             If xel.GetAttribute("name").Contains(url.Host) Then
-                Return CType(Image.FromFile(xel.GetAttribute("path")), Bitmap)
+                Return CType(Image.FromFile(osPath(xel.GetAttribute("path"))), Bitmap)
             End If
         Next
         Return Nothing

@@ -61,6 +61,8 @@ Partial Public Class frmBrowser
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        ' frmMain.frmBrowsers() finds the form of a tab through its page.
+        NewTab.Tag = Me
         ChangeProgBarColor(pbCenter, frmBrowser.ProgressBarColor.Yellow)
         ' The UI culture is set before translation() runs, because every rm.GetString lookup there
         ' picks its language from Thread.CurrentThread.CurrentUICulture.

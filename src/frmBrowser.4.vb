@@ -14,7 +14,7 @@ Partial Public Class frmBrowser
 
 #Region "Others"
 
-    Private Sub refreshTabs(ByVal tc As TabControl)
+    Friend Sub refreshTabs(ByVal tc As TabControl)
         Try
             Dim img As Integer = tc.TabPages.IndexOf(tc.SelectedTab)
             ' The last tab page is never visited; new pages are inserted before it with TabCount -
@@ -527,7 +527,7 @@ Partial Public Class frmBrowser
             ' This is a substring test, and the first entry whose name contains the host is used.
             If s.GetAttribute("name").Contains(uriHost.Host) Then
                 ' Image.FromFile keeps the icon file locked for as long as the image is alive.
-                imgList16.Images.Add(uriHost.Host, System.Drawing.Image.FromFile(s.GetAttribute("path")))
+                imgList16.Images.Add(uriHost.Host, System.Drawing.Image.FromFile(osPath(s.GetAttribute("path"))))
                 Return imgList16.Images.Item(uriHost.Host)
             End If
         Next
@@ -545,7 +545,7 @@ Partial Public Class frmBrowser
 
         For Each s As XmlElement In doc.DocumentElement.ChildNodes()
             If s.GetAttribute("name").Contains(uriHost.Host) Then
-                imgList16.Images.Add(uriHost.Host, System.Drawing.Image.FromFile(s.GetAttribute("path")))
+                imgList16.Images.Add(uriHost.Host, System.Drawing.Image.FromFile(osPath(s.GetAttribute("path"))))
                 Return imgList16.Images.IndexOfKey(uriHost.Host)
             End If
         Next
@@ -606,7 +606,7 @@ Partial Public Class frmBrowser
             ' an existing cache file is never overwritten.
             If DirSearch(file) = False Then
                 If image IsNot Nothing Then
-                    image.Save(folder & "\" & file)
+                    image.Save(osPath(folder & "\" & file))
                 End If
 
                 AddUrlIcon(folder & "\" & file, href)
@@ -657,7 +657,7 @@ Partial Public Class frmBrowser
             ' finds it and is skipped.
             If DirSearch(file) = False Then
                 If image IsNot Nothing Then
-                    image.Save(folder & "\" & file)
+                    image.Save(osPath(folder & "\" & file))
                 End If
 
                 AddUrlIcon(folder & "\" & file, href)

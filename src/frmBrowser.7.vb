@@ -79,11 +79,11 @@ Partial Public Class frmBrowser
     End Function
 
     Private Function eUserNameXml(ByVal userName As String) As String
-        Return Encrypt(userName, "<ENCRYPTION_KEY>")
+        Return Encrypt(userName, "outp9073")
     End Function
 
     Private Function dUserNameXml(ByVal userName As String) As String
-        Return Decrypt(userName, "<ENCRYPTION_KEY>")
+        Return Decrypt(userName, "outp9073")
     End Function
 #End Region
 

@@ -509,7 +509,7 @@ Partial Public Class frmBrowser
 
             For Each xEL As XmlElement In xmlDoc.DocumentElement.ChildNodes
                 If xEL.GetAttribute("name").Contains(u.Host) Then
-                    Return CType(Image.FromFile(xEL.GetAttribute("path")), Bitmap)
+                    Return CType(Image.FromFile(osPath(xEL.GetAttribute("path"))), Bitmap)
                 End If
             Next
             Return Nothing

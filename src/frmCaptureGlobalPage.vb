@@ -38,7 +38,7 @@ Public Class frmCaptureGlobalPage
         ' by the current UI culture.
         Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(My.Settings.CurrentCulture)
         translation()
-        pb1.ImageLocation = saveAs
+        pb1.ImageLocation = osPath(saveAs)
     End Sub
 
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click

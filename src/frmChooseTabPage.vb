@@ -242,7 +242,7 @@ Public Class frmChooseTabPage
 
         For Each xe As XmlElement In xmlD.DocumentElement.ChildNodes()
             If xe.GetAttribute("name").Contains(u.Host) Then
-                Return Bitmap.FromFile(xe.GetAttribute("path"))
+                Return Bitmap.FromFile(osPath(xe.GetAttribute("path")))
             End If
         Next
         Return Nothing

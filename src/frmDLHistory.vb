@@ -56,11 +56,11 @@ Public Class frmDLHistory
     ''' CurrentUser.
     ''' </summary>
     Private Function eUserNameXml(ByVal userName As String) As String
-        Dim encryptUserName As String = Encrypt(userName, "ENCRYPTION_KEY_PLACEHOLDER")
+        Dim encryptUserName As String = Encrypt(userName, "outp9073")
         Return encryptUserName
     End Function
     Private Function dUserNameXml(ByVal userName As String) As String
-        Dim decryptUserName As String = Decrypt(userName, "ENCRYPTION_KEY_PLACEHOLDER")
+        Dim decryptUserName As String = Decrypt(userName, "outp9073")
         Return decryptUserName
     End Function
 
@@ -80,7 +80,7 @@ Public Class frmDLHistory
                 ' The first entry whose name contains hostName wins. Its image is added to imglist
                 ' under the key hostName on every call.
                 If elmSubNode.GetAttribute("name").Contains(hostName) Then
-                    imglist.Images.Add(hostName, Image.FromFile(elmSubNode.GetAttribute("path")))
+                    imglist.Images.Add(hostName, Image.FromFile(osPath(elmSubNode.GetAttribute("path"))))
                     Return imglist.Images.IndexOfKey(hostName)
                 End If
             Next

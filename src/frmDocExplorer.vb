@@ -38,23 +38,14 @@ Public Class frmDocExplorer
         translation()
     End Sub
 
-    ''' <summary>The keys are the English texts; a missing table or key keeps the English text.</summary>
     Private Sub translation()
         Dim rm As New ResourceManager("Bellanex.DocExplorer", GetType(frmDocExplorer).Assembly)
-        t1 = tr(rm, "Inspect element")
-        t2 = tr(rm, "The page could not be read:")
+        t1 = rm.GetString("Inspect element")
+        t2 = rm.GetString("The page could not be read:")
         Me.Text = t1
-        btnDockParent.Text = tr(rm, "Open in a window")
-        btnClose.Text = tr(rm, "Close")
+        btnDockParent.Text = rm.GetString("Open in a window")
+        btnClose.Text = rm.GetString("Close")
     End Sub
-
-    Private Shared Function tr(rm As ResourceManager, key As String) As String
-        Try
-            Return If(rm.GetString(key), key)
-        Catch ex As MissingManifestResourceException
-            Return key
-        End Try
-    End Function
 
     Private Sub frmDocExplorer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CultureInfo()

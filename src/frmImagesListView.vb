@@ -63,7 +63,7 @@ Public Class frmImagesListView
                     img = GetWebImage(wB.Document.Images(i).GetAttribute("src"))
 
                     If Not img Is Nothing Then
-                        img.Save(fBrowse.SelectedPath & "\Image" & i & ".jpg", Imaging.ImageFormat.Jpeg)
+                        img.Save(osPath(fBrowse.SelectedPath & "\Image" & i & ".jpg"), Imaging.ImageFormat.Jpeg)
                         ' Example: i = 3 of 12 images gives 25, shown as "Downloaded 25%". At i =
                         ' 0 the "##" format prints nothing, so the label reads "Downloaded %".
                         lblCountPic.Text = "Downloaded " & ((i * 100) / wB.Document.Images.Count).ToString("##") & "%"
@@ -106,7 +106,7 @@ Public Class frmImagesListView
                                 img = GetWebImage(wB.Document.Images(i).GetAttribute("src"))
 
                                 If Not img Is Nothing Then
-                                    img.Save(fBrowse.SelectedPath & "\Image" & i & ".jpg", Imaging.ImageFormat.Jpeg)
+                                    img.Save(osPath(fBrowse.SelectedPath & "\Image" & i & ".jpg"), Imaging.ImageFormat.Jpeg)
                                     cnt += 1
                                     ' Example: the 2nd of 8 checked items gives 25%. countItem()
                                     ' is recounted on every pass.
@@ -420,7 +420,7 @@ Public Class frmImagesListView
                 If Not img Is Nothing Then
                     ' The file name uses the position in the link list, so it can clash with files
                     ' from the main Download button.
-                    img.Save(fBrowse.SelectedPath & "\Image" & index & ".jpg", Imaging.ImageFormat.Jpeg)
+                    img.Save(osPath(fBrowse.SelectedPath & "\Image" & index & ".jpg"), Imaging.ImageFormat.Jpeg)
                 End If
             End If
 

@@ -19,7 +19,7 @@ Partial Public Class frmInternetOption
             g.CopyFromScreen(frmBrowser.getCurrentBrowser(frmMain.tcCenter200).PointToScreen(New Point(0, 0)), New Point(0, 0), New Size(frmBrowser.getCurrentBrowser(frmMain.tcCenter200).Width - 12, frmBrowser.getCurrentBrowser(frmMain.tcCenter200).Height - 12))
             ' The capture is saved before the capture form opens and always overwrites the same
             ' file in the user's application data folder.
-            bmp.Save(myPath)
+            bmp.Save(osPath(myPath))
             g.Dispose()
             bmp.Dispose()
             Dim frm As New frmCaptureGlobalPage
@@ -29,7 +29,7 @@ Partial Public Class frmInternetOption
             Dim bmp As Bitmap = New Bitmap(frmBrowser.getCurrentBrowser(frmMain.tcSide200).ClientRectangle.Width - 12, frmBrowser.getCurrentBrowser(frmMain.tcSide200).ClientRectangle.Height - 12)
             Dim g As Graphics = Graphics.FromImage(bmp)
             g.CopyFromScreen(frmBrowser.getCurrentBrowser(frmMain.tcSide200).PointToScreen(New Point(0, 0)), New Point(0, 0), New Size(frmBrowser.getCurrentBrowser(frmMain.tcSide200).Width - 12, frmBrowser.getCurrentBrowser(frmMain.tcSide200).Height - 12))
-            bmp.Save(myPath)
+            bmp.Save(osPath(myPath))
             g.Dispose()
             bmp.Dispose()
             Dim frm As New frmCaptureGlobalPage
@@ -480,7 +480,7 @@ Partial Public Class frmInternetOption
                 ' result is Nothing when the file is missing or no entry matches.
                 If bookMarkXmlNode.GetAttribute("name").Contains(uriAux.Host) Then
                     ' Bitmap.FromFile keeps the image file locked until the bitmap is disposed.
-                    Return Bitmap.FromFile(bookMarkXmlNode.GetAttribute("path"))
+                    Return Bitmap.FromFile(osPath(bookMarkXmlNode.GetAttribute("path")))
                 End If
             Next
             Return Nothing

@@ -61,7 +61,7 @@ Public Class frmIntoShowHistory
             For Each xElem As XmlElement In xmlDoc.DocumentElement.ChildNodes
                 If xElem.GetAttribute("name").Contains(url.Host) Then
 
-                    imgList.Images.Add(url.Host, Image.FromFile(xElem.GetAttribute("path")))
+                    imgList.Images.Add(url.Host, Image.FromFile(osPath(xElem.GetAttribute("path"))))
                     Return imgList.Images.Item(url.Host)
                 End If
             Next
@@ -77,7 +77,7 @@ Public Class frmIntoShowHistory
             xmlDoc.Load(urlIConXml)
             For Each xElem As XmlElement In xmlDoc.DocumentElement.ChildNodes
                 If xElem.GetAttribute("name").Contains(url.Host) Then
-                    imgList.Images.Add(url.Host, Image.FromFile(xElem.GetAttribute("path")))
+                    imgList.Images.Add(url.Host, Image.FromFile(osPath(xElem.GetAttribute("path"))))
                     Return imgList.Images.IndexOfKey(url.Host)
                 End If
             Next
@@ -172,7 +172,7 @@ Public Class frmIntoShowHistory
             If DirSearch(file) = False Then
                 'If not exist this file save and return img.
                 If Not img Is Nothing Then
-                    img.Save(dirApp & "\" & file)
+                    img.Save(osPath(dirApp & "\" & file))
                 End If
 
                 AddUrlIcon(dirApp & "\" & file, urlImg)
@@ -212,7 +212,7 @@ Public Class frmIntoShowHistory
             If DirSearch(file) = False Then
                 'If not exist this file save and return img.
                 If Not img Is Nothing Then
-                    img.Save(dirApp & "\" & file)
+                    img.Save(osPath(dirApp & "\" & file))
                 End If
                 AddUrlIcon(dirApp & "\" & file, urlIcon)
                 Return img

@@ -58,12 +58,12 @@ Public Class frmLogIn
 
     'encript and decript user name inside the usersSession.XML file 
     Private Function eUserNameXml(ByVal userName As String) As String
-        Dim enc As String = Me.Encrypt(userName, "USERNAME_KEY_PLACEHOLDER")
+        Dim enc As String = Me.Encrypt(userName, "outp9073")
         Return enc
     End Function
 
     Private Function dUserNameXml(ByVal userName As String) As String
-        Dim dec As String = Me.Decrypt(userName, "USERNAME_KEY_PLACEHOLDER")
+        Dim dec As String = Me.Decrypt(userName, "outp9073")
         Return dec
     End Function
 
@@ -79,7 +79,7 @@ Public Class frmLogIn
                         Dim us As String = Me.dUserNameXml(usr.GetAttribute("UserName"))
 
                         If us.Equals(txtUser.Text) Then
-                            Dim pw As String = Me.Decrypt(usr.GetAttribute("Pw"), "PASSWORD_KEY_PLACEHOLDER")
+                            Dim pw As String = Me.Decrypt(usr.GetAttribute("Pw"), "pdxu9875")
                             If us.Equals(txtUser.Text) AndAlso pw.Equals(txtPassword.Text) Then
                                 Try
                                     My.Settings.CurrentUser = txtUser.Text

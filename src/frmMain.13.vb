@@ -305,7 +305,7 @@ Partial Public Class frmMain
                                frmBrw.NewTab.BorderStyle = BorderStyle.None
                                frmBrw.g1.Name = "gwb"
                                tcCenter200.TabPages.Insert(tcCenter200.TabCount - 1, frmBrw.NewTab)
-                               gUser()
+                               frmBrw.g1.Navigate(url)
                                tcCenter200.SelectedTab = frmBrw.NewTab
                                frmBrw.all_handler(frmBrw.g1)
                                frmBrw.pnTop.Visible = False
@@ -360,7 +360,7 @@ Partial Public Class frmMain
                                    frmBrw.NewTab.BorderStyle = BorderStyle.None
                                    frmBrw.g1.Name = "gwb"
                                    tcCenter200.TabPages.Insert(tcCenter200.TabCount - 1, frmBrw.NewTab)
-                                   gUser()
+                                   frmBrw.g1.Navigate(url)
                                    tcCenter200.SelectedTab = frmBrw.NewTab
                                    frmBrw.all_handler(frmBrw.g1)
                                    frmBrw.pnTop.Visible = False
@@ -383,7 +383,7 @@ Partial Public Class frmMain
                                    frmBrw.NewTab.BorderStyle = BorderStyle.None
                                    frmBrw.g1.Name = "gwb"
                                    tcSide200.TabPages.Insert(tcSide200.TabCount - 1, frmBrw.NewTab)
-                                   gUser()
+                                   frmBrw.g1.Navigate(url)
                                    tcSide200.SelectedTab = frmBrw.NewTab
                                    frmBrw.handlerSide(frmBrw.g1)
                                    frmBrw.pnTop.Visible = False
@@ -409,7 +409,7 @@ Partial Public Class frmMain
                                frmBrw.NewTab.BorderStyle = BorderStyle.None
                                frmBrw.g1.Name = "gwb"
                                tcCenter200.TabPages.Insert(tcCenter200.TabCount - 1, frmBrw.NewTab)
-                               gUser()
+                               frmBrw.g1.Navigate(url)
                            End Sub)
         tl.RunSynchronously()
         tl.Wait(100)
@@ -424,7 +424,7 @@ Partial Public Class frmMain
                                frmBrw.NewTab.BorderStyle = BorderStyle.None
                                frmBrw.g1.Name = "gwb"
                                tcSide200.TabPages.Insert(tcSide200.TabCount - 1, frmBrw.NewTab)
-                               gUser()
+                               frmBrw.g1.Navigate(url)
                            End Sub)
         tl.RunSynchronously()
         tl.Wait(100)
@@ -471,7 +471,7 @@ Partial Public Class frmMain
                                frmBrw.NewTab.BorderStyle = BorderStyle.None
                                frmBrw.g1.Name = "gwb"
                                tcCenter200.TabPages.Insert(tcCenter200.TabCount - 1, frmBrw.NewTab)
-                               gUser()
+                               frmBrw.g1.Navigate(url)
                                tcCenter200.SelectedTab = frmBrw.NewTab
                                frmBrw.all_handler(frmBrw.g1)
                                frmBrw.pnTop.Visible = False
@@ -493,7 +493,7 @@ Partial Public Class frmMain
                                frmBrw.NewTab.BorderStyle = BorderStyle.None
                                frmBrw.g1.Name = "gwb"
                                tcSide200.TabPages.Insert(tcSide200.TabCount - 1, frmBrw.NewTab)
-                               gUser()
+                               frmBrw.g1.Navigate(url)
                                tcSide200.SelectedTab = frmBrw.NewTab
                                frmBrw.handlerSide(frmBrw.g1)
                                frmBrw.pnTop.Visible = False
@@ -514,7 +514,7 @@ Partial Public Class frmMain
                                frmBrw.NewTab.BorderStyle = BorderStyle.None
                                frmBrw.g1.Name = "gwb"
                                tcCenter200.TabPages.Insert(tcCenter200.TabCount - 1, frmBrw.NewTab)
-                               gUser()
+                               frmBrw.g1.Navigate(url)
                                tcCenter200.SelectedTab = frmBrw.NewTab
                                frmBrw.all_handler(frmBrw.g1)
                            End Sub)
@@ -532,7 +532,7 @@ Partial Public Class frmMain
                                frmBrw.NewTab.BorderStyle = BorderStyle.None
                                frmBrw.g1.Name = "gwb"
                                tcSide200.TabPages.Insert(tcSide200.TabCount - 1, frmBrw.NewTab)
-                               gUser()
+                               frmBrw.g1.Navigate(url)
                                tcSide200.SelectedTab = frmBrw.NewTab
                                frmBrw.handlerSide(frmBrw.g1)
                            End Sub)
@@ -729,11 +729,9 @@ Partial Public Class frmMain
                                     Dim index As Integer = 0
                                     If selectG1 IsNot Nothing Then
                                         Dim nCot As Control = TryCast(selectG1, Control)
-                                        ' The position is found by climbing six parents from the
-                                        ' browser to the container and five to the page. It
-                                        ' depends on the exact nesting of controls inside the tab,
-                                        ' and it stays 0 when there is no current browser.
-                                        index = nCot.Parent.Parent.Parent.Parent.Parent.Parent.Controls.IndexOf(nCot.Parent.Parent.Parent.Parent.Parent)
+                                        ' The browser sits directly on its tab page; the position
+                                        ' stays 0 when there is no current browser.
+                                        index = tcCenter200.TabPages.IndexOf(nCot.Parent)
                                     End If
 
                                     If index >= 0 Then
@@ -742,25 +740,23 @@ Partial Public Class frmMain
                                         ' RemoveHandler/AddHandler pair together prevents a second
                                         ' copy of a handler from being attached.
                                         RemoveHandler Application.Idle, AddressOf getUrlFromNewTab
-                                        RemoveHandler Me.tcBrowserGroup.Localizer, AddressOf tcBrowserGroup_Selected1
 
                                         removeRangeWithoutControl(id, tcCenter200)
 
-                                        AddHandler Me.tcBrowserGroup.Localizer, AddressOf tcBrowserGroup_Selected1
                                         AddHandler Application.Idle, AddressOf getUrlFromNewTab
                                     End If
 
-                                    ' A count of 2 means one page plus the trailing placeholder,
+                                    ' A count of 1 means only the trailing placeholder is left,
                                     ' and at that point the whole window closes.
-                                    If tcCenter200.TabCount = 2 Then
+                                    If tcCenter200.TabCount = 1 Then
                                         Me.Close()
                                     End If
                                     If msBarFav.Visible = True Then
                                         showFavOnLinkBar()
                                     End If
 
-                                    If tcCenter200.GetTotal(2) Then
-                                        frmBrowsers().dropDownUrl.Text = tcCenter200.TabPages(index - 1).Text
+                                    If tcCenter200.GetTotal(2) AndAlso frmBrowsers() IsNot Nothing Then
+                                        frmBrowsers().txtUrl.Text = getCurrentBrowser().Url.ToString()
                                     End If
                                     If frmBrowsers() IsNot Nothing Then
                                         getCurrentBrowser().Focus()
@@ -783,7 +779,7 @@ Partial Public Class frmMain
                                     Dim index As Integer = 0
                                     If selectG1 IsNot Nothing Then
                                         Dim nCot As Control = TryCast(selectG1, Control)
-                                        index = nCot.Parent.Parent.Parent.Parent.Parent.Parent.Controls.IndexOf(nCot.Parent.Parent.Parent.Parent.Parent)
+                                        index = tcSide200.TabPages.IndexOf(nCot.Parent)
                                     End If
 
                                     If index >= 0 Then
@@ -799,14 +795,14 @@ Partial Public Class frmMain
 
                                     ' In the side pane the same count collapses the side panel
                                     ' instead of closing the window.
-                                    If tcSide200.TabCount = 2 Then
+                                    If tcSide200.TabCount = 1 Then
                                         Me.scSecondaryBrowser.Panel2Collapsed = True
                                     End If
 
-                                    If tcCenter200.GetTotal(2) Then
-                                        frmBrowsers().dropDownUrl.Text = tcCenter200.TabPages(index - 1).Text
+                                    If tcSide200.GetTotal(2) AndAlso frmBrowsers(tcSide200) IsNot Nothing Then
+                                        frmBrowsers(tcSide200).txtUrl.Text = getCurrentBrowserSide().Url.ToString()
                                     End If
-                                    If frmBrowsers() IsNot Nothing Then
+                                    If frmBrowsers(tcSide200) IsNot Nothing Then
                                         getCurrentBrowserSide().Focus()
                                     End If
                                     myGcc()
@@ -817,6 +813,49 @@ Partial Public Class frmMain
             tcloseT.Dispose()
             MyGCCollect.collectMe(tcloseT)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Removes the tab at id from tc and selects its neighbour: the tab that slides into its place,
+    ''' or the one on its left when it was the last page before the new-tab tab.
+    ''' </summary>
+    Friend Sub removeRangeWithoutControl(ByVal id As Integer, ByVal tc As TabControlButton)
+        If id < 0 OrElse id >= tc.TabCount - 1 Then Return
+        Dim wb As GeckoWebBrowser = TryCast(tc.TabPages(id).Controls(0), GeckoWebBrowser)
+        If wb IsNot Nothing Then
+            wb.Stop()
+            wb.Dispose()
+        End If
+        tc.TabPages.RemoveAt(id)
+        If tc.TabCount > 1 Then tc.SelectedIndex = Math.Min(id, tc.TabCount - 2)
+        MyGCCollect.collectMe(wb)
+    End Sub
+
+    Friend Sub removeRangeWithoutControlSide(ByVal id As Integer, ByVal tc As TabControlButton)
+        removeRangeWithoutControl(id, tc)
+    End Sub
+
+    ''' <summary>
+    ''' The frmBrowser that built the selected tab of tc (the centre strip by default).
+    ''' </summary>
+    Friend Function frmBrowsers(Optional ByVal tc As TabControl = Nothing) As frmBrowser
+        If tc Is Nothing Then tc = tcCenter200
+        If tc.SelectedTab Is Nothing Then Return Nothing
+        Return TryCast(tc.SelectedTab.Tag, frmBrowser)
+    End Function
+
+    ''' <summary>
+    ''' Runs once when the strip has settled after a close: the selected tab's page shows its
+    ''' address, title and icon again.
+    ''' </summary>
+    Private Sub getUrlFromNewTab(sender As Object, e As EventArgs)
+        RemoveHandler Application.Idle, AddressOf getUrlFromNewTab
+        If frmBrowsers() IsNot Nothing Then frmBrowsers().refreshTabs(tcCenter200)
+    End Sub
+
+    Private Sub getUrlFromNewTabSide(sender As Object, e As EventArgs)
+        RemoveHandler Application.Idle, AddressOf getUrlFromNewTabSide
+        If frmBrowsers(tcSide200) IsNot Nothing Then frmBrowsers(tcSide200).refreshTabs(tcSide200)
     End Sub
 
     ''' <summary>

@@ -366,7 +366,7 @@ Partial Public Class frmMain
             xdoc.Load(urlIConXml)
             For Each item As XmlElement In xdoc.DocumentElement.ChildNodes
                 If item.GetAttribute("name").Contains(useUrl.Host) Then
-                    imgList.Images.Add(useUrl.Host, Image.FromFile(item.GetAttribute("path")))
+                    imgList.Images.Add(useUrl.Host, Image.FromFile(osPath(item.GetAttribute("path"))))
                     showIcon_Img = imgList.Images.Item(useUrl.Host)
                     Return showIcon_Img
                 End If
@@ -386,7 +386,7 @@ Partial Public Class frmMain
             xdoc.Load(urlIConXml)
             For Each item As XmlElement In xdoc.DocumentElement.ChildNodes
                 If item.GetAttribute("name").Contains(useUrl.Host) Then
-                    imgList.Images.Add(useUrl.Host, Image.FromFile(item.GetAttribute("path")))
+                    imgList.Images.Add(useUrl.Host, Image.FromFile(osPath(item.GetAttribute("path"))))
                     showIcon_Int = imgList.Images.IndexOfKey(useUrl.Host)
                     Return showIcon_Int
                 End If
@@ -453,7 +453,7 @@ Partial Public Class frmMain
             End If
 
             If Not DirSearch(file) Then
-                If img2 IsNot Nothing Then img2.Save(favDir & "\" & file)
+                If img2 IsNot Nothing Then img2.Save(osPath(favDir & "\" & file))
                 AddUrlIcon(favDir & "\" & file, ImgURI2)
                 Return img2
             End If
@@ -498,7 +498,7 @@ Partial Public Class frmMain
             ' getFaviconFromGoogle has usually saved the file already, so this check mostly finds
             ' it and returns without saving again.
             If Not DirSearch(file) Then
-                If img2 IsNot Nothing Then img2.Save(favDir & "\" & file)
+                If img2 IsNot Nothing Then img2.Save(osPath(favDir & "\" & file))
                 AddUrlIcon(favDir & "\" & file, ImgURI2)
                 Return img2
             End If

@@ -397,7 +397,7 @@ Partial Public Class frmMain
             ' CopyFromScreen copies what is on screen, so only the visible part of the page is
             ' captured, along with anything overlapping it.
             gr.CopyFromScreen(getCurrentBrowser().PointToScreen(New Point(0, 0)), New Point(0, 0), New Size(getCurrentBrowser().Width - HTTOP, getCurrentBrowser().Height - HTTOP))
-            capture.Save(capturePath)
+            capture.Save(osPath(capturePath))
             gr.Dispose()
             capture.Dispose()
             Dim captureForm As New frmCaptureGlobalPage
@@ -407,7 +407,7 @@ Partial Public Class frmMain
             Dim capture As New Bitmap(getCurrentBrowserSide().ClientRectangle.Width - HTTOP, getCurrentBrowserSide().ClientRectangle.Height - HTTOP)
             Dim gr As Graphics = Graphics.FromImage(capture)
             gr.CopyFromScreen(getCurrentBrowserSide().PointToScreen(New Point(0, 0)), New Point(0, 0), New Size(getCurrentBrowserSide().Width - HTTOP, getCurrentBrowserSide().Height - HTTOP))
-            capture.Save(capturePath)
+            capture.Save(osPath(capturePath))
             gr.Dispose()
             capture.Dispose()
             Dim captureForm As New frmCaptureGlobalPage

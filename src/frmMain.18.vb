@@ -672,7 +672,7 @@ Partial Public Class frmMain
       ' matches an entry named "mail.google.com".
       If userNode.GetAttribute("name").Contains(u.Host) Then
         ' Image.FromFile keeps the icon file open for as long as the bitmap lives.
-        Dim image As System.Drawing.Bitmap = DirectCast(Drawing.Image.FromFile(userNode.GetAttribute("path")), System.Drawing.Bitmap)
+        Dim image As System.Drawing.Bitmap = DirectCast(Drawing.Image.FromFile(osPath(userNode.GetAttribute("path"))), System.Drawing.Bitmap)
         Return image
       End If
     End While

@@ -497,7 +497,7 @@ Public Class frmOnlineSearch
             End If
 
             If Not DirSearch(file) Then
-                If red IsNot Nothing Then red.Save(dir + "\" + file)
+                If red IsNot Nothing Then red.Save(osPath(dir + "\" + file))
                 AddUrlIcon(dir + "\" + file, favic)
             End If
         Catch ex As Exception
@@ -533,7 +533,7 @@ Public Class frmOnlineSearch
             For Each item As XmlElement In xD.DocumentElement.ChildNodes
                 If item.GetAttribute("name").Contains(uri.Host) Then
                     Try
-                        imgListLv.Images.Add(uri.Host, Image.FromFile(item.GetAttribute("path")))
+                        imgListLv.Images.Add(uri.Host, Image.FromFile(osPath(item.GetAttribute("path"))))
                         Return imgListLv.Images.IndexOfKey(uri.Host)
                     Catch
                         'No hacer nada

@@ -151,7 +151,7 @@ Public Class frmOverImage
         For Each nodeName As XmlElement In xmlUrl.DocumentElement.ChildNodes
             ' The first entry whose name contains the host wins.
             If nodeName.GetAttribute("name").Contains(hostNamed.Host) Then
-                Return Bitmap.FromFile(nodeName.GetAttribute("path"))
+                Return Bitmap.FromFile(osPath(nodeName.GetAttribute("path")))
 
             End If
         Next

@@ -123,7 +123,7 @@ Public Class frmShareOnline
         For Each node As Xml.XmlElement In xmlDoc.DocumentElement.ChildNodes
             If node.GetAttribute("name").Contains(uriHost.Host) Then
 
-                Return Bitmap.FromFile(node.GetAttribute("path"))
+                Return Bitmap.FromFile(osPath(node.GetAttribute("path")))
             End If
         Next
         Return Nothing

@@ -118,7 +118,7 @@ Public Class frmShowGallery
             doc.Load(urlIConXml)
             For Each noduri As XmlElement In doc.DocumentElement.ChildNodes
                 If noduri.GetAttribute("name").Contains(uri.Host) Then
-                    imgList.Images.Add(uri.Host, Image.FromFile(noduri.GetAttribute("path")))
+                    imgList.Images.Add(uri.Host, Image.FromFile(osPath(noduri.GetAttribute("path"))))
                     Return imgList.Images.IndexOfKey(uri.Host)
                 End If
             Next

@@ -58,7 +58,7 @@ Public Class frmShowHistory
             urlIconNode.Load(urlIConXml)
             For Each childNode As XmlElement In urlIconNode.DocumentElement.ChildNodes
                 If childNode.GetAttribute("name").Contains(root.Host) Then
-                    imgList.Images.Add(root.Host, Image.FromFile(childNode.GetAttribute("path")))
+                    imgList.Images.Add(root.Host, Image.FromFile(osPath(childNode.GetAttribute("path"))))
                     Return imgList.Images(root.Host)
                 End If
             Next
@@ -75,7 +75,7 @@ Public Class frmShowHistory
             urlIconNode.Load(urlIConXml)
             For Each childNode As XmlElement In urlIconNode.DocumentElement.ChildNodes
                 If childNode.GetAttribute("name").Contains(root.Host) Then
-                    imgList.Images.Add(root.Host, Image.FromFile(childNode.GetAttribute("path")))
+                    imgList.Images.Add(root.Host, Image.FromFile(osPath(childNode.GetAttribute("path"))))
                     Return imgList.Images.IndexOfKey(root.Host)
                 End If
             Next
@@ -85,8 +85,8 @@ Public Class frmShowHistory
     'add the icon to the url
     Private Sub AddUrlIcon(ByVal pathImg As String, ByVal hostName As String)
         Dim xmlDoc As New System.Xml.XmlDocument
-        Dim bookMarkCategory As Xml.XmlElement = xmlDoc.CreateElement("Icons")
-        Dim bookMarkItem As Xml.XmlElement = xmlDoc.CreateElement("item")
+        Dim bookMarkCategory As System.Xml.XmlElement = xmlDoc.CreateElement("Icons")
+        Dim bookMarkItem As System.Xml.XmlElement = xmlDoc.CreateElement("item")
         If Not File.Exists(urlIConXml) Then
             bookMarkItem.SetAttribute("path", pathImg)
             bookMarkItem.SetAttribute("name", hostName)
@@ -162,7 +162,7 @@ Public Class frmShowHistory
             End If
             If Not DirSearch(file) Then
                 If Not ico Is Nothing Then
-                    ico.Save(strCustomPath + "\" + file)
+                    ico.Save(osPath(strCustomPath + "\" + file))
                 End If
                 AddUrlIcon(strCustomPath + "\" + file, ICONFromInternet)
                 Return ico
@@ -206,7 +206,7 @@ Public Class frmShowHistory
             End If
             If Not DirSearch(file) Then
                 If Not ico Is Nothing Then 'check if an icon was downloaded successfully, and save it
-                    ico.Save(strCustomPath + "\" + file)
+                    ico.Save(osPath(strCustomPath + "\" + file))
                 End If
                 AddUrlIcon(strCustomPath + "\" + file, ICONFromInternet)
                 Return ico

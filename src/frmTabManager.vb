@@ -347,7 +347,7 @@ Public Class frmTabManager
                 If newE.GetAttribute("url").Contains(uri.Host) Then
                     If Not newE.GetAttribute("path") = String.Empty Then
                         ' Image.FromFile keeps the file open for as long as the image lives.
-                        imgList.Images.Add(uri.Host, Image.FromFile(newE.GetAttribute("path")))
+                        imgList.Images.Add(uri.Host, Image.FromFile(osPath(newE.GetAttribute("path"))))
                         Return imgList.Images.IndexOfKey(uri.Host)
                     Else
                         ' An entry with no path adds the default image but the search goes on; if
@@ -372,7 +372,7 @@ Public Class frmTabManager
                 ' qualifies.
                 If newE.GetAttribute("host").Contains(hostName) Then
                     If Not newE.GetAttribute("path") = String.Empty Then
-                        imgList.Images.Add(hostName, Image.FromFile(newE.GetAttribute("path")))
+                        imgList.Images.Add(hostName, Image.FromFile(osPath(newE.GetAttribute("path"))))
                         Return imgList.Images.IndexOfKey(hostName)
                     Else
                         imgList.Images.Add(hostName, My.Resources.Sky)
@@ -700,7 +700,7 @@ Public Class frmTabManager
                 ' Returns Nothing when urlIcon.xml is absent or no entry's name contains the host;
                 ' the first matching entry wins.
                 If newE.GetAttribute("name").Contains(uri.Host) Then
-                    Return Image.FromFile(newE.GetAttribute("path"))
+                    Return Image.FromFile(osPath(newE.GetAttribute("path")))
                 End If
             Next
             Return Nothing

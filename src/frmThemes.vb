@@ -37,7 +37,7 @@ Public Class frmThemes
                 If Not IO.File.Exists(tempAdd1) Then
                     ' Image.Save(path) uses the picture's own format when an encoder exists, so
                     ' the .png name does not promise PNG content.
-                    pb7.Image.Save(tempAdd1)
+                    pb7.Image.Save(osPath(tempAdd1))
                 End If
 
                 ' The "sys" user writes to the shared settings file. Every other user writes to
@@ -68,7 +68,7 @@ Public Class frmThemes
                 frmMain.BackgroundImageLayout = ImageLayout.Stretch
 
                 If Not IO.File.Exists(tempAdd2) Then
-                    pb8.Image.Save(tempAdd2)
+                    pb8.Image.Save(osPath(tempAdd2))
                 End If
 
                 If My.Settings.CurrentUser = "sys" Then
@@ -94,11 +94,11 @@ Public Class frmThemes
     ''' </summary>
     Private Sub btnGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If AreDifImage(pb7.Image, My.Resources.Nuevo) Then
-            pb7.Image.Save(tempAdd1)
+            pb7.Image.Save(osPath(tempAdd1))
         End If
 
         If AreDifImage(pb8.Image, My.Resources.Nuevo) Then
-            pb8.Image.Save(tempAdd2)
+            pb8.Image.Save(osPath(tempAdd2))
         End If
     End Sub
 
@@ -152,10 +152,10 @@ Public Class frmThemes
         ' Pictures saved earlier are shown in slots 7 and 8. Without a file, the slot keeps the
         ' placeholder.
         If IO.File.Exists(tempAdd1) Then
-            pb7.ImageLocation = tempAdd1
+            pb7.ImageLocation = osPath(tempAdd1)
         End If
         If IO.File.Exists(tempAdd2) Then
-            pb8.ImageLocation = tempAdd2
+            pb8.ImageLocation = osPath(tempAdd2)
         End If
     End Sub
 

@@ -71,11 +71,11 @@ Public Class frmUserImportExport
     End Function
     'encrypt username used on xml writer
     Private Function eUserNameXml(ByVal userName As String) As String
-        Return (Encrypt(userName, "USERNAME_KEY_PLACEHOLDER"))
+        Return (Encrypt(userName, "outp9073"))
     End Function
     ''decrypt username used on xml writer
     Private Function dUserNameXml(ByVal userName As String) As String
-        Return (Decrypt(userName, "USERNAME_KEY_PLACEHOLDER"))
+        Return (Decrypt(userName, "outp9073"))
     End Function
     Private Sub frmUserImportExport_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode

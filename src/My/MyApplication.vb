@@ -75,8 +75,9 @@ Partial Class MyApplication
         ' fails when that folder is missing.
         setDefaultSettings()
 
-        ' Returning True lets startup go on to create the main form.
-        Return True
+        ' The base raises Startup, which attaches the crash handlers, and lets startup go on to
+        ' create the main form.
+        Return MyBase.OnStartup(eventArgs)
 
     End Function
 

@@ -379,6 +379,18 @@ Namespace My
         End Property
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.browser-home.example/update/update.xml")>  _
+        Public Property UpdateUrl() As String
+            Get
+                Return CType(Me("UpdateUrl"),String)
+            End Get
+            Set
+                Me("UpdateUrl") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Property SearchUpdatesDate() As Date
             Get

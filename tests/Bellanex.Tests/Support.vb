@@ -1,0 +1,199 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+Imports Microsoft.VisualBasic.ApplicationServices
+
+' Test helpers: a UI thread per test, a fresh data folder, the program's own start, a local web server.
+
+Friend Module Ui
+    Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
+    Private uiThread As Thread
+
+    ''' <summary>
+    ''' Runs body on the one UI thread of the test run, as the program's code runs on its UI thread
+    ''' (Mono posts WinForms callbacks only to the first UI thread of a process).
+    ''' </summary>
+    Sub Run(body As Action, Optional seconds As Integer = 180)
+        If uiThread Is Nothing Then
+            uiThread = New Thread(Sub()
+                                      SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                                      For Each a As Action In work.GetConsumingEnumerable()
+                                          a()
+                                      Next
+                                  End Sub)
+            uiThread.IsBackground = True
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.Start()
+        End If
+        Dim err As Exception = Nothing
+        Dim done As New ManualResetEventSlim()
+        work.Add(Sub()
+                     Try
+                         body()
+                     Catch ex As Exception
+                         err = ex
+                     Finally
+                         CloseForms()
+                         done.Set()
+                     End Try
+                 End Sub)
+        If Not done.Wait(seconds * 1000) Then Throw New TimeoutException("The UI thread did not end.")
+        If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
+    End Sub
+
+    ''' <summary>Disposes every form the test left, default instances included.</summary>
+    Private Sub CloseForms()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        Dim forms As Object = Bellanex.My.MyProject.Forms
+        For Each field As FieldInfo In forms.GetType().GetFields(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+            Dim f As Form = TryCast(field.GetValue(forms), Form)
+            If f IsNot Nothing Then
+                f.Dispose()
+                field.SetValue(forms, Nothing)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Pumps the thread's messages until cond holds; False after the timeout.</summary>
+    Function WaitFor(cond As Func(Of Boolean), Optional seconds As Double = 20) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do Until cond()
+            If Now > until Then Return False
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>Lets pending messages and timers run for a while.</summary>
+    Sub Pump(seconds As Double)
+        WaitFor(Function() False, seconds)
+    End Sub
+End Module
+
+Friend Module Data
+    Private root As String
+
+    ''' <summary>The program's data folder (Data\Sys, Data\Users ...).</summary>
+    ReadOnly Property Folder As String
+        Get
+            Return Path.Combine(Bellanex.My.MyProject.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "Data")
+        End Get
+    End Property
+
+    ReadOnly Property Sys(file As String) As String
+        Get
+            Return Path.Combine(Folder, "Sys", file)
+        End Get
+    End Property
+
+    ''' <summary>Points the user's folders at a temp tree, empties the data folder and resets the settings.</summary>
+    Sub Reset()
+        If root Is Nothing Then
+            root = Path.Combine(Path.GetTempPath(), "bellanex-tests-" & Process.GetCurrentProcess().Id)
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(root, "config"))
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(root, "data"))
+        End If
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
+        Bellanex.My.MySettings.Default.Reset()
+    End Sub
+End Module
+
+Friend Module Program
+    ''' <summary>
+    ''' Starts the program as its Main does (My.Application's OnStartup, then its main form) and
+    ''' waits until the first tab has loaded its start page.
+    ''' </summary>
+    Function Start(Optional keepData As Boolean = False) As Bellanex.frmMain
+        If Not keepData Then Data.Reset()
+        Dim app As WindowsFormsApplicationBase = Bellanex.My.MyProject.Application
+        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim args As New StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)(New String() {}))
+        Assert.True(CBool(GetType(WindowsFormsApplicationBase).GetMethod("OnStartup", flags).Invoke(app, {args})))
+        GetType(WindowsFormsApplicationBase).GetMethod("OnCreateMainForm", flags).Invoke(app, Nothing)
+        Dim main As Bellanex.frmMain = Bellanex.My.MyProject.Forms.frmMain
+        main.Show()
+        Assert.True(WaitFor(Function() main.tcCenter200.TabCount >= 2 AndAlso Loaded(main.getCurrentBrowser())), "The first tab did not load.")
+        Return main
+    End Function
+
+    Function Loaded(b As Gecko.GeckoWebBrowser) As Boolean
+        Return b IsNot Nothing AndAlso Not b.IsBusy AndAlso b.Document IsNot Nothing AndAlso Not b.Url.ToString().Equals("about:blank")
+    End Function
+
+    ''' <summary>Navigates b and waits for the page.</summary>
+    Sub Go(b As Gecko.GeckoWebBrowser, url As String)
+        Dim done As Boolean = False
+        Dim h As EventHandler(Of Gecko.Events.GeckoDocumentCompletedEventArgs) = Sub(s, e) done = True
+        AddHandler b.DocumentCompleted, h
+        b.Navigate(url)
+        Assert.True(WaitFor(Function() done), "No page from " & url)
+        RemoveHandler b.DocumentCompleted, h
+    End Sub
+End Module
+
+''' <summary>A web server on 127.0.0.1 that answers the paths it was given.</summary>
+Friend Class TestServer
+    Implements IDisposable
+
+    Private ReadOnly listener As New HttpListener()
+    Private ReadOnly pages As New Dictionary(Of String, Tuple(Of String, Byte()))
+    Public ReadOnly Base As String
+
+    Sub New()
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        Base = "http://127.0.0.1:" & port & "/"
+        listener.Prefixes.Add(Base)
+        listener.Start()
+        Dim t As New Thread(AddressOf Serve)
+        t.IsBackground = True
+        t.Start()
+    End Sub
+
+    Sub Add(path As String, contentType As String, body As String)
+        Add(path, contentType, Text.Encoding.UTF8.GetBytes(body))
+    End Sub
+
+    Sub Add(path As String, contentType As String, body As Byte())
+        SyncLock pages
+            pages("/" & path.TrimStart("/"c)) = Tuple.Create(contentType, body)
+        End SyncLock
+    End Sub
+
+    Function Url(path As String) As String
+        Return Base & path.TrimStart("/"c)
+    End Function
+
+    Private Sub Serve()
+        While listener.IsListening
+            Try
+                Dim c As HttpListenerContext = listener.GetContext()
+                Dim page As Tuple(Of String, Byte()) = Nothing
+                SyncLock pages
+                    pages.TryGetValue(c.Request.Url.AbsolutePath, page)
+                End SyncLock
+                If page Is Nothing Then
+                    c.Response.StatusCode = 404
+                    page = Tuple.Create("text/html", Text.Encoding.UTF8.GetBytes("<html><title>Not found</title></html>"))
+                End If
+                c.Response.ContentType = page.Item1
+                c.Response.ContentLength64 = page.Item2.Length
+                c.Response.OutputStream.Write(page.Item2, 0, page.Item2.Length)
+                c.Response.Close()
+            Catch
+            End Try
+        End While
+    End Sub
+
+    Sub Dispose() Implements IDisposable.Dispose
+        listener.Close()
+    End Sub
+End Class
