@@ -69,11 +69,43 @@ Friend Module Ui
         Return True
     End Function
 
+    ''' <summary>
+    ''' Answers every message box that shows while the watch lives by clicking the button with the
+    ''' given text ("OK", "Yes", "No" ...), and keeps the messages they showed.
+    ''' </summary>
+    Function AnswerMessageBoxes(button As String) As MessageBoxWatch
+        Return New MessageBoxWatch(button)
+    End Function
+
     ''' <summary>Lets pending messages and timers run for a while.</summary>
     Sub Pump(seconds As Double)
         WaitFor(Function() False, seconds)
     End Sub
 End Module
+
+Friend Class MessageBoxWatch
+    Implements IDisposable
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly timer As New System.Windows.Forms.Timer() With {.Interval = 50}
+
+    Sub New(button As String)
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
+                                       Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                       Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                                       For Each b As Button In f.Controls.OfType(Of Button)()
+                                           If b.Text.Replace("&", "").Equals(button, StringComparison.OrdinalIgnoreCase) Then b.PerformClick()
+                                       Next
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class
 
 Friend Module Data
     Private root As String
