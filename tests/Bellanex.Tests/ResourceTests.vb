@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Resources
 
 Public Class ResourceTests
     ''' <summary>Every form and control of the program builds: its designer finds each resource it reads.</summary>
