@@ -1,4 +1,4 @@
-Imports System.Runtime.InteropServices
+﻿Imports System.Runtime.InteropServices
 Imports System.Drawing.Drawing2D
 Imports System.ComponentModel
 Imports System.Resources
@@ -136,13 +136,16 @@ Public Class TabControlButton
     End Sub
 
     ''' <summary>
-    ''' TCM_HITTEST returns the index of the tab under the point, or -1 off all tabs, which clears
-    ''' the hot highlight.
+    ''' The hot tab is the one whose rectangle holds the point, or -1 off all tabs, which clears
+    ''' the hot highlight. (A TCM_HITTEST SendMessage answers 0 for every point under Mono.)
     ''' </summary>
     Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
         MyBase.OnMouseMove(e)
-        Dim hti As New TCHITTESTINFO(e.X, e.Y)
-        HotTabIndex = SendMessage(Me.Handle, TCM_HITTEST, IntPtr.Zero, hti)
+        Dim hot As Integer = -1
+        For i As Integer = 0 To TabCount - 1
+            If GetTabRect(i).Contains(e.Location) Then hot = i
+        Next
+        HotTabIndex = hot
 
         ' Cursor shows the drag direction: PanWest before the source, PanEast after it. Cursors.No
         ' appears over the new-tab tab or empty strip, where a drop is ignored.
@@ -541,7 +544,7 @@ Public Class TabControlButton
         ' base control gets a no-op instead of a click on a tab that no longer exists.
         If m.Msg = WM_MOUSEDOWN AndAlso Not Me.DesignMode Then
             Try
-                ' HotTabIndex comes from the last TCM_HITTEST in OnMouseMove, not from the current
+                ' HotTabIndex comes from the last hit test in OnMouseMove, not from the current
                 ' point. With no hot tab it is -1, TabPages(-1) throws, and the Catch skips the
                 ' rest.
                 Dim p As Point = PointToClient(Cursor.Position)
