@@ -30,6 +30,49 @@ Public Class MainWindowTests
         Return New Point(r.Right - tc.Font.Height \ 2, r.Top + r.Height \ 2)
     End Function
 
+    Private Shared Function Page(title As String, body As String) As String
+        Return "<html><title>" & title & "</title><body>" & body & "</body></html>"
+    End Function
+
+    ''' <summary>Runs act (a navigation) and waits until the browser's page has come.</summary>
+    Private Shared Sub Await(b As Gecko.GeckoWebBrowser, act As Action)
+        Dim done As Boolean = False
+        Dim h As EventHandler(Of Gecko.Events.GeckoDocumentCompletedEventArgs) = Sub(s, e) done = True
+        AddHandler b.DocumentCompleted, h
+        act()
+        Assert.True(WaitFor(Function() done), "No page came.")
+        RemoveHandler b.DocumentCompleted, h
+    End Sub
+
+    ''' <summary>Types text in a tab's URL bar and presses Enter there.</summary>
+    Private Shared Sub Enter(f As Bellanex.frmBrowser, text As String)
+        f.txtUrl.Text = text
+        Await(f.g1, Sub() f.txtUrl.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.txtUrl, {New KeyEventArgs(Keys.Enter)}))
+    End Sub
+
+    ''' <summary>Answers the next file dialog with the given path.</summary>
+    Private Shared Function AnswerFileDialog(file As String) As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not f.Visible OrElse Not f.GetType().Name.Contains("FileDialog") Then Continue For
+                                   t.Stop()
+                                   Dim all As New List(Of Control)
+                                   Dim walk As Action(Of Control) = Sub(c)
+                                                                        all.Add(c)
+                                                                        For Each k As Control In c.Controls
+                                                                            walk(k)
+                                                                        Next
+                                                                    End Sub
+                                   walk(f)
+                                   all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                   all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open").PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
     <Fact>
     Public Sub NewTabFromThePlusTabsAndTheMenu()
         Ui.Run(Sub()
@@ -82,6 +125,262 @@ Public Class MainWindowTests
                    main.CerrarPestañaToolStripMenuItem1.PerformClick()
                    Assert.Equal(1, main.tcSide200.TabCount)
                    Assert.True(main.scSecondaryBrowser.Panel2Collapsed)
+               End Sub)
+    End Sub
+
+
+    <Fact>
+    Public Sub ClosingTheLastTabClosesTheWindow()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   ' The program ends in FormClosing (Process.Kill): that handler gives way to one that records.
+                   Dim kill As FormClosingEventHandler = CType([Delegate].CreateDelegate(GetType(FormClosingEventHandler), main, "frmMain_FormClosing"), FormClosingEventHandler)
+                   RemoveHandler main.FormClosing, kill
+                   Dim closing As Integer = 0
+                   AddHandler main.FormClosing, Sub(o, e)
+                                                    closing += 1
+                                                    e.Cancel = True
+                                                End Sub
+                   Dim tc = main.tcCenter200
+                   main.addNewTab()
+                   ClickStrip(tc, GlyphOf(tc, 1))
+                   Assert.Equal(0, closing)
+                   ClickStrip(tc, GlyphOf(tc, 0))
+                   Assert.Equal(1, closing)
+                   Part(Of ToolStripItem)(main, "CerrarPestañaToolStripMenuItem").PerformClick()
+                   Assert.Equal(2, closing)
+                   Assert.Equal(1, tc.TabCount)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DuplicateTab()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim tc = main.tcCenter200
+                   Using server As New TestServer()
+                       server.Add("a", "text/html", Page("Page A", "a"))
+                       Program.Go(main.getCurrentBrowser(), server.Url("a"))
+                       main.DuplicateTabToolStripMenuItem.PerformClick()
+                       Assert.Equal(3, tc.TabCount)
+                       Assert.Equal(0, tc.SelectedIndex)
+                       Assert.True(WaitFor(Function() Program.Loaded(Browser(tc, 1))))
+                       Assert.Equal(server.Url("a"), Browser(tc, 1).Url.ToString())
+                       Part(Of ToolStripItem)(main, "msSideDuplicateTab").PerformClick()
+                       Assert.Equal(4, tc.TabCount)
+                       Assert.Equal(2, tc.SelectedIndex)
+                       Assert.True(WaitFor(Function() Program.Loaded(Browser(tc, 2))))
+                       Assert.Equal(server.Url("a"), main.getCurrentBrowser().Url.ToString())
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReloadTabAndAllTabs()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim tc = main.tcCenter200
+                   main.addNewTab()
+                   Assert.True(WaitFor(Function() Program.Loaded(Browser(tc, 1))))
+                   Dim loads(1) As Integer
+                   For i As Integer = 0 To 1
+                       Dim k As Integer = i
+                       AddHandler Browser(tc, i).DocumentCompleted, Sub(o, e) loads(k) += 1
+                   Next
+                   main.RecargarToolStripMenuItem.PerformClick()
+                   Assert.True(WaitFor(Function() loads(1) = 1))
+                   Ui.Pump(0.3)
+                   Assert.Equal(0, loads(0))
+                   main.ReloadAllTabsToolStripMenuItem.PerformClick()
+                   Assert.True(WaitFor(Function() loads(0) = 1 AndAlso loads(1) = 2))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenAndCloseTheSidePane()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Assert.True(main.scAllBrowser.Panel2Collapsed)
+                   main.NuevaVentanaAbajoToolStripMenuItem.PerformClick()
+                   Assert.False(main.scAllBrowser.Panel2Collapsed)
+                   Assert.False(main.scSecondaryBrowser.Panel1Collapsed)
+                   Assert.Equal(2, main.tcSide200.TabCount)
+                   Assert.True(WaitFor(Function() Program.Loaded(main.getCurrentBrowserSide())))
+                   Assert.NotNull(main.getCurrentBrowserSide().Document.GetElementById("fav47"))
+                   Part(Of ToolStripItem)(main, "tsClose").PerformClick()
+                   Assert.True(main.scAllBrowser.Panel2Collapsed)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GoToAnAddressOrSearchFromTheUrlBar()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim f = Tab(main.tcCenter200, 0)
+                   Using server As New TestServer()
+                       server.Add("a", "text/html", Page("Page A", "a"))
+                       server.Add("b", "text/html", Page("Page B", "b"))
+                       ' The bar shows once the tab starts loading a page.
+                       Program.Go(f.g1, server.Url("a"))
+                       Assert.True(f.pnTop.Visible)
+                       Enter(f, server.Url("b"))
+                       Assert.Equal(server.Url("b"), f.g1.Url.ToString())
+                   End Using
+                   Enter(f, "www.example.org/x")
+                   Assert.Equal("http://www.example.org/x", f.g1.Url.ToString())
+                   Enter(f, "example.com")
+                   Assert.Equal("http://www.example.com/", f.g1.Url.ToString())
+                   ' Words go to the engine chosen in the search button's list.
+                   Dim bing = main.tsNavigatorSearchButton.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Bing")
+                   bing.PerformClick()
+                   Enter(f, "blue fish")
+                   Assert.Equal(bing.ToolTipText & "blue%20fish", f.g1.Url.AbsoluteUri)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BackForwardStopAndHome()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim f = Tab(main.tcCenter200, 0)
+                   Using server As New TestServer()
+                       server.Add("a", "text/html", Page("Page A", "a"))
+                       server.Add("b", "text/html", Page("Page B", "b"))
+                       Program.Go(f.g1, server.Url("a"))
+                       Program.Go(f.g1, server.Url("b"))
+                       Await(f.g1, Sub() f.btnBack.PerformClick())
+                       Assert.Equal(server.Url("a"), f.g1.Url.ToString())
+                       Await(f.g1, Sub() f.btnFoward.PerformClick())
+                       Assert.Equal(server.Url("b"), f.g1.Url.ToString())
+                       f.g1.Navigate(server.Url("a"))
+                       Part(Of ToolStripItem)(main, "msSideStop").PerformClick()
+                       Ui.Pump(0.5)
+                       Assert.Equal(server.Url("b"), f.g1.Url.ToString())
+                   End Using
+                   Await(f.g1, Sub() Part(Of ToolStripItem)(main, "msSideGoHomePage").PerformClick())
+                   Assert.Equal("https://www.google.com/", f.g1.Url.ToString())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ShowAndHideTheBarsKeptForTheNextStart()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim items = {"menuBarToolStripMenuItem", "commandBarToolStripMenuItem", "linksBarToolStripMenuItem"}
+                   Dim bars As Control() = {main.msBarMenu, main.tsBottom, main.msBarFav}
+                   For i As Integer = 0 To 2
+                       Assert.False(bars(i).Visible)
+                       Part(Of ToolStripItem)(main, items(i)).PerformClick()
+                       Assert.True(bars(i).Visible)
+                   Next
+                   Dim doc As New Xml.XmlDocument()
+                   doc.Load(Data.Sys("settings.xml"))
+                   For i As Integer = 0 To 2
+                       Assert.Equal("True", doc.DocumentElement.ChildNodes(i).Attributes(0).Value)
+                   Next
+                   main.Dispose()
+                   main = Program.Start(keepData:=True)
+                   bars = {main.msBarMenu, main.tsBottom, main.msBarFav}
+                   For i As Integer = 0 To 2
+                       Assert.True(bars(i).Visible)
+                       Part(Of ToolStripItem)(main, items(i)).PerformClick()
+                       Assert.False(bars(i).Visible)
+                   Next
+                   doc.Load(Data.Sys("settings.xml"))
+                   Assert.Equal("False", doc.DocumentElement.ChildNodes(0).Attributes(0).Value)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FullScreenHidesTheBars()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Part(Of ToolStripItem)(main, "menuBarToolStripMenuItem").PerformClick()
+                   Part(Of ToolStripItem)(main, "commandBarToolStripMenuItem").PerformClick()
+                   Part(Of ToolStripItem)(main, "msSizeFullScreen").PerformClick()
+                   Assert.Equal(FormBorderStyle.None, main.FormBorderStyle)
+                   Assert.False(main.msBarMenu.Visible)
+                   Assert.False(main.tsBottom.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SideTextEditorFormatsSavesLoadsAndPreviews()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   main.OpenTextEditionToolStripMenuItem.PerformClick()
+                   Assert.False(main.scAllBrowser.Panel2Collapsed)
+                   Assert.False(main.scSecondaryBrowser.Panel2Collapsed)
+                   Dim rtb = main.rtb1
+                   rtb.Text = "Note"
+                   rtb.SelectAll()
+                   main.btnBlod.PerformClick()
+                   Assert.True(rtb.SelectionFont.Bold)
+                   Dim folder As String = Path.Combine(Data.Folder, "notes")
+                   Directory.CreateDirectory(folder)
+                   For Each name As String In {"n.rtf", "n.txt"}
+                       Dim file As String = Path.Combine(folder, name)
+                       Using AnswerFileDialog(file)
+                           main.btnSave1.PerformClick()
+                       End Using
+                       Assert.True(IO.File.Exists(file), name)
+                       rtb.Clear()
+                       Using AnswerFileDialog(file)
+                           main.btnLoadFile.PerformClick()
+                       End Using
+                       Assert.Equal("Note", rtb.Text.TrimEnd())
+                   Next
+                   Assert.StartsWith("{\rtf", IO.File.ReadAllText(Path.Combine(folder, "n.rtf")))
+                   ' Print preview: the note's text is laid out on as many pages as it needs.
+                   rtb.Text = String.Join(vbLf, Enumerable.Range(1, 150).Select(Function(i) "Line " & i))
+                   Dim pages As Integer = 0
+                   Dim t As New Timer With {.Interval = 100}
+                   AddHandler t.Tick, Sub()
+                                          Dim dlg = Application.OpenForms.OfType(Of PrintPreviewDialog)().FirstOrDefault()
+                                          If dlg Is Nothing OrElse Not dlg.Visible Then Return
+                                          t.Stop()
+                                          Dim preview As New Drawing.Printing.PreviewPrintController()
+                                          dlg.Document.PrintController = preview
+                                          dlg.Document.Print()
+                                          pages = preview.GetPreviewPageInfo().Length
+                                          dlg.Close()
+                                      End Sub
+                   t.Start()
+                   main.btnPrint.PerformClick()
+                   t.Dispose()
+                   Assert.True(pages > 1, "pages: " & pages)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PageContextMenuCopiesAndOpensTheLink()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim tc = main.tcCenter200
+                   Dim f = Tab(tc, 0)
+                   Using server As New TestServer()
+                       server.Add("a", "text/html", Page("Page A", "<a href=""b"">to page b</a>"))
+                       server.Add("b", "text/html", Page("Page B", "b"))
+                       Program.Go(f.g1, server.Url("a"))
+                       ' The pointer over the link, then the right button there.
+                       Dim view = CType(f.g1.Controls(0), RichTextBox)
+                       Dim at As Point = view.GetPositionFromCharIndex(view.Text.IndexOf("to page b") + 2) + New Size(1, 3)
+                       Dim raise = Sub(name As String, b As MouseButtons) GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, {New MouseEventArgs(b, 1, at.X, at.Y, 0)})
+                       raise("OnMouseMove", MouseButtons.None)
+                       Assert.Equal(server.Url("b"), f.g1.StatusText)
+                       raise("OnMouseDown", MouseButtons.Right)
+                       raise("OnMouseUp", MouseButtons.Right)
+                       Assert.True(f.menuLinksCenter.Visible)
+                       f.tsmOpenNew.PerformClick()
+                       f.menuLinksCenter.Close()
+                       Assert.Equal(3, tc.TabCount)
+                       Assert.True(WaitFor(Function() Program.Loaded(Browser(tc, 1))))
+                       Assert.Equal(server.Url("b"), Browser(tc, 1).Url.ToString())
+                       tc.SelectedIndex = 0
+                       Clipboard.Clear()
+                       f.CopyLinkToolStripMenuItem1.PerformClick()
+                       Assert.Equal(server.Url("b"), Clipboard.GetText())
+                   End Using
                End Sub)
     End Sub
 
