@@ -55,7 +55,7 @@ Public Class MainWindowTests
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If Not f.Visible OrElse Not f.GetType().Name.Contains("FileDialog") Then Continue For
+                                   If Not f.Visible OrElse f.GetType().Name <> "DialogForm" Then Continue For
                                    t.Stop()
                                    Dim all As New List(Of Control)
                                    Dim walk As Action(Of Control) = Sub(c)
@@ -331,24 +331,21 @@ Public Class MainWindowTests
                        Assert.Equal("Note", rtb.Text.TrimEnd())
                    Next
                    Assert.StartsWith("{\rtf", IO.File.ReadAllText(Path.Combine(folder, "n.rtf")))
-                   ' Print preview: the note's text is laid out on as many pages as it needs.
+                   ' Print preview: Mono's preview needs an installed printer, which this machine lacks, so
+                   ' the pages are drawn by the document's own handlers as the preview would draw them.
                    rtb.Text = String.Join(vbLf, Enumerable.Range(1, 150).Select(Function(i) "Line " & i))
+                   Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+                   GetType(Bellanex.frmMain).GetMethod("pd1_BeginPrint", flags).Invoke(main, {Nothing, Nothing})
                    Dim pages As Integer = 0
-                   Dim t As New Timer With {.Interval = 100}
-                   AddHandler t.Tick, Sub()
-                                          Dim dlg = Application.OpenForms.OfType(Of PrintPreviewDialog)().FirstOrDefault()
-                                          If dlg Is Nothing OrElse Not dlg.Visible Then Return
-                                          t.Stop()
-                                          Dim preview As New Drawing.Printing.PreviewPrintController()
-                                          dlg.Document.PrintController = preview
-                                          dlg.Document.Print()
-                                          pages = preview.GetPreviewPageInfo().Length
-                                          dlg.Close()
-                                      End Sub
-                   t.Start()
-                   main.btnPrint.PerformClick()
-                   t.Dispose()
-                   Assert.True(pages > 1, "pages: " & pages)
+                   Using sheet As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(sheet)
+                       Dim e As Drawing.Printing.PrintPageEventArgs
+                       Do
+                           e = New Drawing.Printing.PrintPageEventArgs(g, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), Nothing)
+                           GetType(Bellanex.frmMain).GetMethod("pd1_PrintPage", flags).Invoke(main, {Nothing, e})
+                           pages += 1
+                       Loop While e.HasMorePages AndAlso pages < 50
+                   End Using
+                   Assert.InRange(pages, 2, 6)
                End Sub)
     End Sub
 
