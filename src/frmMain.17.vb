@@ -12,7 +12,7 @@ Partial Public Class frmMain
 
     '/*OPTIONS NAVIGATOR*/
     '/*Top*/
-    Private Sub tmLoadingSession_Tick(sender As Object, e As EventArgs)
+    Private Sub tmLoadingSession_Tick(sender As Object, e As EventArgs) Handles tmLoadingSession.Tick
         Me.Cursor = Cursors.WaitCursor
         frmLoadingSession.Visible = True
         frmLoadingSession.TopMost = True

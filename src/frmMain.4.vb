@@ -485,6 +485,17 @@ Partial Public Class frmMain
         '
         Me.tmOpenFav.Interval = 500
         '
+        'tmLoadingSession
+        '
+        Me.tmLoadingSession.Interval = 100
+        '
+        'pbCenter
+        '
+        Me.pbCenter.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pbCenter.Name = "pbCenter"
+        Me.pbCenter.Size = New System.Drawing.Size(1142, 3)
+        Me.pbCenter.Visible = False
+        '
         'pnTopBar
         '
         Me.pnTopBar.BackColor = System.Drawing.Color.White
@@ -555,6 +566,7 @@ Partial Public Class frmMain
         '
         Me.pnMajor1.BackColor = System.Drawing.Color.White
         Me.pnMajor1.Controls.Add(Me.scBellanexBrowser)
+        Me.pnMajor1.Controls.Add(Me.pbCenter)
         Me.pnMajor1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnMajor1.Location = New System.Drawing.Point(3, 42)
         Me.pnMajor1.Name = "pnMajor1"

@@ -383,6 +383,8 @@ Partial Class frmMain
         Me.tsmProperties = New System.Windows.Forms.ToolStripMenuItem()
         Me.tmClose = New System.Windows.Forms.Timer(Me.components)
         Me.tmOpenFav = New System.Windows.Forms.Timer(Me.components)
+        Me.tmLoadingSession = New System.Windows.Forms.Timer(Me.components)
+        Me.pbCenter = New System.Windows.Forms.ProgressBar()
         Me.bwTabs = New System.ComponentModel.BackgroundWorker()
         Me.pnTopBar = New System.Windows.Forms.Panel()
         Me.btnTUser = New System.Windows.Forms.Button()
