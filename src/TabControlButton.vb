@@ -990,7 +990,8 @@ Public Class TabControlButton
             If tp.ImageIndex > -1 AndAlso tp.ImageIndex < ImageList.Images.Count Then
                 img = ImageList.Images(tp.ImageIndex)
             End If
-            If tp.ImageKey.Length > 0 AndAlso ImageList.Images.ContainsKey(tp.ImageKey) Then
+            ' Mono leaves ImageKey Nothing when no key was set.
+            If Not String.IsNullOrEmpty(tp.ImageKey) AndAlso ImageList.Images.ContainsKey(tp.ImageKey) Then
                 img = ImageList.Images(tp.ImageKey)
             End If
         End If
