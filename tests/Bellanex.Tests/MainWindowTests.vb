@@ -381,4 +381,24 @@ Public Class MainWindowTests
                End Sub)
     End Sub
 
+
+    <Fact>
+    Public Sub PageKeysHideAndShowTheTabBarsWithTheScrollEffect()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim f = Tab(main.tcCenter200, 0)
+                   Dim doc As New Xml.XmlDocument()
+                   doc.Load(Data.Sys("settings.xml"))
+                   doc.DocumentElement.ChildNodes(13).Attributes(0).Value = "True"
+                   doc.Save(Data.Sys("settings.xml"))
+                   Dim press = Sub(k As Keys) GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.g1.Controls(0), {New KeyEventArgs(k)})
+                   press(Keys.PageUp)
+                   Assert.True(f.pnTop.Visible)
+                   press(Keys.PageDown)
+                   Assert.False(f.pnTop.Visible)
+                   press(Keys.PageUp)
+                   Assert.True(f.pnTop.Visible)
+               End Sub)
+    End Sub
+
 End Class
