@@ -197,7 +197,7 @@ Public Class TabControlButton
     End Sub
     ''' <summary>
     ''' Builds a tab caption from the page title. A title over 18 characters becomes its first 18
-    ''' plus "...", so a 25-character title gives 21 characters. A shorter title is padded with 18
+    ''' plus "...", so a 25-character title gives 21 characters. A shorter title is padded with 21
     ''' spaces and cut to 21, so "News" becomes "News" plus 17 spaces. An empty title falls back to
     ''' the URL, cut the same way.
     ''' </summary>
@@ -205,7 +205,7 @@ Public Class TabControlButton
         ' Substring below uses a literal 18, so a change to tl must be matched there.
         Static tl As Integer = 18
         Dim newTitle As String
-        newTitle = wb.DocumentTitle & "                  "
+        newTitle = wb.DocumentTitle & "                     "
         If wb.DocumentTitle.Length > tl Then
             tp.Text = wb.DocumentTitle.Substring(0, 18) & "..."
         Else

@@ -314,7 +314,7 @@ Partial Public Class frmBrowser
     End Sub
     Private Function documetLength(ByVal url As String) As String
         Static tmLen As Integer = 18
-        Dim done As String = url + "                  "
+        Dim done As String = url + "                     "
         If url.Length > tmLen Then
             documetLength = url.Substring(0, 18) + "..."
         ElseIf done.Length > tmLen Then
@@ -334,7 +334,7 @@ Partial Public Class frmBrowser
 
     Private Sub urlLength(ByVal wb As GeckoWebBrowser, ByVal tp As TabPage)
         Static tmLen As Integer = 18
-        Dim done As String = wb.DocumentTitle + "                  "
+        Dim done As String = wb.DocumentTitle + "                     "
         If wb.DocumentTitle.Length > tmLen Then
             tp.Text = wb.DocumentTitle.Substring(0, 18) + "..."
         ElseIf done.Length > tmLen Then

@@ -238,9 +238,9 @@ Partial Public Class frmMain
         ' Static, so ir is set once and shared by every tab and call.
         Static ir As Integer = HTBORDER
         ' Titles longer than ir are cut to HTBORDER characters plus "...". Shorter titles are
-        ' padded with 18 spaces and cut to 21 characters, so "News" becomes "News" followed by 17
+        ' padded with 21 spaces and cut to 21 characters, so "News" becomes "News" followed by 17
         ' spaces whenever 22 exceeds ir.
-        Dim s As String = wb.DocumentTitle & "                  "
+        Dim s As String = wb.DocumentTitle & "                     "
         If wb.DocumentTitle.Length > ir Then
             tp.Text = wb.DocumentTitle.Substring(0, HTBORDER) & "..."
         ElseIf s.Length > ir Then

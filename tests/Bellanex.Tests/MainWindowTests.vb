@@ -401,4 +401,17 @@ Public Class MainWindowTests
                End Sub)
     End Sub
 
+
+    <Fact>
+    Public Sub PageWithAOneLetterTitleCompletesAndNamesItsTab()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Using server As New TestServer()
+                       server.Add("a", "text/html", Page("A", "a"))
+                       Program.Go(main.getCurrentBrowser(), server.Url("a"))
+                       Assert.Equal("A", main.tcCenter200.TabPages(0).Text.Trim())
+                   End Using
+               End Sub)
+    End Sub
+
 End Class
