@@ -1,4 +1,4 @@
-Imports System.Runtime.InteropServices
+﻿Imports System.Runtime.InteropServices
 Imports System.Drawing.Drawing2D
 Imports System.ComponentModel
 Imports System.Resources
@@ -136,13 +136,16 @@ Public Class TabControlButton
     End Sub
 
     ''' <summary>
-    ''' TCM_HITTEST returns the index of the tab under the point, or -1 off all tabs, which clears
-    ''' the hot highlight.
+    ''' The hot tab is the one whose rectangle holds the point, or -1 off all tabs, which clears
+    ''' the hot highlight. (A TCM_HITTEST SendMessage answers 0 for every point under Mono.)
     ''' </summary>
     Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
         MyBase.OnMouseMove(e)
-        Dim hti As New TCHITTESTINFO(e.X, e.Y)
-        HotTabIndex = SendMessage(Me.Handle, TCM_HITTEST, IntPtr.Zero, hti)
+        Dim hot As Integer = -1
+        For i As Integer = 0 To TabCount - 1
+            If GetTabRect(i).Contains(e.Location) Then hot = i
+        Next
+        HotTabIndex = hot
 
         ' Cursor shows the drag direction: PanWest before the source, PanEast after it. Cursors.No
         ' appears over the new-tab tab or empty strip, where a drop is ignored.
@@ -194,7 +197,7 @@ Public Class TabControlButton
     End Sub
     ''' <summary>
     ''' Builds a tab caption from the page title. A title over 18 characters becomes its first 18
-    ''' plus "...", so a 25-character title gives 21 characters. A shorter title is padded with 18
+    ''' plus "...", so a 25-character title gives 21 characters. A shorter title is padded with 21
     ''' spaces and cut to 21, so "News" becomes "News" plus 17 spaces. An empty title falls back to
     ''' the URL, cut the same way.
     ''' </summary>
@@ -202,7 +205,7 @@ Public Class TabControlButton
         ' Substring below uses a literal 18, so a change to tl must be matched there.
         Static tl As Integer = 18
         Dim newTitle As String
-        newTitle = wb.DocumentTitle & "                  "
+        newTitle = wb.DocumentTitle & "                     "
         If wb.DocumentTitle.Length > tl Then
             tp.Text = wb.DocumentTitle.Substring(0, 18) & "..."
         Else
@@ -541,7 +544,7 @@ Public Class TabControlButton
         ' base control gets a no-op instead of a click on a tab that no longer exists.
         If m.Msg = WM_MOUSEDOWN AndAlso Not Me.DesignMode Then
             Try
-                ' HotTabIndex comes from the last TCM_HITTEST in OnMouseMove, not from the current
+                ' HotTabIndex comes from the last hit test in OnMouseMove, not from the current
                 ' point. With no hot tab it is -1, TabPages(-1) throws, and the Catch skips the
                 ' rest.
                 Dim p As Point = PointToClient(Cursor.Position)
@@ -987,7 +990,8 @@ Public Class TabControlButton
             If tp.ImageIndex > -1 AndAlso tp.ImageIndex < ImageList.Images.Count Then
                 img = ImageList.Images(tp.ImageIndex)
             End If
-            If tp.ImageKey.Length > 0 AndAlso ImageList.Images.ContainsKey(tp.ImageKey) Then
+            ' Mono leaves ImageKey Nothing when no key was set.
+            If Not String.IsNullOrEmpty(tp.ImageKey) AndAlso ImageList.Images.ContainsKey(tp.ImageKey) Then
                 img = ImageList.Images(tp.ImageKey)
             End If
         End If
