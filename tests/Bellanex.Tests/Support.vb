@@ -10,6 +10,8 @@ Imports Microsoft.VisualBasic.ApplicationServices
 Friend Module Ui
     Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
     Private uiThread As Thread
+    Private ReadOnly errors As New List(Of String)
+    Private watchdog As System.Windows.Forms.Timer
 
     ''' <summary>
     ''' Runs body on the one UI thread of the test run, as the program's code runs on its UI thread
@@ -19,6 +21,16 @@ Friend Module Ui
         If uiThread Is Nothing Then
             uiThread = New Thread(Sub()
                                       SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                                      ' The program reports an error in its modal frmExceptionMsg: the watchdog closes it
+                                      ' and the test fails with the message instead of hanging.
+                                      watchdog = New System.Windows.Forms.Timer() With {.Interval = 200}
+                                      AddHandler watchdog.Tick, Sub()
+                                                                    For Each f As Bellanex.frmExceptionMsg In Application.OpenForms.OfType(Of Bellanex.frmExceptionMsg)().ToList()
+                                                                        errors.Add(Bellanex.My.MySettings.Default.ErrorEvent_Log)
+                                                                        f.Dispose()
+                                                                    Next
+                                                                End Sub
+                                      watchdog.Start()
                                       For Each a As Action In work.GetConsumingEnumerable()
                                           a()
                                       Next
@@ -30,12 +42,14 @@ Friend Module Ui
         Dim err As Exception = Nothing
         Dim done As New ManualResetEventSlim()
         work.Add(Sub()
+                     errors.Clear()
                      Try
                          body()
                      Catch ex As Exception
                          err = ex
                      Finally
                          CloseForms()
+                         If err Is Nothing AndAlso errors.Count > 0 Then err = New Exception("The program reported: " & String.Join(" | ", errors))
                          done.Set()
                      End Try
                  End Sub)
@@ -45,6 +59,7 @@ Friend Module Ui
 
     ''' <summary>Disposes every form the test left, default instances included.</summary>
     Private Sub CloseForms()
+        Application.DoEvents()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
@@ -130,7 +145,7 @@ Friend Module Data
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(root, "config"))
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(root, "data"))
         End If
-        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Environment.CurrentDirectory = Path.GetDirectoryName(GetType(Data).Assembly.Location)
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Bellanex.My.MySettings.Default.Reset()
     End Sub
@@ -205,9 +220,14 @@ Friend Class TestServer
     End Function
 
     Private Sub Serve()
-        While listener.IsListening
+        Do
+            Dim c As HttpListenerContext
             Try
-                Dim c As HttpListenerContext = listener.GetContext()
+                c = listener.GetContext()
+            Catch
+                Return ' stopped
+            End Try
+            Try
                 Dim page As Tuple(Of String, Byte()) = Nothing
                 SyncLock pages
                     pages.TryGetValue(c.Request.Url.AbsolutePath, page)
@@ -222,10 +242,11 @@ Friend Class TestServer
                 c.Response.Close()
             Catch
             End Try
-        End While
+        Loop
     End Sub
 
     Sub Dispose() Implements IDisposable.Dispose
+        listener.Stop()
         listener.Close()
     End Sub
 End Class
