@@ -103,7 +103,7 @@ Partial Public Class frmBrowser
         AddHandler _nWb.Navigated, AddressOf GeckoWb_Navigated
         AddHandler _nWb.DomContextMenu, AddressOf GeckoWb_ContextMenu
         AddHandler _nWb.NSSError, AddressOf gwBrowser_NSSError
-        AddHandler LauncherDialog.Download, AddressOf geckoDetect_download
+        AddHandler LauncherDialog.Download, Sub(s, ev) If s Is _nWb Then geckoDetect_download(s, ev)
         AddHandler _nWb.DomClick, AddressOf GeckoWb_MouseDown
         AddHandler _nWb.DomMouseOver, AddressOf GekoWB_MouseOver
         AddHandler _nWb.DomMouseScroll, AddressOf gwBrowser_MouseScroll

@@ -193,8 +193,8 @@ Partial Public Class frmBrowser
     ''' <summary>
     ''' Every handler wired here works on g1, not on the browser passed in, so wiring a different
     ''' browser makes its events update g1's controls. Calling this twice on the same browser makes
-    ''' each event run twice. LauncherDialog.Download is a shared event, so each call adds one more
-    ''' download handler.
+    ''' each event run twice. LauncherDialog.Download is a shared event: each tab's handler takes
+    ''' only the downloads of its own browser.
     ''' </summary>
     Public Sub handlerSide(ByVal _webBrowser As GeckoWebBrowser)
         AddHandler _webBrowser.DocumentCompleted, AddressOf GeckoWbSide_DocumentCompleted
@@ -212,7 +212,7 @@ Partial Public Class frmBrowser
         AddHandler _webBrowser.NSSError, AddressOf gwBrowserSide_NSSError
         AddHandler _webBrowser.DomMouseScroll, AddressOf gwBrowserSide_MouseScroll
         AddHandler _webBrowser.DomKeyDown, AddressOf gwBrowserSide_KeyDown
-        AddHandler LauncherDialog.Download, AddressOf geckoDetect_download
+        AddHandler LauncherDialog.Download, Sub(s, ev) If s Is _webBrowser Then geckoDetect_download(s, ev)
         ' DomClick goes to this Side handler, not to GeckoWb_MouseDown.
         AddHandler _webBrowser.DomClick, AddressOf GeckoWbSide_MouseDown
         AddHandler _webBrowser.DomMouseOver, AddressOf GekoWB_MouseOver

@@ -70,9 +70,9 @@ Public Class frmNdownload
         txtUrlToDownload.Text = SourceURL
         lblHost.Text = t1 & " " & HostName
         ' Bytes to GB by dividing by 2^30. Drives(0) is the first drive listed, not necessarily
-        ' the drive of the save folder. Keeping 6 characters turns 123.4567891 into "123.45".
+        ' the drive of the save folder. Keeping up to 6 characters turns 123.4567891 into "123.45".
         Dim fullSize As String = CStr(My.Computer.FileSystem.Drives(0).AvailableFreeSpace / 1073741824.0)
-        Dim LenString As String = fullSize.Substring(0, 6)
+        Dim LenString As String = fullSize.Substring(0, Math.Min(6, fullSize.Length))
         lblDetails.Text = t2 & " " & LenString & " GB"
 
         If titleVideo <> String.Empty Then
@@ -85,9 +85,10 @@ Public Class frmNdownload
         ' anyone else reads "<user>Load.xml" under pathUser. The folder is attribute 0 of child
         ' node 9, the same slot btnBrowseFolder writes.
         If My.Settings.CurrentUser = "sys" Then
+            If Not File.Exists(settingsXml) Then Return
             settings.Load(settingsXml)
             txtDefaultFolder.Text = settings.DocumentElement.ChildNodes.Item(9).Attributes(0).Value
-        Else
+        ElseIf File.Exists(pathUser & "\" & My.Settings.CurrentUser & "Load.xml") Then
             settings.Load(pathUser & "\" & My.Settings.CurrentUser & "Load.xml")
             txtDefaultFolder.Text = settings.DocumentElement.ChildNodes.Item(9).Attributes(0).Value
         End If
@@ -156,10 +157,10 @@ Public Class frmNdownload
     Public Function IsValidPath(ByVal path As String) As Boolean
         Dim isValid As Boolean = True
         Dim reg As System.Text.RegularExpressions.Regex
-        ' Anchored match on "X:" or a leading "\", then either a lone "\" or one or more
+        ' Anchored match on an optional "X:" or leading "\", then either a lone "\" or one or more
         ' "\segment" parts. A segment may not start with "\" or contain / : * ? < > " |.
-        ' "C:\Downloads\a.zip" passes; "C:\Downloads\a?.zip" fails.
-        reg = New System.Text.RegularExpressions.Regex("^(([a-zA-Z]\:)|(\\))(\\{1}|((\\{1})[^\\]([^/:*?<>""|]*))+)$")
+        ' "C:\Downloads\a.zip" and "\home\a.zip" pass; "C:\Downloads\a?.zip" fails.
+        reg = New System.Text.RegularExpressions.Regex("^(([a-zA-Z]\:)|(\\))?(\\{1}|((\\{1})[^\\]([^/:*?<>""|]*))+)$")
         isValid = reg.IsMatch(path)
         Return isValid
     End Function
@@ -203,7 +204,7 @@ Public Class frmNdownload
         If Not txtDefaultFolder.Text.Equals(String.Empty) AndAlso _
            Not txtDownloadName.Text.Equals(String.Empty) Then
 
-            If Not IsValidPath(txtDefaultFolder.Text & "\" & txtDownloadName.Text) Then
+            If Not IsValidPath(txtDefaultFolder.Text.Replace("/", "\") & "\" & txtDownloadName.Text) Then
                 MessageBox.Show(t20, t7, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 Return
             End If
@@ -226,13 +227,15 @@ Public Class frmNdownload
             frmDownloadContainer.downloader = frmDownloadobj.downloader
             frmDownloadContainer.pnLeft.Controls.Add(frmDownloadobj.pnCenter)
             frmDownloadContainer.translation()
-            frmBrowser.downloader = downloader
+            ' The tab's downloads button follows this download.
+            If frmMain.frmBrowsers() IsNot Nothing Then frmMain.frmBrowsers().downloader = frmDownloadobj.downloader
 
             Dim d As New frmDownloadEffect
             d.startPoint = New Point(MousePosition.X, MousePosition.Y)
             d.Show()
-            ' Hidden rather than closed, so FormClosing does not run here.
-            Me.Hide()
+            ' Closed, not hidden: Mono leaves the main window disabled after a hidden modal dialog,
+            ' and a hidden default instance would open the next download with this one's fields.
+            Me.Close()
 
         End If
 
