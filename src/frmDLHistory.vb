@@ -150,7 +150,8 @@ Public Class frmDLHistory
 
                 Next
                 ' Groups 0 to 10 must stay in the same order as the EndsWith checks below. Index
-                ' 11 is the catch-all group.
+                ' 11 is the catch-all group. The groups of an earlier call or of rbType are cleared first.
+                lv1.Groups.Clear()
                 lv1.Groups.Add(New ListViewGroup("MP4"))
                 lv1.Groups.Add(New ListViewGroup("MP3"))
                 lv1.Groups.Add(New ListViewGroup("EXE"))
@@ -342,7 +343,8 @@ Public Class frmDLHistory
                 For Each elmSubNode As XmlElement In xmlDoc.DocumentElement.ChildNodes
                     If i.Selected Then
                         If i.Text = elmSubNode.GetAttribute("Name") AndAlso elmSubNode.GetAttribute("Folder") <> "" Then
-                            Process.Start(elmSubNode.GetAttribute("Folder"))
+                            ' Mono opens no folder through the shell: xdg-open is the desktop's opener there.
+                            If Path.DirectorySeparatorChar = "/"c Then Process.Start("xdg-open", """" & elmSubNode.GetAttribute("Folder") & """") Else Process.Start(elmSubNode.GetAttribute("Folder"))
                         End If
                     End If
                 Next
@@ -352,7 +354,7 @@ Public Class frmDLHistory
     End Sub
 
     ''' <summary>
-    ''' One new tab opens for each history entry that matches the selected name.
+    ''' One new tab at the entry's site opens for each history entry that matches the selected name.
     ''' </summary>
     Private Sub IrALaPaginaWebToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IrALaPaginaWebToolStripMenuItem.Click
         Dim xmlDoc As New XmlDocument()
@@ -362,7 +364,7 @@ Public Class frmDLHistory
                 For Each i As ListViewItem In lv1.Items
                     If i.Selected Then
                         If i.Text = elmSubNode.GetAttribute("Name") AndAlso elmSubNode.GetAttribute("WebSite") <> "" Then
-                            frmMain.addNewTab()
+                            frmMain.addNewTabUrl(elmSubNode.GetAttribute("WebSite"))
                         End If
                     End If
                 Next
@@ -372,7 +374,8 @@ Public Class frmDLHistory
     End Sub
 
     ''' <summary>
-    ''' One frmDownload opens for each matching entry. This form is hidden, not closed.
+    ''' One frmDownload opens for each matching entry. This form closes: Mono leaves the main window
+    ''' disabled after a hidden modal dialog.
     ''' </summary>
     Private Sub AbrirLinkDeDescargaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AbrirLinkDeDescargaToolStripMenuItem.Click
         Dim xmlDoc As New XmlDocument()
@@ -387,7 +390,7 @@ Public Class frmDLHistory
                             f.titleVideo = elmSubNode.GetAttribute("Name")
                             f.HostName = elmSubNode.GetAttribute("WebSite")
                             f.btnDockDownload.Visible = False
-                            Me.Hide()
+                            Me.Close()
                             f.Show()
                         End If
                     End If

@@ -196,7 +196,8 @@ Public Class frmDownload
             Return
         End If
         Try
-            Process.Start(filePath)
+            ' Mono opens no file through the shell: xdg-open is the desktop's opener there.
+            If Path.DirectorySeparatorChar = "/"c Then Process.Start("xdg-open", """" & filePath & """") Else Process.Start(filePath)
         Catch ex As Exception
             MessageBox.Show(ex.Message, t15, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try

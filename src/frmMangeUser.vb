@@ -27,7 +27,7 @@ Public Class frmMangeUser
     Public historyXml As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Data\Sys\history.xml"
     'The History file
 
-    Public historyXmlDL As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Data\Sys\historyDL.xml"
+    Public historyXmlDL As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Data\Sys\DLhistory.xml"
     'The History files with the downloads
 
     Public fileName As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Data\Sys\UsersSessions.xml"
