@@ -727,10 +727,12 @@ Public Class TabControlButton
 
     ''' <summary>
     ''' Disabled pages cannot be selected. Any allowed selection closes frm2 and frmOnlineSearch.
+    ''' Under a modal dialog Mono reports every control of the window as disabled: a page counts as
+    ''' disabled only while the strip itself is enabled.
     ''' </summary>
     Protected Overrides Sub OnSelecting(e As TabControlCancelEventArgs)
         MyBase.OnSelecting(e)
-        If e.Action = TabControlAction.Selecting AndAlso Not (e.TabPage Is Nothing) AndAlso Not e.TabPage.Enabled Then
+        If e.Action = TabControlAction.Selecting AndAlso Not (e.TabPage Is Nothing) AndAlso Not e.TabPage.Enabled AndAlso Me.Enabled Then
             e.Cancel = True
         Else
             frm2.Close()
