@@ -9,7 +9,7 @@ Imports System.Text
 Public Class frmCloseAllTab
 
 #Region "Declarations"
-    Dim pathUser As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Data\Sys\Users"
+    Dim pathUser As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Data\Users"
     Dim settingsXml As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Data\Sys\settings.xml"
     Dim doc As New XmlDocument
 #End Region

@@ -68,7 +68,8 @@ Public Class frmLogIn
     End Function
 
     Private Sub btnLogin_Click(sender As System.Object, e As System.EventArgs) Handles btnLogin.Click
-        If txtUser.Text = "" Xor txtPassword.Text = "" Then
+        If txtUser.Text = "" Then
+            MessageBox.Show(Me.lblDescription.Text, Me.logIn, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Try
                 Dim xmlDoc As New System.Xml.XmlDocument
@@ -86,12 +87,13 @@ Public Class frmLogIn
                                     My.Settings.Save()
                                     MessageBox.Show(Me.WelCUser & " " & My.Settings.CurrentUser, Me.logIn, MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-                                    Process.Start("file://" & (Path.Combine(Environment.CurrentDirectory, "bellanex.exe")))
+                                    Process.Start(Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
                                     Process.GetCurrentProcess().Kill()
                                     Me.Cursor = System.Windows.Forms.Cursors.Default
                                 Catch ex As Exception
                                     MessageBox.Show(ex.Message, ex.Source)
                                 End Try
+                                Exit Sub
                             Else
                                 MessageBox.Show(Me.UserPw, Me.logIn, MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Exit Sub
@@ -99,6 +101,7 @@ Public Class frmLogIn
                         End If
                     Next
                 End If
+                MessageBox.Show(Me.UserRemv, Me.logIn, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message, ex.Source)
@@ -221,7 +224,7 @@ Public Class frmLogIn
     Private Sub llCloseS_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llCloseS.LinkClicked
         My.Settings.CurrentUser = "sys"
         My.Settings.Save()
-        Process.Start("file://" & (Path.Combine(Environment.CurrentDirectory, "bellanex.exe")))
+        Process.Start(Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
         Process.GetCurrentProcess().Kill()
     End Sub
 

@@ -680,8 +680,8 @@ Partial Public Class frmMain
             My.Settings.Save()
             deleteCookies() ' clear cookies firefox
             deleteHistoryGecko()
-            Application.Restart()
-            Application.Exit()
+            Process.Start(Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
+            Process.GetCurrentProcess().Kill()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MessageBox.Show(ex.Message, ex.Source)

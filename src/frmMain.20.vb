@@ -149,11 +149,10 @@ Partial Public Class frmMain
             Return
         End If
 
-        ' pathUser must already end with a separator. For user bob the file read is pathUser &
-        ' "bobGroups.xml".
-        If IO.File.Exists(pathUser & My.Settings.CurrentUser & "Groups.xml") Then
+        ' For user bob the file read is pathUser & "\bobGroups.xml".
+        If IO.File.Exists(pathUser & "\" & My.Settings.CurrentUser & "Groups.xml") Then
             Dim xmlGroup As New Xml.XmlDocument
-            xmlGroup.Load(pathUser & My.Settings.CurrentUser & "Groups.xml")
+            xmlGroup.Load(pathUser & "\" & My.Settings.CurrentUser & "Groups.xml")
 
             For Each xmlGNode As Xml.XmlElement In xmlGroup.DocumentElement.ChildNodes
                 Dim gMasterNode As New TreeNode(xmlGNode.GetAttribute("groupName"), 4, 4)
@@ -197,9 +196,9 @@ Partial Public Class frmMain
             Return
         End If
 
-        If IO.File.Exists(pathUser & My.Settings.CurrentUser & "Load.xml") Then
+        If IO.File.Exists(pathUser & "\" & My.Settings.CurrentUser & "Load.xml") Then
             Dim xmlDoc2 As New Xml.XmlDocument
-            xmlDoc2.Load(pathUser & My.Settings.CurrentUser & "Load.xml")
+            xmlDoc2.Load(pathUser & "\" & My.Settings.CurrentUser & "Load.xml")
             Dim xmlSetting2 As Xml.XmlElement = xmlDoc2.DocumentElement
 
             If xmlSetting2.ChildNodes(HTLEFT).Attributes(0).Value <> String.Empty Then

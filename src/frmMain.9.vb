@@ -217,7 +217,7 @@ Partial Public Class frmMain
                         tmS.Stop()
                     End If
                 Else
-                    settings.Load(pathUser & My.Settings.CurrentUser & "Load.xml")
+                    settings.Load(pathUser & "\" & My.Settings.CurrentUser & "Load.xml")
                     If settings.DocumentElement.ChildNodes(HTTOP).Attributes(0).Value = True Then
                         If j > 0 AndAlso gUrl.Equals(strURL) = True Then Return
                         j += 1

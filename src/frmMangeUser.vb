@@ -27,7 +27,7 @@ Public Class frmMangeUser
     Public historyXml As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Data\Sys\history.xml"
     'The History file
 
-    Public historyXmlDL As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Data\Sys\historyDL.xml"
+    Public historyXmlDL As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Data\Sys\DLhistory.xml"
     'The History files with the downloads
 
     Public fileName As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Data\Sys\UsersSessions.xml"
@@ -251,6 +251,7 @@ Public Class frmMangeUser
                 setVisibilityUser()
                 LoadSearchEngine()
                 createGroupsFile()
+                createEmtpyFolder()
             Catch ex As Exception
                 MessageBox.Show(msg4, msg0)
                 Exit Sub
@@ -515,8 +516,8 @@ Public Class frmMangeUser
                                 My.Settings.Save()
                                 Me.deleteProcess()
                                 MessageBox.Show("User was removed successfully", msg0b, MessageBoxButtons.OK, MessageBoxIcon.None)
-                                Application.Restart()
-                                Application.ExitThread()
+                                Process.Start(Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
+                                Process.GetCurrentProcess().Kill()
                                 Me.Cursor = Cursors.Default
                             End If
 

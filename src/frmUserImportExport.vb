@@ -294,7 +294,7 @@ Public Class frmUserImportExport
         If File.Exists(favXml) Then
             Dim xmlDoc As New XmlDocument
             xmlDoc.Load(favXml)
-            For Each xmlEle As XmlElement In xmlDoc.DocumentElement.ChildNodes
+            For Each xmlEle As XmlElement In xmlDoc.SelectNodes("/ListOfBookmarks/Folder/item")
                 If dUserNameXml(xmlEle.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                     If File.Exists(fileName) = True Then
                         Dim xmlDocEx As New XmlDocument
@@ -530,18 +530,20 @@ Public Class frmUserImportExport
             For Each xmlEleEx As XmlElement In xmlDocEx.DocumentElement.ChildNodes
                 If xmlEleEx.GetAttribute("groupName").Equals("History") Then
                     For Each xEl As XmlElement In xmlEleEx.ChildNodes
+                        Dim xmlDoc As New XmlDocument
                         If File.Exists(historyXml) Then
-                            Dim xmlDoc As New XmlDocument
                             xmlDoc.Load(historyXml)
-                            Dim newElement As XmlElement = xmlDoc.CreateElement("item")
-                            newElement.SetAttribute("url", xEl.GetAttribute("url"))
-                            newElement.SetAttribute("lastVisited", xEl.GetAttribute("lastVisited"))
-                            newElement.SetAttribute("friendlyName", xEl.GetAttribute("friendlyName"))
-                            newElement.SetAttribute("UserName", xEl.GetAttribute("UserName"))
-                            newElement.SetAttribute("times", xEl.GetAttribute("times"))
-                            xmlDoc.DocumentElement.AppendChild(newElement)
-                            xmlDoc.Save(historyXml)
+                        Else
+                            xmlDoc.AppendChild(xmlDoc.CreateElement("history"))
                         End If
+                        Dim newElement As XmlElement = xmlDoc.CreateElement("item")
+                        newElement.SetAttribute("url", xEl.GetAttribute("url"))
+                        newElement.SetAttribute("lastVisited", xEl.GetAttribute("lastVisited"))
+                        newElement.SetAttribute("friendlyName", xEl.GetAttribute("friendlyName"))
+                        newElement.SetAttribute("UserName", xEl.GetAttribute("UserName"))
+                        newElement.SetAttribute("times", xEl.GetAttribute("times"))
+                        xmlDoc.DocumentElement.AppendChild(newElement)
+                        xmlDoc.Save(historyXml)
                     Next
                 End If
             Next
@@ -555,20 +557,22 @@ Public Class frmUserImportExport
             For Each xmlEleEx As XmlElement In xmlDocEx.DocumentElement.ChildNodes
                 If xmlEleEx.GetAttribute("groupName").Equals("HistoryDL") Then
                     For Each xEl As XmlElement In xmlEleEx.ChildNodes
+                        Dim xmlDoc As New XmlDocument
                         If File.Exists(historyXmlDL) Then
-                            Dim xmlDoc As New XmlDocument
                             xmlDoc.Load(historyXmlDL)
-                            Dim newElement As XmlElement = xmlDoc.CreateElement("item")
-                            newElement.SetAttribute("UserName", xEl.GetAttribute("UserName"))
-                            newElement.SetAttribute("Name", xEl.GetAttribute("Name"))
-                            newElement.SetAttribute("Size", xEl.GetAttribute("Size"))
-                            newElement.SetAttribute("Folder", xEl.GetAttribute("Folder"))
-                            newElement.SetAttribute("Date", xEl.GetAttribute("Date"))
-                            newElement.SetAttribute("WebSite", xEl.GetAttribute("WebSite"))
-                            newElement.SetAttribute("URL", xEl.GetAttribute("URL"))
-                            xmlDoc.DocumentElement.AppendChild(newElement)
-                            xmlDoc.Save(historyXmlDL)
+                        Else
+                            xmlDoc.AppendChild(xmlDoc.CreateElement("downloads"))
                         End If
+                        Dim newElement As XmlElement = xmlDoc.CreateElement("item")
+                        newElement.SetAttribute("UserName", xEl.GetAttribute("UserName"))
+                        newElement.SetAttribute("Name", xEl.GetAttribute("Name"))
+                        newElement.SetAttribute("Size", xEl.GetAttribute("Size"))
+                        newElement.SetAttribute("Folder", xEl.GetAttribute("Folder"))
+                        newElement.SetAttribute("Date", xEl.GetAttribute("Date"))
+                        newElement.SetAttribute("WebSite", xEl.GetAttribute("WebSite"))
+                        newElement.SetAttribute("URL", xEl.GetAttribute("URL"))
+                        xmlDoc.DocumentElement.AppendChild(newElement)
+                        xmlDoc.Save(historyXmlDL)
                     Next
                 End If
             Next
@@ -697,19 +701,22 @@ Public Class frmUserImportExport
             xmlDocEx.XmlResolver = Nothing
             xmlDocEx.Load(fileName)
             For Each xmlEleEx As XmlElement In xmlDocEx.DocumentElement.ChildNodes
-                If xmlEleEx.GetAttribute("groupName").Equals("Favorites") Then
+                If xmlEleEx.GetAttribute("groupName").Equals("Favorites") AndAlso File.Exists(favXml) Then
+                    Dim xmlDoc As New XmlDocument
+                    xmlDoc.Load(favXml)
+                    ' The user's top-level bookmarks folder, as frmMangeUser.createEmtpyFolder makes for a new user.
+                    Dim folder As XmlElement = xmlDoc.CreateElement("Folder")
+                    folder.SetAttribute("folderName", "")
+                    folder.SetAttribute("UserName", userNameExport)
+                    xmlDoc.DocumentElement.InsertAfter(folder, xmlDoc.DocumentElement.FirstChild)
                     For Each xEl As XmlElement In xmlEleEx.ChildNodes
-                        If File.Exists(favXml) Then
-                            Dim xmlDoc As New XmlDocument
-                            xmlDoc.Load(favXml)
-                            Dim newElement As XmlElement = xmlDoc.CreateElement("item")
-                            newElement.SetAttribute("url", xEl.GetAttribute("url"))
-                            newElement.SetAttribute("name", xEl.GetAttribute("name"))
-                            newElement.SetAttribute("UserName", xEl.GetAttribute("UserName"))
-                            xmlDoc.DocumentElement.AppendChild(newElement)
-                            xmlDoc.Save(favXml)
-                        End If
+                        Dim newElement As XmlElement = xmlDoc.CreateElement("item")
+                        newElement.SetAttribute("url", xEl.GetAttribute("url"))
+                        newElement.SetAttribute("name", xEl.GetAttribute("name"))
+                        newElement.SetAttribute("UserName", xEl.GetAttribute("UserName"))
+                        folder.AppendChild(newElement)
                     Next
+                    xmlDoc.Save(favXml)
                 End If
             Next
         End If

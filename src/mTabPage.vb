@@ -31,8 +31,8 @@ Public Class mTabPage
             ' Boolean ("True"/"False"), otherwise this throws.
             _webBrowser.Navigate(startHomePage(settings.DocumentElement.ChildNodes(14).Attributes(0).Value))
         Else
-            If IO.File.Exists(pathUser & user & "Load.xml") Then
-                settings.Load(pathUser & user & "Load.xml")
+            If IO.File.Exists(pathUser & "\" & user & "Load.xml") Then
+                settings.Load(pathUser & "\" & user & "Load.xml")
             End If
             _webBrowser.Navigate(startHomePage(settings.DocumentElement.ChildNodes(14).Attributes(0).Value))
         End If
