@@ -381,8 +381,8 @@ Public Class frmUserImportExport
                                     newGroupElementE.SetAttribute("name", xmlItemEle.GetAttribute("name"))
                                     newGroupElementE.SetAttribute("url", xmlItemEle.GetAttribute("url"))
                                     newGroupElement.AppendChild(newGroupElementE)
-                                    xmlDocEx.Save(fileName)
                                 Next
+                                xmlDocEx.Save(fileName)
                             End If
                         Next
                     End If
@@ -789,11 +789,11 @@ Public Class frmUserImportExport
                                         groupElItem.SetAttribute("name", xmlItemEle.GetAttribute("name"))
                                         groupElItem.SetAttribute("url", xmlItemEle.GetAttribute("url"))
                                         groupEl.AppendChild(groupElItem)
-                                        xmlDocEx.Save(pathUser & "\" & dUserNameXml(userNameExport) & "Groups.xml")
                                     End If
                                 Next
                             End If
                         Next
+                        xmlDocEx.Save(pathUser & "\" & dUserNameXml(userNameExport) & "Groups.xml")
                     End If
                 Next
             End If

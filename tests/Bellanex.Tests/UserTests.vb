@@ -5,16 +5,66 @@
 Public Class UserTests
 
     ''' <summary>Runs act once on the first visible form of type T (dialogs block the UI thread).</summary>
-    Private Shared Sub WhenShown(Of T As Form)(act As Action(Of T))
+    Private Shared Sub WhenShown(Of T As Form)(act As Action(Of T), Optional typeName As String = Nothing)
         Dim tm As New System.Windows.Forms.Timer() With {.Interval = 50}
         AddHandler tm.Tick, Sub()
-                                Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (typeName Is Nothing OrElse x.GetType().Name = typeName))
                                 If f Is Nothing Then Return
                                 tm.Dispose()
                                 act(f)
                             End Sub
         tm.Start()
     End Sub
+
+    ''' <summary>Answers the next open or save dialog with the file.</summary>
+    Private Shared Sub WhenFileDialog(file As String)
+        WhenShown(Of Form)(Sub(d)
+                               d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                               DirectCast(d.AcceptButton, Button).PerformClick()
+                           End Sub, "DialogForm")
+    End Sub
+
+    ''' <summary>
+    ''' Exports to or imports from the file with Import/Export users; gives the messages shown. The form is
+    ''' shown as the menu shows it but without ShowDialog: under the test thread Mono's modal loop does not
+    ''' end when the form disposes itself from its own timer (the program itself closes it fine).
+    ''' </summary>
+    Private Shared Function ImportExport(file As String, button As Func(Of Bellanex.frmUserImportExport, Button)) As List(Of String)
+        Dim f As New Bellanex.frmUserImportExport()
+        f.Show()
+        Using boxes = AnswerMessageBoxes("OK")
+            WhenFileDialog(file)
+            Dim page As Control = button(f)
+            Do Until TypeOf page Is TabPage
+                page = page.Parent
+            Loop
+            f.tc1.SelectedTab = DirectCast(page, TabPage)
+            button(f).PerformClick()
+            Assert.True(WaitFor(Function() f.IsDisposed, 30))
+            Return boxes.Messages
+        End Using
+    End Function
+
+    ''' <summary>Changes the passwords in Manage users of the main window; gives the messages shown.</summary>
+    Private Shared Function ChangePasswords(main As Bellanex.frmMain, password As String, ParamArray names() As String) As List(Of String)
+        Using boxes = AnswerMessageBoxes("OK")
+            WhenShown(Of Bellanex.frmMangeUser)(Sub(f)
+                                                    For Each name As String In names
+                                                        If name = Bellanex.My.MySettings.Default.CurrentUser Then
+                                                            WhenShown(Of Bellanex.frmChangePw)(Sub(pw)
+                                                                                                    pw.txtNewPass.Text = password
+                                                                                                    pw.btnChange.PerformClick()
+                                                                                                End Sub)
+                                                        End If
+                                                        f.lv1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = name).Selected = True
+                                                        f.btnChangepw.PerformClick()
+                                                    Next
+                                                    f.Close()
+                                                End Sub)
+            main.tsmiMangeUser.PerformClick()
+            Return boxes.Messages
+        End Using
+    End Function
 
     ''' <summary>Adds users through Manage users of the main window; each one's password is "pw" and its name.</summary>
     Private Shared Function AddUsers(main As Bellanex.frmMain, ParamArray names() As String) As List(Of String)
@@ -143,6 +193,44 @@ Public Class UserTests
                        Assert.True(main.msBarMenu.Visible)
                    End Sub)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChangePasswordOfTheLoggedInUserOnly()
+        Ui.Run(Sub() AddUsers(Program.Start(), "alice", "bob"))
+        Ui.Run(Sub()
+                   Assert.Equal({"You cannot change the password of the other user", "Password has been changed successfully"},
+                                ChangePasswords(StartAs("alice"), "new", "bob", "alice"))
+               End Sub)
+        ' logged out, the old password is refused (the new one restarts the program: see LogInLogOutAndDeleteRestartAsTheChosenUser)
+        Ui.Run(Sub() Assert.Equal({"User or password wrong"}, TryLogIn(StartAs("sys"), "alice", "pwalice")))
+    End Sub
+
+    <Fact>
+    Public Sub ExportAUserAndImportItIntoAFreshDataFolder()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "bellanex-alice-" & Guid.NewGuid().ToString("N") & ".xml")
+        Using server As New TestServer()
+            Ui.Run(Sub() AddUsers(Program.Start(), "alice"))
+            Ui.Run(Sub()
+                       Dim main = StartAs("alice")
+                       MakeOwnData(main, server, "alice")
+                       Assert.Equal({"Export complete"}, ImportExport(file, Function(f) f.btnExportTo))
+                   End Sub)
+            Ui.Run(Sub()
+                       Dim main = Program.Start()
+                       Assert.Equal({"Import complete"}, ImportExport(file, Function(f) f.btnImportFrom))
+                       Assert.Equal({"User or password wrong"}, TryLogIn(main, "alice", "pwbob"))
+                   End Sub)
+            Ui.Run(Sub()
+                       Dim main = StartAs("alice")
+                       Dim pane = SidePane(main)
+                       Assert.Contains("alice page", pane)
+                       Assert.Contains(server.Url("alice.html"), pane)
+                       Assert.Contains("alice group", pane)
+                       Assert.True(main.msBarMenu.Visible)
+                   End Sub)
+        End Using
+        IO.File.Delete(file)
     End Sub
 
 End Class
