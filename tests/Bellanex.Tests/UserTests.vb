@@ -124,6 +124,87 @@ Public Class UserTests
         End Using
     End Function
 
+    ' ---- The built program in child processes, driven with xdotool on the test's display ----
+
+    ''' <summary>Runs xdotool with the arguments; gives what it prints.</summary>
+    Private Shared Function X(ParamArray args() As String) As String
+        Dim psi As New ProcessStartInfo("xdotool", String.Join(" ", args.Select(Function(a) """" & a & """"))) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Using p As Process = Process.Start(psi)
+            Dim out As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return out.Trim()
+        End Using
+    End Function
+
+    ''' <summary>Waits for a visible window whose name fits the pattern; gives its id, or Nothing.</summary>
+    Private Shared Function Window(pattern As String, Optional seconds As Integer = 30, Optional depth As Integer = -1) As String
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do
+            Dim ids As String = X("search", "--onlyvisible", "--maxdepth", CStr(depth), "--name", pattern)
+            If ids <> "" Then Return ids.Split(ControlChars.Lf).Last()
+            Threading.Thread.Sleep(200)
+        Loop While Now < until
+        Return Nothing
+    End Function
+
+    ''' <summary>The programs running with the given home (their environment names it).</summary>
+    Private Shared Function Programs(home As String) As List(Of Process)
+        Return Process.GetProcesses().Where(Function(p)
+                                                Try
+                                                    Return IO.File.ReadAllText("/proc/" & p.Id & "/environ").Contains("XDG_CONFIG_HOME=" & home & "/config" & ControlChars.NullChar)
+                                                Catch
+                                                    Return False
+                                                End Try
+                                            End Function).ToList()
+    End Function
+
+    ''' <summary>Waits until the program runs in another process than pid and shows its first tab; gives the new pid.</summary>
+    Private Shared Function Relaunched(home As String, pid As Integer) As Integer
+        Dim until As Date = Now.AddSeconds(60)
+        Do
+            Dim others = Programs(home).Where(Function(p) p.Id <> pid).ToList()
+            If others.Count = 1 AndAlso Not Programs(home).Any(Function(p) p.Id = pid) AndAlso Window("^BELLANEX 4$", 1) IsNot Nothing Then
+                Threading.Thread.Sleep(1500)
+                Return others(0).Id
+            End If
+            Threading.Thread.Sleep(300)
+        Loop While Now < until
+        Throw New TimeoutException("The program did not come back.")
+    End Function
+
+    ''' <summary>Clicks the main window's user button and tells who the log-in pop-up shows: "sys" or the user.</summary>
+    Private Shared Function Who(userButton As Point) As String
+        Dim click As Action = Sub() X("mousemove", "--window", Window("ellanex$", depth:=1), CStr(userButton.X), CStr(userButton.Y), "click", "1")
+        click()
+        If Window("^Enter an user to log in$", 5) IsNot Nothing Then Return "sys"
+        Assert.NotNull(Window("^Log out$", 5))
+        click() ' shown again, the pop-up names the user
+        Return X("getwindowname", Window(" - Log out$")).Replace(" - Log out", "")
+    End Function
+
+    ''' <summary>Types the user and password into the open log-in pop-up and answers the welcome.</summary>
+    Private Shared Sub TypeLogIn(user As String, password As String)
+        X("type", "--delay", "50", user)
+        X("key", "Tab")
+        X("type", "--delay", "50", password)
+        X("key", "Return")
+        Assert.NotNull(Window("^OK$"))
+        X("key", "Return")
+    End Sub
+
+    ''' <summary>Clicks in a visible window named after the pattern (at a point: a form's window).</summary>
+    Private Shared Sub ClickOn(pattern As String, Optional at As Point = Nothing)
+        Dim id As String = Window(pattern, depth:=If(at.IsEmpty, -1, 1))
+        Assert.NotNull(id)
+        X("mousemove", "--window", id, CStr(If(at.IsEmpty, 4, at.X)), CStr(If(at.IsEmpty, 4, at.Y)), "click", "1")
+    End Sub
+
+    ''' <summary>Where a point of a control lies in its form's window.</summary>
+    Private Shared Function InForm(c As Control, p As Point) As Point
+        Dim s As Point = c.PointToScreen(p)
+        Return New Point(s.X - c.FindForm().Left, s.Y - c.FindForm().Top)
+    End Function
+
     <Fact>
     Public Sub ManageUsersAddsTwoUsersWithPasswords()
         Ui.Run(Sub()
@@ -231,6 +312,65 @@ Public Class UserTests
                    End Sub)
         End Using
         IO.File.Delete(file)
+    End Sub
+
+    <Fact>
+    Public Sub LogInLogOutAndDeleteRestartAsTheChosenUser()
+        ' alice (password changed to "new") and bob, made through the forms; where the user button
+        ' and bob's row lie in their windows
+        Dim userButton, bobRow As Point
+        Ui.Run(Sub() AddUsers(Program.Start(), "alice", "bob"))
+        Ui.Run(Sub()
+                   Dim main = StartAs("alice")
+                   ChangePasswords(main, "new", "alice")
+                   userButton = InForm(main.btnTUser, New Point(main.btnTUser.Width \ 2, main.btnTUser.Height \ 2))
+                   Dim users As New Bellanex.frmMangeUser()
+                   users.Show()
+                   Dim row As Rectangle = users.lv1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "bob").Bounds
+                   bobRow = InForm(users.lv1, New Point(row.X + 10, row.Y + row.Height \ 2))
+               End Sub)
+        ' the same data in a home of its own, started as the README says (from the output folder)
+        Dim home As String = Path.Combine(Path.GetTempPath(), "bellanex-restart-" & Guid.NewGuid().ToString("N"))
+        Dim asm As Reflection.Assembly = GetType(Bellanex.frmMain).Assembly
+        Dim dataDir As String = Path.Combine(home, "config", asm.GetCustomAttributes(GetType(Reflection.AssemblyCompanyAttribute), False).Cast(Of Reflection.AssemblyCompanyAttribute).Single().Company,
+                                          asm.GetCustomAttributes(GetType(Reflection.AssemblyProductAttribute), False).Cast(Of Reflection.AssemblyProductAttribute).Single().Product, asm.GetName().Version.ToString(), "Data")
+        FileIO.FileSystem.CopyDirectory(Data.Folder, dataDir)
+        Dim psi As New ProcessStartInfo("mono", "bellanex.exe") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(home, "config")
+        psi.EnvironmentVariables("XDG_DATA_HOME") = Path.Combine(home, "data")
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Try
+            Process.Start(psi)
+            Dim pid As Integer = Relaunched(home, 0)
+            Assert.Equal("sys", Who(userButton))
+            TypeLogIn("alice", "new")
+            pid = Relaunched(home, pid)
+            Assert.Equal("alice", Who(userButton))
+            ClickOn("^alice - Log out$")
+            pid = Relaunched(home, pid)
+            Assert.Equal("sys", Who(userButton))
+            TypeLogIn("bob", "pwbob")
+            pid = Relaunched(home, pid)
+            Assert.Equal("bob", Who(userButton))
+            ClickOn("^Create user$")
+            ClickOn("^Manage users$", bobRow)
+            ClickOn("^Delete user$")
+            Assert.NotNull(Window("^Yes$"))
+            X("key", "Return")
+            Assert.NotNull(Window("^OK$"))
+            X("key", "Return")
+            pid = Relaunched(home, pid)
+            Assert.Equal("sys", Who(userButton))
+            Dim users As New XmlDocument()
+            users.Load(Path.Combine(dataDir, "Sys", "UsersSessions.xml"))
+            Assert.Equal(1, users.DocumentElement.ChildNodes.Count)
+            Assert.False(File.Exists(Path.Combine(dataDir, "Users", "bobLoad.xml")))
+        Finally
+            For Each p As Process In Programs(home)
+                p.Kill()
+            Next
+        End Try
+        Directory.Delete(home, True)
     End Sub
 
 End Class
