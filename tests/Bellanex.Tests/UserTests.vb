@@ -315,6 +315,21 @@ Public Class UserTests
     End Sub
 
     <Fact>
+    Public Sub CloseTabsDialogKeepsItsDoNotAskFlagInTheUsersSettings()
+        Ui.Run(Sub() AddUsers(Program.Start(), "alice"))
+        Ui.Run(Sub()
+                   StartAs("alice")
+                   Dim ask As New Bellanex.frmCloseAllTab() ' as the main window's close button opens it
+                   ask.Show()
+                   Assert.True(ask.cb1.Checked) ' read from aliceLoad.xml
+                   ask.cb1.Checked = False
+                   Dim settings As New XmlDocument()
+                   settings.Load(Path.Combine(Data.Folder, "Users", "aliceLoad.xml"))
+                   Assert.Equal("False", settings.DocumentElement.ChildNodes(7).Attributes(0).Value)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LogInLogOutAndDeleteRestartAsTheChosenUser()
         ' alice (password changed to "new") and bob, made through the forms; where the user button
         ' and bob's row lie in their windows
@@ -329,7 +344,7 @@ Public Class UserTests
                    Dim row As Rectangle = users.lv1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "bob").Bounds
                    bobRow = InForm(users.lv1, New Point(row.X + 10, row.Y + row.Height \ 2))
                End Sub)
-        ' the same data in a home of its own, started as the README says (from the output folder)
+        ' the same data in a home of its own; mono bellanex.exe from its folder, as the README starts it
         Dim home As String = Path.Combine(Path.GetTempPath(), "bellanex-restart-" & Guid.NewGuid().ToString("N"))
         Dim asm As Reflection.Assembly = GetType(Bellanex.frmMain).Assembly
         Dim dataDir As String = Path.Combine(home, "config", asm.GetCustomAttributes(GetType(Reflection.AssemblyCompanyAttribute), False).Cast(Of Reflection.AssemblyCompanyAttribute).Single().Company,
