@@ -25,9 +25,9 @@ Public Class UserTests
     End Sub
 
     ''' <summary>
-    ''' Exports to or imports from the file with Import/Export users; gives the messages shown. The form is
-    ''' shown as the menu shows it but without ShowDialog: under the test thread Mono's modal loop does not
-    ''' end when the form disposes itself from its own timer (the program itself closes it fine).
+    ''' Exports to or imports from the file with Import/Export users; gives the messages shown. The menu opens
+    ''' the form with ShowDialog; here it is shown with Show, because on the test thread Mono's modal loop
+    ''' does not end when the form disposes itself in FormClosing (the program started by itself closes it).
     ''' </summary>
     Private Shared Function ImportExport(file As String, button As Func(Of Bellanex.frmUserImportExport, Button)) As List(Of String)
         Dim f As New Bellanex.frmUserImportExport()
@@ -45,43 +45,45 @@ Public Class UserTests
         End Using
     End Function
 
-    ''' <summary>Changes the passwords in Manage users of the main window; gives the messages shown.</summary>
-    Private Shared Function ChangePasswords(main As Bellanex.frmMain, password As String, ParamArray names() As String) As List(Of String)
+    ''' <summary>Changes the passwords in Manage users; gives the messages shown.</summary>
+    Private Shared Function ChangePasswords(password As String, ParamArray names() As String) As List(Of String)
+        Dim f As Bellanex.frmMangeUser = ManageUsers()
         Using boxes = AnswerMessageBoxes("OK")
-            WhenShown(Of Bellanex.frmMangeUser)(Sub(f)
-                                                    For Each name As String In names
-                                                        If name = Bellanex.My.MySettings.Default.CurrentUser Then
-                                                            WhenShown(Of Bellanex.frmChangePw)(Sub(pw)
-                                                                                                    pw.txtNewPass.Text = password
-                                                                                                    pw.btnChange.PerformClick()
-                                                                                                End Sub)
-                                                        End If
-                                                        f.lv1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = name).Selected = True
-                                                        f.btnChangepw.PerformClick()
-                                                    Next
-                                                    f.Close()
-                                                End Sub)
-            main.tsmiMangeUser.PerformClick()
+            For Each name As String In names
+                If name = Bellanex.My.MySettings.Default.CurrentUser Then
+                    WhenShown(Of Bellanex.frmChangePw)(Sub(pw)
+                                                            pw.txtNewPass.Text = password
+                                                            pw.btnChange.PerformClick()
+                                                        End Sub)
+                End If
+                f.lv1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = name).Selected = True
+                f.btnChangepw.PerformClick()
+            Next
+            f.Close()
             Return boxes.Messages
         End Using
     End Function
 
-    ''' <summary>Adds users through Manage users of the main window; each one's password is "pw" and its name.</summary>
-    Private Shared Function AddUsers(main As Bellanex.frmMain, ParamArray names() As String) As List(Of String)
-        Dim listed As List(Of String) = Nothing
+    ''' <summary>Manage users as the log-in pop-up's "Create user" opens it (New, Show; see ImportExport).</summary>
+    Private Shared Function ManageUsers() As Bellanex.frmMangeUser
+        Dim f As New Bellanex.frmMangeUser()
+        f.Show()
+        Return f
+    End Function
+
+    ''' <summary>Adds users in Manage users, each with the password "pw" and its name; gives the users listed.</summary>
+    Private Shared Function AddUsers(ParamArray names() As String) As List(Of String)
+        Dim f As Bellanex.frmMangeUser = ManageUsers()
         Using boxes = AnswerMessageBoxes("OK")
-            WhenShown(Of Bellanex.frmMangeUser)(Sub(f)
-                                                    For Each name As String In names
-                                                        f.txtUser.Text = name
-                                                        f.txtPassword.Text = "pw" & name
-                                                        f.txtConfirmPass.Text = "pw" & name
-                                                        f.btnAddUser.PerformClick()
-                                                    Next
-                                                    listed = f.lv1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToList()
-                                                    f.Close()
-                                                End Sub)
-            main.tsmiMangeUser.PerformClick()
+            For Each name As String In names
+                f.txtUser.Text = name
+                f.txtPassword.Text = "pw" & name
+                f.txtConfirmPass.Text = "pw" & name
+                f.btnAddUser.PerformClick()
+            Next
         End Using
+        Dim listed = f.lv1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToList()
+        f.Close()
         Return listed
     End Function
 
@@ -209,7 +211,7 @@ Public Class UserTests
     Public Sub ManageUsersAddsTwoUsersWithPasswords()
         Ui.Run(Sub()
                    Dim main = Program.Start()
-                   Assert.Equal({"bob", "alice"}, AddUsers(main, "alice", "bob"))
+                   Assert.Equal({"bob", "alice"}, AddUsers("alice", "bob"))
                    For Each name As String In {"alice", "bob"}
                        ' settings and groups of their own, and a top-level bookmarks folder
                        Assert.True(File.Exists(Path.Combine(Data.Folder, "Users", name & "Load.xml")))
@@ -219,7 +221,7 @@ Public Class UserTests
                    fav.Load(Data.Sys("favorits.xml"))
                    Assert.Equal(3, fav.SelectNodes("/ListOfBookmarks/Folder[@folderName='']").Count)
                    ' a name taken already is refused
-                   Assert.Equal({"bob", "alice"}, AddUsers(main, "alice"))
+                   Assert.Equal({"bob", "alice"}, AddUsers("alice"))
                    main.Dispose()
                End Sub)
     End Sub
@@ -228,7 +230,7 @@ Public Class UserTests
     Public Sub LogInSaysWhatIsWrong()
         Ui.Run(Sub()
                    Dim main = Program.Start()
-                   AddUsers(main, "alice")
+                   AddUsers("alice")
                    Assert.Equal({"Enter an user to log in"}, TryLogIn(main, "", ""))
                    Assert.Equal({"User doesn't exist or it was removed"}, TryLogIn(main, "carol", "pwcarol"))
                    Assert.Equal({"User or password wrong"}, TryLogIn(main, "alice", "pwbob"))
@@ -255,7 +257,10 @@ Public Class UserTests
     <Fact>
     Public Sub EachUserSeesOwnBookmarksHistoryGroupsAndSettings()
         Using server As New TestServer()
-            Ui.Run(Sub() AddUsers(Program.Start(), "alice", "bob"))
+            Ui.Run(Sub()
+                       Program.Start()
+                       AddUsers("alice", "bob")
+                   End Sub)
             Ui.Run(Sub() MakeOwnData(StartAs("alice"), server, "alice"))
             Ui.Run(Sub()
                        Dim main = StartAs("bob")
@@ -278,10 +283,14 @@ Public Class UserTests
 
     <Fact>
     Public Sub ChangePasswordOfTheLoggedInUserOnly()
-        Ui.Run(Sub() AddUsers(Program.Start(), "alice", "bob"))
         Ui.Run(Sub()
+                   Program.Start()
+                   AddUsers("alice", "bob")
+               End Sub)
+        Ui.Run(Sub()
+                   StartAs("alice")
                    Assert.Equal({"You cannot change the password of the other user", "Password has been changed successfully"},
-                                ChangePasswords(StartAs("alice"), "new", "bob", "alice"))
+                                ChangePasswords("new", "bob", "alice"))
                End Sub)
         ' logged out, the old password is refused (the new one restarts the program: see LogInLogOutAndDeleteRestartAsTheChosenUser)
         Ui.Run(Sub() Assert.Equal({"User or password wrong"}, TryLogIn(StartAs("sys"), "alice", "pwalice")))
@@ -291,7 +300,10 @@ Public Class UserTests
     Public Sub ExportAUserAndImportItIntoAFreshDataFolder()
         Dim file As String = Path.Combine(Path.GetTempPath(), "bellanex-alice-" & Guid.NewGuid().ToString("N") & ".xml")
         Using server As New TestServer()
-            Ui.Run(Sub() AddUsers(Program.Start(), "alice"))
+            Ui.Run(Sub()
+                       Program.Start()
+                       AddUsers("alice")
+                   End Sub)
             Ui.Run(Sub()
                        Dim main = StartAs("alice")
                        MakeOwnData(main, server, "alice")
@@ -316,7 +328,10 @@ Public Class UserTests
 
     <Fact>
     Public Sub CloseTabsDialogKeepsItsDoNotAskFlagInTheUsersSettings()
-        Ui.Run(Sub() AddUsers(Program.Start(), "alice"))
+        Ui.Run(Sub()
+                   Program.Start()
+                   AddUsers("alice")
+               End Sub)
         Ui.Run(Sub()
                    StartAs("alice")
                    Dim ask As New Bellanex.frmCloseAllTab() ' as the main window's close button opens it
@@ -334,10 +349,13 @@ Public Class UserTests
         ' alice (password changed to "new") and bob, made through the forms; where the user button
         ' and bob's row lie in their windows
         Dim userButton, bobRow As Point
-        Ui.Run(Sub() AddUsers(Program.Start(), "alice", "bob"))
+        Ui.Run(Sub()
+                   Program.Start()
+                   AddUsers("alice", "bob")
+               End Sub)
         Ui.Run(Sub()
                    Dim main = StartAs("alice")
-                   ChangePasswords(main, "new", "alice")
+                   ChangePasswords("new", "alice")
                    userButton = InForm(main.btnTUser, New Point(main.btnTUser.Width \ 2, main.btnTUser.Height \ 2))
                    Dim users As New Bellanex.frmMangeUser()
                    users.Show()
@@ -383,9 +401,10 @@ Public Class UserTests
         Finally
             For Each p As Process In Programs(home)
                 p.Kill()
+                p.WaitForExit(5000)
             Next
+            Directory.Delete(home, True)
         End Try
-        Directory.Delete(home, True)
     End Sub
 
 End Class
