@@ -251,6 +251,7 @@ Public Class frmMangeUser
                 setVisibilityUser()
                 LoadSearchEngine()
                 createGroupsFile()
+                createEmtpyFolder()
             Catch ex As Exception
                 MessageBox.Show(msg4, msg0)
                 Exit Sub
@@ -515,8 +516,8 @@ Public Class frmMangeUser
                                 My.Settings.Save()
                                 Me.deleteProcess()
                                 MessageBox.Show("User was removed successfully", msg0b, MessageBoxButtons.OK, MessageBoxIcon.None)
-                                Application.Restart()
-                                Application.ExitThread()
+                                Process.Start(Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
+                                Process.GetCurrentProcess().Kill()
                                 Me.Cursor = Cursors.Default
                             End If
 
