@@ -804,12 +804,12 @@ Partial Public Class frmMain
     End Sub
     ''' <summary>
     ''' Downloads the video info synchronously and tries each comma-separated entry of
-    ''' url_encoded_fmt_stream_map in order. The first entry whose sig and signature both
-    ''' convert to Long fills frmDownload and ends the loop.
+    ''' url_encoded_fmt_stream_map in order. The first entry that parses fills frmDownload and
+    ''' ends the loop.
     ''' </summary>
     Private Sub GetInfoWeb(wID As String)
 
-        Dim info As String = String.Format("http://www.youtube.com/get_video_info?&video_id={0}&el=detailpage&ps=default&eurl=&gl=US&hl=en", wID)
+        Dim info As String = String.Format("{0}/get_video_info?&video_id={1}&el=detailpage&ps=default&eurl=&gl=US&hl=en", Youtube_Downloader.YouTubeDownloaderClass.ServiceHost, wID)
 
         Dim collectionNameValue As NameValueCollection = ParseQueryString((New WebClient).DownloadString(info))
         Dim vTitle As String = collectionNameValue("title")                ' Video title
@@ -823,10 +823,10 @@ Partial Public Class frmMain
                 Dim collectionNameValue_vLink As NameValueCollection = HttpUtility.ParseQueryString(v)
 
                 Dim host As String = Uri.UnescapeDataString(collectionNameValue_vLink("fallback_host")) ' redirect URL
-                ' A value that cannot be converted raises FormatException, which is shown and
-                ' skips to the next entry. Other exceptions are not caught here.
-                Dim sig As Long = CLng(collectionNameValue_vLink("sig"))                              ' Encryption Signature
-                Dim iSig As Int64 = CLng(collectionNameValue_vLink("signature"))
+                ' A FormatException is shown and skips to the next entry. Other exceptions are not
+                ' caught here.
+                Dim sig As String = collectionNameValue_vLink("sig")                              ' Encryption Signature
+                Dim iSig As String = collectionNameValue_vLink("signature")
                 Dim sourceURL As String = Uri.UnescapeDataString(collectionNameValue_vLink("url")) & "&fallback_host=" & host
 
                 ' The host name comes from the center browser even when the video was found in

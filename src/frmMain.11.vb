@@ -13,8 +13,8 @@ Partial Public Class frmMain
 
 	Private Sub GetUrlInTab(ByVal wID As String, ByVal wUrl As String)
 
-		Const format = "http://www.youtube.com/get_video_info?&video_id={0}&el=detailpage&ps=default&eurl=&gl=US&hl=en"
-		Dim url As String = String.Format(format, wID)
+		Const format = "{0}/get_video_info?&video_id={1}&el=detailpage&ps=default&eurl=&gl=US&hl=en"
+		Dim url As String = String.Format(format, Youtube_Downloader.YouTubeDownloaderClass.ServiceHost, wID)
 
 		Dim wc As New WebClient
 
@@ -34,8 +34,8 @@ Partial Public Class frmMain
 			Try
 				Dim encoded_url As NameValueCollection = HttpUtility.ParseQueryString(nVC)
 				Dim fallback_url As String = System.Uri.UnescapeDataString(encoded_url.Item("fallback_host"))
-				Dim sig As Int64 = CLng(encoded_url.Item("sig"))
-				Dim signature As Int64 = CLng(encoded_url.Item("signature"))
+				Dim sig As String = encoded_url.Item("sig")
+				Dim signature As String = encoded_url.Item("signature")
 				' The page is opened with the unescaped url plus its fallback_host appended as an
 				' extra query parameter.
 				Dim uriStr As String = System.Uri.UnescapeDataString(encoded_url.Item("url")) & "&fallback_host=" & fallback_url

@@ -10,7 +10,7 @@ Imports System.Resources
 
 Public Class frmYoutubeDownloader
     Dim id As String
-    Dim nList As Hashtable '(url, title)
+    Dim nList As OrderedDictionary '(url, title), in the order of cboQuality
     Const WM_NCLBUTTONDOWN As Integer = &HA1
     Const HTBORDER As Integer = 18
     Const HTBOTTOM As Integer = 15
@@ -117,12 +117,12 @@ Public Class frmYoutubeDownloader
         End Try
     End Function
     ''' <summary>
-    ''' Drops everything up to and including "watch?v=", which is 8 characters. Any parameters after
-    ''' the id stay in the result.
+    ''' Drops everything up to and including "watch?v=", which is 8 characters, and any parameters
+    ''' after the id.
     ''' </summary>
     Private Function getIdName(ByVal url As String) As String
         Dim i As Integer = url.IndexOf("watch?v=")
-        Dim idVideo As String = url.ToString().Remove(0, i + 8)
+        Dim idVideo As String = url.ToString().Remove(0, i + 8).Split("&"c)(0)
         Return idVideo
     End Function
     Private Sub getImage()
@@ -145,7 +145,7 @@ Public Class frmYoutubeDownloader
         End Try
     End Function
     Private Function getDuration(ByVal id As String) As String
-        Dim url As String = String.Format("http://www.youtube.com/get_video_info?&video_id={0}&el=detailpage&ps=default&eurl=&gl=US&hl=en", id)
+        Dim url As String = String.Format("{0}/get_video_info?&video_id={1}&el=detailpage&ps=default&eurl=&gl=US&hl=en", Youtube_Downloader.YouTubeDownloaderClass.ServiceHost, id)
         Dim info As String = New WebClient().DownloadString(url)
         Dim videoinfo As Specialized.NameValueCollection = HttpUtility.ParseQueryString(info)
         Dim title As String = videoinfo("title")
@@ -198,7 +198,7 @@ Public Class frmYoutubeDownloader
             If e.Error IsNot Nothing Then
                 Throw e.Error
             End If
-            nList = New Hashtable
+            nList = New OrderedDictionary
             nList.Clear()
             cboQuality.Items.Clear()
             ' Parse the e.Result response into the result URL and add these to the list.
@@ -211,7 +211,7 @@ Public Class frmYoutubeDownloader
 
                 cboQuality.Items.Add(result(i).Extention & ", " & format & ", " & size)
                 ' A repeated DownloadUrl makes Add throw, and the Catch below reports it.
-                nList.Add(result(i).DownloadUrl, result(i).VideoTitle)
+                nList.Add(result(i).DownloadUrl, result(i).VideoTitle & "." & result(i).Extention)
             Next ' url In result
             If result.Count > 0 Then
                 ' Parts are not zero-padded, so 3725 seconds shows as "1:2:5".
@@ -308,13 +308,13 @@ Public Class frmYoutubeDownloader
     End Sub
     Dim index As Integer = -1
     Private Sub btnDownload_Click(sender As System.Object, e As System.EventArgs) Handles btnDownload.Click
-        ' Hashtable Keys and Values enumerate in matching order, so one position pairs a download
-        ' URL with its title.
+        ' nList keeps the order in which cboQuality was filled, so the selected index pairs the shown
+        ' quality with its download URL and title.
         Dim url = nList.Keys
         Dim list = nList.Values
         If frmNdownload.Visible = False Then
-            frmNdownload.SourceURL = url(reverseSelectedIndex(cboQuality.SelectedIndex)).ToString
-            frmNdownload.titleVideo = list(reverseSelectedIndex(cboQuality.SelectedIndex)).ToString
+            frmNdownload.SourceURL = url(cboQuality.SelectedIndex).ToString
+            frmNdownload.titleVideo = list(cboQuality.SelectedIndex).ToString
             frmNdownload.HostName = "www.youtube.com"
             ' This window stays hidden while the download window is open as a modal dialog, and
             ' closes once that dialog returns.
@@ -325,28 +325,6 @@ Public Class frmYoutubeDownloader
         End If
 
     End Sub
-    ''' <summary>
-    ''' Maps a combo index to a position counted from the end of nList. With 4 entries, index 0
-    ''' gives 3 and index 3 gives 0. Only indexes 0 to 5 are mirrored; any other value, including
-    ''' -1, comes back unchanged.
-    ''' </summary>
-    Private Function reverseSelectedIndex(ByVal i As Integer) As Integer
-        Select Case i
-            Case 0
-                i = nList.Count - 1
-            Case 1
-                i = nList.Count - 2
-            Case 2
-                i = nList.Count - 3
-            Case 3
-                i = nList.Count - 4
-            Case 4
-                i = nList.Count - 5
-            Case 5
-                i = nList.Count - 6
-        End Select
-        Return i
-    End Function
     Private Sub cboQuality_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboQuality.SelectedIndexChanged
         index = cboQuality.SelectedIndex
         btnDownload.Enabled = True
