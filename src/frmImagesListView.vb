@@ -29,6 +29,7 @@ Public Class frmImagesListView
         t3 = rm.GetString("Open folder")
         t4 = rm.GetString("Detected images in this website:")
         Me.DownloadToolStripMenuItem.Text = rm.GetString("Download")
+        t5 = rm.GetString("These images could not be downloaded:")
     End Sub
 
     Private Sub btnPreview_Click(sender As Object, e As EventArgs) Handles btnPreview.Click
@@ -39,34 +40,37 @@ Public Class frmImagesListView
     Private t2 As String = "Do you want to open the donwload folder?"
     Private t3 As String = "Open folder"
     Private t4 As String = "Detected images in this website:"
+    Private t5 As String = "These images could not be downloaded:"
 
     Private Sub btnDownload_Click(sender As Object, e As EventArgs) Handles btnDownload.Click
         Dim fBrowse As New FolderBrowserDialog
         fBrowse.Description = t1
+        Dim failed As New List(Of String)
 
         If fBrowse.ShowDialog = DialogResult.OK Then
             Me.Cursor = Cursors.WaitCursor
 
-            If cbAll.Checked Then
+            ' Every listed picture is saved when all are checked (or the list was never shown).
+            If cbAll.Checked AndAlso countItem() = lv1.Items.Count Then
                 pBar.Visible = True
-                pBar.Maximum = wB.Document.Images.Count
+                pBar.Maximum = links.Count
 
                 Dim i As Integer = 0
                 Dim img As Image
 
-                ' Index i runs over every image on the page. The file is named after i, so an
+                ' Index i runs over the listed pictures (links). The file is named after i, so an
                 ' existing file with the same name in the chosen folder is overwritten, and every
                 ' picture is re-encoded as JPEG whatever its source format.
-                For i = 0 To (wB.Document.Images.Count - 1)
-                    ' The raw src attribute is passed here, not the host-prefixed form that
-                    ' parseElm builds for the list.
-                    img = GetWebImage(wB.Document.Images(i).GetAttribute("src"))
+                For i = 0 To (links.Count - 1)
+                    img = GetWebImage(links(i), False)
 
                     If Not img Is Nothing Then
                         img.Save(osPath(fBrowse.SelectedPath & "\Image" & i & ".jpg"), Imaging.ImageFormat.Jpeg)
                         ' Example: i = 3 of 12 images gives 25, shown as "Downloaded 25%". At i =
                         ' 0 the "##" format prints nothing, so the label reads "Downloaded %".
-                        lblCountPic.Text = "Downloaded " & ((i * 100) / wB.Document.Images.Count).ToString("##") & "%"
+                        lblCountPic.Text = "Downloaded " & ((i * 100) / links.Count).ToString("##") & "%"
+                    Else
+                        failed.Add(links(i))
                     End If
 
                     ' Value runs from 0 to Count - 1 against a Maximum of Count, so it stays in
@@ -80,7 +84,7 @@ Public Class frmImagesListView
 
                 Me.Cursor = Cursors.Default
 
-                If MessageBox.Show(t2, t3, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                If MessageBox.Show(failedText(failed) & t2, t3, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     If Directory.Exists(fBrowse.SelectedPath) Then
                         Process.Start(fBrowse.SelectedPath)
                     End If
@@ -96,14 +100,14 @@ Public Class frmImagesListView
 
                 Dim img As Image
 
-                ' Only checked thumbnails are saved. Each item's position in lv1 is used as the
-                ' index into the page's Images collection and in the file name.
+                ' Only checked thumbnails are saved. Each item's position in lv1 is its position
+                ' in links, and is used in the file name.
                 For Each item As ListViewItem In Me.lv1.CheckedItems
                     If item.Checked Then
                         itemIndex = item.Index
-                        For i = 0 To (wB.Document.Images.Count - 1)
+                        For i = 0 To (links.Count - 1)
                             If itemIndex = i Then
-                                img = GetWebImage(wB.Document.Images(i).GetAttribute("src"))
+                                img = GetWebImage(links(i), False)
 
                                 If Not img Is Nothing Then
                                     img.Save(osPath(fBrowse.SelectedPath & "\Image" & i & ".jpg"), Imaging.ImageFormat.Jpeg)
@@ -114,6 +118,8 @@ Public Class frmImagesListView
                                     pBar.Value = cnt
                                     Application.DoEvents()
                                     img = Nothing
+                                Else
+                                    failed.Add(links(i))
                                 End If
                             End If
                         Next
@@ -123,7 +129,7 @@ Public Class frmImagesListView
 
                 Me.Cursor = Cursors.Default
 
-                If MessageBox.Show(t2, t3, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                If MessageBox.Show(failedText(failed) & t2, t3, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     If Directory.Exists(fBrowse.SelectedPath) Then
                         Process.Start(fBrowse.SelectedPath)
                     End If
@@ -136,6 +142,12 @@ Public Class frmImagesListView
         Me.Close()
 
     End Sub
+
+    ''' <summary>The pictures that could not be saved, for the closing message; empty if none.</summary>
+    Private Function failedText(ByVal failed As List(Of String)) As String
+        If failed.Count = 0 Then Return String.Empty
+        Return t5 & vbCrLf & String.Join(vbCrLf, failed) & vbCrLf & vbCrLf
+    End Function
 
     ''' <summary>
     ''' Number of checked thumbnails. It sets the progress maximum and is the divisor for the
@@ -183,22 +195,21 @@ Public Class frmImagesListView
 
     ''' <summary>
     ''' Any failure (bad address, network error, data that is not an image) returns
-    ''' My.Resources.empty instead of throwing. Image.FromStream needs its stream to stay open for
-    ''' the life of the image.
+    ''' My.Resources.empty instead of throwing, or Nothing when placeholder is False (saving).
+    ''' Image.FromStream needs its stream to stay open for the life of the image.
     ''' </summary>
-    Public Shared Function GetWebImage(ImageURL As String) As Image
+    Public Shared Function GetWebImage(ImageURL As String, Optional ByVal placeholder As Boolean = True) As Image
         Dim ImgURLtrimed As String = Trim(ImageURL)
 
         Try
-            Dim Request As WebRequest = WebRequest.Create(ImgURLtrimed)
-            Dim Response As WebResponse = Request.GetResponse()
-            Dim ResponseStream As Stream = Response.GetResponseStream
+            ' Read whole, so that the response is closed and its connection free for the next picture.
+            Dim ResponseStream As Stream = New MemoryStream(New WebClient().DownloadData(ImgURLtrimed))
 
             Dim ImageTmp As Image = Image.FromStream(ResponseStream)
 
             Return ImageTmp
         Catch ex As Exception
-            Return My.Resources.empty
+            Return If(placeholder, My.Resources.empty, Nothing)
         End Try
 
     End Function
@@ -323,7 +334,7 @@ Public Class frmImagesListView
 
     Private Function parseElm(ByVal st As String, ByVal gwb As GeckoWebBrowser) As String
         If Not st.StartsWith("http") Then
-            st = "http://" & gwb.Url.Host & st
+            st = New Uri(gwb.Url, st).AbsoluteUri
             Return st
         Else
             Return st
@@ -366,6 +377,7 @@ Public Class frmImagesListView
             imgList.Images.Add(GetWebImage(link))
             Dim lvItem As New ListViewItem
             lvItem.ToolTipText = link
+            lvItem.Checked = cbAll.Checked
             ' Points at the image just added. This matches the item's position only while imgList
             ' held nothing before this fill.
             lvItem.ImageIndex = imgList.Images.Count - 1
@@ -377,9 +389,8 @@ Public Class frmImagesListView
         Dim ImgURLtrimed As String = Trim(ImageURL)
 
         Try
-            Dim Request As WebRequest = WebRequest.Create(ImgURLtrimed)
-            Dim Response As WebResponse = Request.GetResponse()
-            Dim ResponseStream As Stream = Response.GetResponseStream
+            ' Read whole, so that the response is closed and its connection free for the next picture.
+            Dim ResponseStream As Stream = New MemoryStream(New WebClient().DownloadData(ImgURLtrimed))
 
             Dim ImageTmp As Image = Image.FromStream(ResponseStream)
             pbWeb.Image = ImageTmp

@@ -106,7 +106,7 @@ Public Class frmSearchImages
 
         If Not st.StartsWith("http") Then
 
-            st = "http://" & gwb.Url.Host & st
+            st = New Uri(gwb.Url, st).AbsoluteUri
             Return st
         Else
 
@@ -129,7 +129,8 @@ Public Class frmSearchImages
             Dim fetchURL As String = Trim(ImageURL)
 
             Try
-                Return System.Drawing.Image.FromStream(System.Net.WebRequest.Create(fetchURL).GetResponse.GetResponseStream)
+                ' Read whole, so that the response is closed and its connection free for the next picture.
+                Return System.Drawing.Image.FromStream(New IO.MemoryStream(New System.Net.WebClient().DownloadData(fetchURL)))
 
 
             Catch ex As Exception

@@ -1,0 +1,192 @@
+Imports System.Net
+Imports Bellanex
+Imports Youtube_Downloader
+
+' YouTube tools, page images, picture viewer, search suggestions, sharing and the gallery, driven
+' through the program's own forms. Outside hosts the code names (thumbnails, share sites, the
+' default gallery page) go to the machine's proxy setting, pointed at a closed port of 127.0.0.1.
+
+Public Class MediaTests
+    Private ReadOnly timers As New List(Of Timer)
+
+    ''' <summary>Runs body on the UI thread behind a local proxy, and stops the dialog drivers after it.</summary>
+    Private Sub Run(body As Action)
+        Dim saved As IWebProxy = WebRequest.DefaultWebProxy
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
+        Try
+            Ui.Run(body, 90)
+        Finally
+            WebRequest.DefaultWebProxy = saved
+            For Each t As Timer In timers
+                t.Dispose()
+            Next
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Once a visible form of type T is ready, runs act on it once, from a timer, so that modal
+    ''' dialogs can be filled and closed.
+    ''' </summary>
+    Private Sub OnForm(Of T As Form)(ready As Func(Of T, Boolean), act As Action(Of T))
+        Dim tm As New Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso ready(x))
+                                If f Is Nothing Then Return
+                                tm.Stop()
+                                act(f)
+                            End Sub
+        timers.Add(tm)
+        tm.Start()
+    End Sub
+
+    ''' <summary>Chooses folder in the next folder dialog (Mono's dialog form, found by its type name).</summary>
+    Private Sub ChooseFolder(folder As String)
+        OnForm(Of Form)(Function(f) f.GetType().Name = "DialogForm",
+                        Sub(f)
+                            Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+                            Dim owner As Object = f.GetType().GetField("owner", flags).GetValue(f)
+                            owner.GetType().GetField("selectedPath", flags).SetValue(owner, folder)
+                            f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                        End Sub)
+    End Sub
+
+    Private Shared Function NewFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "bellanex-media-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    Private Shared Function Picture(format As Imaging.ImageFormat) As Byte()
+        Using bmp As New Bitmap(4, 4), ms As New MemoryStream()
+            bmp.Save(ms, format)
+            Return ms.ToArray()
+        End Using
+    End Function
+
+    Private Shared Function Esc(s As String) As String
+        Return Uri.EscapeDataString(s)
+    End Function
+
+    ''' <summary>A watch page and the video service's answer with a small 3gp and an HD mp4.</summary>
+    Private Shared Function VideoServer() As TestServer
+        Dim server As New TestServer()
+        server.Add("www.youtube.com/watch", "text/html", "<html><head><title>Clip page</title></head><body>video</body></html>")
+        Dim formats As String() = {
+            "url=" & Esc(server.Url("v/small.3gp?itag=17")) & "&type=video%2F3gpp&itag=17&clen=3000&fallback_host=a.example",
+            "url=" & Esc(server.Url("v/big.mp4?itag=22")) & "&type=video%2Fmp4%3B+codecs%3D%22avc1%22&itag=22&clen=5242880&fallback_host=b.example"}
+        server.Add("get_video_info", "text/plain", "status=ok&title=My+Clip&length_seconds=125&url_encoded_fmt_stream_map=" & Esc(String.Join(",", formats)))
+        ' The engine stand-in plays no video and hands video types to the download dialog, so the
+        ' stream the player opens is served as a page.
+        server.Add("v/small.3gp", "text/html", "3gp-bytes")
+        server.Add("v/big.mp4", "video/mp4", "mp4-bytes")
+        YouTubeDownloaderClass.ServiceHost = server.Base.TrimEnd("/"c)
+        Return server
+    End Function
+
+    <Fact>
+    Public Sub WatchPageOffersTheDownloaderThatHandsOnTheQualityChosen()
+        Using server As TestServer = VideoServer()
+            Run(Sub()
+                    Dim main = Program.Start()
+                    Program.Go(main.getCurrentBrowser(), server.Url("www.youtube.com/watch?v=abc"))
+                    Dim tab = DirectCast(main.tcCenter200.SelectedTab.Tag, frmBrowser)
+                    Assert.Equal("!", tab.btnYoutubeDownloader.Text)
+
+                    Dim shown As String() = Nothing, title As String = Nothing, handed As String = Nothing
+                    OnForm(Of frmYoutubeDownloader)(Function(f) f.cboQuality.Items.Count > 0,
+                                                    Sub(f)
+                                                        shown = f.cboQuality.Items.Cast(Of String)().ToArray()
+                                                        title = f.lblTitle.Text
+                                                        f.cboQuality.SelectedIndex = 1
+                                                        f.btnDownload.PerformClick()
+                                                    End Sub)
+                    OnForm(Of frmNdownload)(Function(f) True,
+                                            Sub(f)
+                                                handed = f.txtUrlToDownload.Text & " | " & f.txtDownloadName.Text
+                                                f.btnClose.PerformClick()
+                                            End Sub)
+                    tab.btnYoutubeDownloader.PerformClick()
+                    Assert.Equal({"3gp, 176x144, 3KB", "mp4, 1280x720 HD, 5MB"}, shown)
+                    Assert.Equal("My Clip", title)
+                    Assert.Equal(server.Url("v/big.mp4?itag=22") & " | My Clip.mp4", handed)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VideoMenuPlaysTheVideoAndDownloadsIt()
+        Using server As TestServer = VideoServer()
+            Dim folder As String = NewFolder()
+            Run(Sub()
+                    Dim main = Program.Start()
+                    Dim settings As New XmlDocument()
+                    settings.Load(Data.Sys("settings.xml"))
+                    settings.DocumentElement.ChildNodes(9).Attributes(0).Value = folder
+                    settings.Save(Data.Sys("settings.xml"))
+                    Program.Go(main.getCurrentBrowser(), server.Url("www.youtube.com/watch?v=abc"))
+
+                    main.VideoPlaybackToolStripMenuItem.PerformClick()
+                    Dim player As frmSourceUrl = Application.OpenForms.OfType(Of frmSourceUrl)().Single()
+                    Assert.StartsWith(server.Url("v/small.3gp?itag=17"), player.url)
+                    Assert.True(Ui.WaitFor(Function() player.GeckoSource.Url.ToString().StartsWith(server.Url("v/small.3gp"))))
+
+                    main.tsNavigatorDownloadTv.PerformClick()
+                    Dim file As String = Path.Combine(folder, "My Clip.mp4")
+                    Assert.True(Ui.WaitFor(Function() IO.File.Exists(file) AndAlso New FileInfo(file).Length = 9), "The video was not downloaded.")
+                    Assert.Equal("3gp-bytes", IO.File.ReadAllText(file))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Mp3ConverterTakesTheVideoAndReportsAFailedConversion()
+        Using server As TestServer = VideoServer()
+            Run(Sub()
+                    Dim main = Program.Start()
+                    Program.Go(main.getCurrentBrowser(), server.Url("www.youtube.com/watch?v=abc&list=xyz"))
+                    main.DescargarAudioToolStripMenuItem.PerformClick()
+                    Dim mp3 As frmConvertoToMP3 = Application.OpenForms.OfType(Of frmConvertoToMP3)().Single()
+                    Assert.Equal(server.Url("www.youtube.com/watch?v=abc&list=xyz"), mp3.txtConfirmURL.Text)
+                    Assert.Equal("http://i.ytimg.com/vi/abc/mqdefault.jpg", mp3.pbURL.ImageLocation)
+                    ' The converter's page never loads here (WebBrowser has no engine under Mono), so
+                    ' Convert is enabled as its DocumentCompleted would; the submit then fails.
+                    mp3.btnConvert.Enabled = True
+                    Using boxes = AnswerMessageBoxes("OK")
+                        mp3.btnConvert.PerformClick()
+                        Assert.True(Ui.WaitFor(Function() boxes.Messages.Count > 0))
+                        Assert.Equal({"Video conversion failure"}, boxes.Messages)
+                    End Using
+                    Assert.False(mp3.btnConvert.Enabled)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PageImagesAreListedFilteredAndOnlyTheCheckedOnesSaved()
+        Using server As New TestServer()
+            server.Add("pics", "text/html", "<html><head><title>Pictures</title></head><body><img src=""/img/a.png""><img src=""img/b.jpg""><img src=""/img/gone.gif""><img src=""/img/d.svg""></body></html>")
+            server.Add("img/a.png", "image/png", Picture(Imaging.ImageFormat.Png))
+            server.Add("img/b.jpg", "image/jpeg", Picture(Imaging.ImageFormat.Jpeg))
+            Dim folder As String = NewFolder()
+            Run(Sub()
+                    Dim main = Program.Start()
+                    Program.Go(main.getCurrentBrowser(), server.Url("pics"))
+                    Dim listed As String() = Nothing
+                    Using boxes = AnswerMessageBoxes("No")
+                        OnForm(Of frmImagesListView)(Function(f) True,
+                                                     Sub(f)
+                                                         listed = f.lb1.Items.Cast(Of String)().ToArray()
+                                                         f.btnPreview.PerformClick()
+                                                         f.lv1.Items(0).Checked = False
+                                                         ChooseFolder(folder)
+                                                         f.btnDownload.PerformClick()
+                                                     End Sub)
+                        main.tsNavigatorImagesTv.PerformClick()
+                        Assert.Equal({server.Url("img/a.png"), server.Url("img/b.jpg"), server.Url("img/gone.gif")}, listed)
+                        Assert.Equal({"Image1.jpg"}, Directory.GetFiles(folder).Select(AddressOf Path.GetFileName).ToArray())
+                        Assert.StartsWith("These images could not be downloaded:" & vbCrLf & server.Url("img/gone.gif") & vbCrLf, boxes.Messages.Single())
+                    End Using
+                End Sub)
+        End Using
+    End Sub
+End Class
