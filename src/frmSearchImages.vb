@@ -55,20 +55,16 @@ Public Class frmSearchImages
 
 
     ''' <summary>
-    ''' The boxes and label are filled only when at least six entries were found; otherwise they
-    ''' stay as designed. getImagesLinks appends to list, so each call adds to earlier results.
+    ''' The boxes and label are filled from the first pictures found; with none they stay as
+    ''' designed. The list starts again for each page.
     ''' </summary>
     Friend Sub atLoad(ByVal g1 As Gecko.GeckoWebBrowser)
+        list.Clear()
         getImagesLinks(g1)
-        If list.Count >= 6 Then
-            Me.pb1.Image = GetWebImage(list(0).DownloadUrl)
-            Me.pb2.Image = GetWebImage(list(1).DownloadUrl)
-            Me.pb3.Image = GetWebImage(list(2).DownloadUrl)
-            Me.pb4.Image = GetWebImage(list(3).DownloadUrl)
-            Me.pb5.Image = GetWebImage(list(4).DownloadUrl)
-            Me.pb6.Image = GetWebImage(list(5).DownloadUrl)
-            ' The "of" figure is list.Count - 1, the last index, not the count.
-            Me.lblCount.Text = String.Format("0-6 of {0}", list.Count - 1)
+        If list.Count > 0 Then
+            populatePictureboxBackward(0)
+            ' The "of" figure is the number of pictures.
+            Me.lblCount.Text = String.Format("0-6 of {0}", list.Count)
 
         End If
     End Sub
@@ -145,7 +141,7 @@ Public Class frmSearchImages
         populatePictureboxFoward(getTotalImagesFoward(cTour))
         ' Must stay after the call, because getTotalImagesFoward may lower cTour. With cTour=1
         ' this reads "6-12 of N".
-        lblCount.Text = String.Format("{0}-{1} of {2}", CStr(((cTour + 1) * 6) - 6), CStr((cTour + 1) * 6), list.Count - 1)
+        lblCount.Text = String.Format("{0}-{1} of {2}", CStr(((cTour + 1) * 6) - 6), CStr((cTour + 1) * 6), list.Count)
     End Sub
     ''' <summary>
     ''' Returns the list index shown in pb6 for page i, which is i*6; pb1 then gets i*6-5. With 14
@@ -237,10 +233,10 @@ Public Class frmSearchImages
         ' cTour never goes below 0. Page 0 then loads from index 0, the same first six as atLoad.
         If cTour <= 0 Then
             cTour = 0
-            lblCount.Text = String.Format("{0}-{1} of {2}", CStr(0), CStr(6), list.Count - 1)
+            lblCount.Text = String.Format("{0}-{1} of {2}", CStr(0), CStr(6), list.Count)
 
         Else
-            lblCount.Text = String.Format("{0}-{1} of {2}", CStr((cTour * 6) - 6), CStr(cTour * 6), list.Count - 1)
+            lblCount.Text = String.Format("{0}-{1} of {2}", CStr((cTour * 6) - 6), CStr(cTour * 6), list.Count)
 
         End If
         populatePictureboxBackward(getTotalImagesBackward(cTour))

@@ -189,4 +189,43 @@ Public Class MediaTests
                 End Sub)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PictureViewerPagesThroughThePicturesAndOpensOne()
+        Using server As New TestServer()
+            Dim html As String = "<html><head><title>Album</title></head><body>"
+            For i As Integer = 1 To 7
+                html &= "<img src=""p" & i & ".png"">"
+                Using bmp As New Bitmap(i, 3), ms As New MemoryStream()
+                    bmp.Save(ms, Imaging.ImageFormat.Png)
+                    server.Add("album/p" & i & ".png", "image/png", ms.ToArray())
+                End Using
+            Next
+            server.Add("album/", "text/html", html & "</body></html>")
+            Run(Sub()
+                    Dim main = Program.Start()
+                    Bellanex.My.MySettings.Default.pictureManager = True
+                    main.addNewTab()
+                    Program.Go(main.getCurrentBrowser(), server.Url("album/"))
+                    Dim tab = DirectCast(main.tcCenter200.SelectedTab.Tag, frmBrowser)
+                    tab.btnSearchImages.PerformClick()
+                    Dim viewer As frmSearchImages = Application.OpenForms.OfType(Of frmSearchImages)().Single()
+                    Dim widths = Function() {viewer.pb1, viewer.pb2, viewer.pb3, viewer.pb4, viewer.pb5, viewer.pb6}.Select(Function(p) p.Image.Width).ToArray()
+                    Assert.Equal({1, 2, 3, 4, 5, 6}, widths())
+                    Assert.Equal("0-6 of 7", viewer.lblCount.Text)
+                    viewer.btnFoward.PerformClick()
+                    Assert.Equal({2, 3, 4, 5, 6, 7}, widths())
+                    Assert.Equal("6-12 of 7", viewer.lblCount.Text)
+
+                    Dim zoomed As Integer = 0
+                    OnForm(Of frmPictureBox)(Function(f) True, Sub(f)
+                                                                   zoomed = f.pb1.Image.Width
+                                                                   f.btnClose.PerformClick()
+                                                               End Sub)
+                    GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                        Invoke(viewer.pb6, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+                    Assert.Equal(7, zoomed)
+                End Sub)
+        End Using
+    End Sub
 End Class
