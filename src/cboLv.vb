@@ -320,7 +320,7 @@ Public Class cboLv
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, _
                                                 ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
         For Each lvItem As ListViewItem In lv1.SelectedItems
-            If Not (IsValidUrl(lvItem.Text)) Then
+            If Not (IsValidUrl(lvItem.SubItems.Item(1).Text)) Then
                 Exit Sub
             End If
             If (My.Settings.SelectedTabControl = "Center") Then
@@ -339,7 +339,7 @@ Public Class cboLv
 
         For Each lvItem As ListViewItem In lv1.SelectedItems
             If lvItem.Selected Then
-                If Not (IsValidUrl(lvItem.Text)) Then
+                If Not (IsValidUrl(lvItem.SubItems.Item(1).Text)) Then
                     Exit Sub
                 End If
                 frmMain.addNewTabUrl(lvItem.SubItems.Item(1).Text)
@@ -356,7 +356,7 @@ Public Class cboLv
             If lvItem.Selected Then
                 For Each Site As ListViewItem.ListViewSubItem In lvItem.SubItems
                     With New frmAddFavorites()
-                        .url = Site.Text
+                        .url = lvItem.SubItems(1).Text
                         .urlHost = lvItem.Text
                         .ShowDialog(Me)
                     End With
@@ -374,7 +374,7 @@ Public Class cboLv
             If lvItem.Selected Then
                 For Each Site As ListViewItem.ListViewSubItem In lvItem.SubItems
                     With New frmAddSitesGroup()
-                        .url = Site.Text
+                        .url = lvItem.SubItems(1).Text
                         .nameSite = lvItem.Text
                         .ShowDialog(Me)
                     End With
@@ -716,7 +716,9 @@ Public Class cboLv
         lv1.Items.Clear()
         Dim xdoc As New Google.API.Search.GwebSearchClient
         Dim limit As Integer = 15
-        Dim webSites As IList(Of Google.API.Search.IWebResult) = xdoc.Search(query.ToLower, limit)
+        Dim webSites As IList(Of Google.API.Search.IWebResult) = New List(Of Google.API.Search.IWebResult)
+        ' A search service that cannot be reached leaves the list empty: "Search ... with".
+        Try : webSites = xdoc.Search(query.ToLower, limit) : Catch ex As WebException : End Try
         For Each web As Google.API.Search.IWebResult In webSites
             lv1.Items.Add(web.Title, 2)
             For Each x As ListViewItem In lv1.Items

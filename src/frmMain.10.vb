@@ -548,6 +548,11 @@ Partial Public Class frmMain
         ' The timer stops itself, so each keystroke triggers at most one search. The drop-down
         ' is shown whether or not the search matched.
         tmSearch.Stop()
+        ' cbo1 is a control of its own: it drops down under the address bar, over the page.
+        If cbo1.Parent Is Nothing Then Me.Controls.Add(cbo1)
+        cbo1.Location = PointToClient(tsNavigatorMenu.PointToScreen(New Point(tsNavigatorCboBar.Bounds.Left, tsNavigatorCboBar.Bounds.Bottom)))
+        cbo1.Width = tsNavigatorCboBar.Width
+        cbo1.BringToFront()
         If cbo1.searchItem(tsNavigatorCboBar.Text.ToLower) Then
             cbo1.Show()
         Else

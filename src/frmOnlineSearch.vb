@@ -263,7 +263,9 @@ Public Class frmOnlineSearch
         Dim result As Boolean
         Dim nameUrl As New Hashtable()
         lv1.BeginUpdate()
-        Dim ls As System.Collections.Generic.IList(Of IWebResult) = New GwebSearchClient().Search(query.ToLower(), 6)
+        Dim ls As System.Collections.Generic.IList(Of IWebResult) = New List(Of IWebResult)
+        ' A search service that cannot be reached leaves the web group empty: "Search ... with".
+        Try : ls = New GwebSearchClient().Search(query.ToLower(), 6) : Catch ex As WebException : End Try
         For Each Item As IWebResult In ls
             lv1.Items.Add(Item.Title, 2)
             For Each lvItem As ListViewItem In lv1.Items
@@ -280,7 +282,7 @@ Public Class frmOnlineSearch
         'History
         Dim history As New XmlDocument()
         history.XmlResolver = Nothing
-        history.Load(historyXml)
+        If File.Exists(historyXml) Then history.Load(historyXml) Else history.LoadXml("<history/>")
         For Each xmlN As XmlElement In history.DocumentElement.ChildNodes
             If dUserNameXml(xmlN.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                 Dim times As Integer

@@ -228,4 +228,65 @@ Public Class MediaTests
                 End Sub)
         End Using
     End Sub
+
+    ''' <summary>A search service answering two pages for any query, and the two pages.</summary>
+    Private Shared Function SearchServer() As TestServer
+        Dim server As New TestServer()
+        server.Add("ajax/services/search/web", "application/json",
+                   "{""responseData"":{""results"":[{""titleNoFormatting"":""Kittens"",""url"":""" & server.Url("kittens") & """}," &
+                   "{""titleNoFormatting"":""Cats &amp; more"",""url"":""" & server.Url("cats") & """}],""cursor"":{""pages"":[{""start"":""0""}]}},""responseStatus"":200}")
+        server.Add("kittens", "text/html", "<html><head><title>Kittens</title></head><body>kittens</body></html>")
+        server.Add("cats", "text/html", "<html><head><title>Cat page</title></head><body>cats</body></html>")
+        Google.API.Search.GwebSearchClient.ServiceHost = server.Base.TrimEnd("/"c)
+        Return server
+    End Function
+
+    Private Shared Sub Raise(control As Control, method As String, e As EventArgs)
+        GetType(Control).GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {e})
+    End Sub
+
+    <Fact>
+    Public Sub AddressBoxSuggestsSearchResultsAndHistoryAndOpensOne()
+        Using server As TestServer = SearchServer()
+            Run(Sub()
+                    Dim main = Program.Start()
+                    Program.Go(main.getCurrentBrowser(), server.Url("cats"))
+                    Dim tab = DirectCast(main.tcCenter200.SelectedTab.Tag, frmBrowser)
+                    tab.txtUrl.Text = "kit"
+                    Raise(tab.txtUrl, "OnKeyUp", New KeyEventArgs(Keys.T))
+                    Dim suggest As frmOnlineSearch = Bellanex.My.MyProject.Forms.frmOnlineSearch
+                    Assert.True(Ui.WaitFor(Function() suggest.Visible AndAlso suggest.lv1.Items.Count = 3 AndAlso Not tab.bw1.IsBusy))
+                    Assert.Equal({"Kittens", "Cats & more"}, suggest.lv1.Groups(0).Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+                    Assert.Equal({"Cat page"}, suggest.lv1.Groups(1).Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+                    suggest.lv1.Items(0).Selected = True
+                    Raise(suggest.lv1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    Assert.True(Ui.WaitFor(Function() Program.Loaded(main.getCurrentBrowser()) AndAlso main.getCurrentBrowser().Url.ToString() = server.Url("kittens")))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UrlBarDropDownOpensAResultAndOffersTheEngineWhenTheSearchFails()
+        Using server As TestServer = SearchServer()
+            Run(Sub()
+                    Dim main = Program.Start()
+                    main.tsNavigatorCboBar.Text = "kit"
+                    main.tmSearch.Start()
+                    Dim drop As cboLv = Nothing
+                    Assert.True(Ui.WaitFor(Function()
+                                               drop = main.Controls.OfType(Of cboLv)().SingleOrDefault()
+                                               Return drop IsNot Nothing AndAlso drop.Visible AndAlso drop.lv1.Items.Count = 2
+                                           End Function))
+                    drop.lv1.Items(1).Selected = True
+                    drop.OpenToolStripMenuItem.PerformClick()
+                    Assert.True(Ui.WaitFor(Function() Program.Loaded(main.getCurrentBrowser()) AndAlso main.getCurrentBrowser().Url.ToString() = server.Url("cats")))
+
+                    ' With the service out of reach the drop-down offers a search with the engine.
+                    Google.API.Search.GwebSearchClient.ServiceHost = "http://127.0.0.1:9"
+                    main.tsNavigatorCboBar.Text = "dogs"
+                    main.tmSearch.Start()
+                    Assert.True(Ui.WaitFor(Function() drop.lv1.Items.Count = 1 AndAlso drop.lv1.Items(0).Text.StartsWith("Search 'dogs' With")))
+                End Sub)
+        End Using
+    End Sub
 End Class
