@@ -3,7 +3,7 @@ Imports Gecko
 Public Class frmShareOnline
     ''' <summary>
     ''' The caller must set wb before any share icon is clicked, since every link reads its Url and
-    ''' DocumentTitle.
+    ''' DocumentTitle, escaped as query values.
     ''' </summary>
     Friend wb As Gecko.GeckoWebBrowser
 
@@ -19,7 +19,7 @@ Public Class frmShareOnline
     End Sub
     Private Function loadPageTwitter(wb As Gecko.GeckoWebBrowser) As String
         Try
-            Return String.Format("https://twitter.com/intent/tweet?text={0} {1} via {2}", wb.DocumentTitle, wb.Url.ToString, "@exampleshare")
+            Return String.Format("https://twitter.com/intent/tweet?text={0} {1} via {2}", Uri.EscapeDataString(wb.DocumentTitle), Uri.EscapeDataString(wb.Url.ToString), "@exampleshare")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             ' On any exception, such as wb or its Url being Nothing, the message is shown and an
@@ -31,7 +31,7 @@ Public Class frmShareOnline
     Private Function loadPageFacebook(wb As Gecko.GeckoWebBrowser) As String
 
         Try
-            Return String.Format("https://www.facebook.com/sharer/sharer.php?u={0}#sthash.u7LjGA4u.gbpl&t={1}", wb.Url.ToString, wb.DocumentTitle)
+            Return String.Format("https://www.facebook.com/sharer/sharer.php?u={0}#sthash.u7LjGA4u.gbpl&t={1}", Uri.EscapeDataString(wb.Url.ToString), Uri.EscapeDataString(wb.DocumentTitle))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             Return String.Empty
@@ -41,7 +41,7 @@ Public Class frmShareOnline
     End Function
     Private Function loadPageGooglePlus(wb As Gecko.GeckoWebBrowser) As String
         Try
-            Return String.Format("https://accounts.google.com/ServiceLogin?service=oz&passive=1209600&continue=https://plus.google.com/share?url={0}&gpsrc=gplp0&btmpl=popup#identifier", wb.Url.ToString)
+            Return String.Format("https://accounts.google.com/ServiceLogin?service=oz&passive=1209600&continue=https://plus.google.com/share?url={0}&gpsrc=gplp0&btmpl=popup#identifier", Uri.EscapeDataString(wb.Url.ToString))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             Return String.Empty
@@ -53,7 +53,7 @@ Public Class frmShareOnline
         Try
             ' The url parameter gets only the host, while caption and content both get the full
             ' address.
-            Return String.Format("https://www.tumblr.com/widgets/share/tool/preview?shareSource=legacy&canonicalUrl=&url={0}&posttype=link&title={1}&caption={2}&content={3}", wb.Url.Host, wb.DocumentTitle, wb.Url.ToString, wb.Url.ToString)
+            Return String.Format("https://www.tumblr.com/widgets/share/tool/preview?shareSource=legacy&canonicalUrl=&url={0}&posttype=link&title={1}&caption={2}&content={3}", wb.Url.Host, Uri.EscapeDataString(wb.DocumentTitle), Uri.EscapeDataString(wb.Url.ToString), Uri.EscapeDataString(wb.Url.ToString))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             Return String.Empty
@@ -62,7 +62,7 @@ Public Class frmShareOnline
     End Function
     Private Function loadPageGmail(wb As Gecko.GeckoWebBrowser) As String
         Try
-            Return String.Format("https://mail.google.com/mail/u/0/?view=cm&fs=1&to&su={0}&body={1}&ui=2&tf=1&shva=1", wb.DocumentTitle, wb.Url.ToString)
+            Return String.Format("https://mail.google.com/mail/u/0/?view=cm&fs=1&to&su={0}&body={1}&ui=2&tf=1&shva=1", Uri.EscapeDataString(wb.DocumentTitle), Uri.EscapeDataString(wb.Url.ToString))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             Return String.Empty
@@ -72,7 +72,7 @@ Public Class frmShareOnline
     Private Function loadPagePinterest(wb As Gecko.GeckoWebBrowser) As String
         Try
 
-            Return String.Format("https://www.pinterest.com/join/?next=/pin/create/bookmarklet/?url={0}&title={1}s&media={1}", wb.Url.ToString, wb.DocumentTitle, wb.Url.ToString)
+            Return String.Format("https://www.pinterest.com/join/?next=/pin/create/bookmarklet/?url={0}&title={1}&media={2}", Uri.EscapeDataString(wb.Url.ToString), Uri.EscapeDataString(wb.DocumentTitle), Uri.EscapeDataString(wb.Url.ToString))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             Return String.Empty
@@ -81,7 +81,7 @@ Public Class frmShareOnline
     End Function
     Private Function loadPageReddit(wb As Gecko.GeckoWebBrowser) As String
         Try
-            Return String.Format("http://reddit.com/submit?url={0}", wb.Url.ToString)
+            Return String.Format("http://reddit.com/submit?url={0}", Uri.EscapeDataString(wb.Url.ToString))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             Return String.Empty

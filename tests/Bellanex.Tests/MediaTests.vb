@@ -289,4 +289,41 @@ Public Class MediaTests
                 End Sub)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ShareOpensEachSitesShareAddressWithTitleAndUrlEscapedAndInATab()
+        Using server As New TestServer()
+            server.Add("show", "text/html", "<html><head><title>Tom &amp; Jerry #1</title></head><body>show</body></html>")
+            Run(Sub()
+                    Dim main = Program.Start()
+                    Dim page As String = server.Url("show?a=1&b=2")
+                    Program.Go(main.getCurrentBrowser(), page)
+                    Dim tab = DirectCast(main.tcCenter200.SelectedTab.Tag, frmBrowser)
+                    Dim t As String = Esc("Tom & Jerry #1"), u As String = Esc(page)
+                    Dim expected As String() = {
+                        "https://twitter.com/intent/tweet?text=" & t & " " & u & " via @exampleshare",
+                        "https://www.facebook.com/sharer/sharer.php?u=" & u & "#sthash.u7LjGA4u.gbpl&t=" & t,
+                        "https://accounts.google.com/ServiceLogin?service=oz&passive=1209600&continue=https://plus.google.com/share?url=" & u & "&gpsrc=gplp0&btmpl=popup#identifier",
+                        "https://www.tumblr.com/widgets/share/tool/preview?shareSource=legacy&canonicalUrl=&url=127.0.0.1&posttype=link&title=" & t & "&caption=" & u & "&content=" & u,
+                        "https://mail.google.com/mail/u/0/?view=cm&fs=1&to&su=" & t & "&body=" & u & "&ui=2&tf=1&shva=1",
+                        "https://www.pinterest.com/join/?next=/pin/create/bookmarklet/?url=" & u & "&title=" & t & "&media=" & u,
+                        "http://reddit.com/submit?url=" & u}
+                    Dim opened As New List(Of String), tabs As Integer = main.tcCenter200.TabCount
+                    Dim sites As String() = {"pbTwitter", "pbFacebook", "pbGooglePlus", "pbTurl", "pbGmail", "pbPinterest", "pbReddit"}
+                    For Each site As String In sites
+                        OnForm(Of frmShareOnline)(Function(f) True, Sub(f) Raise(f.Controls.Find(site, True).Single(), "OnClick", EventArgs.Empty))
+                        OnForm(Of frmLoadPopUp)(Function(p) True,
+                                                Sub(p)
+                                                    opened.Add(p.url)
+                                                    If site = sites.Last() Then p.btnShowInTab.PerformClick() Else p.Close()
+                                                End Sub)
+                        tab.btnShare.PerformClick()
+                    Next
+                    Assert.Equal(expected, opened)
+                    Assert.Equal(tabs + 1, main.tcCenter200.TabCount)
+                    Assert.True(Ui.WaitFor(Function() main.tcCenter200.TabPages.Cast(Of TabPage)().Any(
+                        Function(p) p.Controls.Count > 0 AndAlso CType(p.Controls(0), Gecko.GeckoWebBrowser).Url.AbsoluteUri = expected.Last())))
+                End Sub)
+        End Using
+    End Sub
 End Class
