@@ -523,6 +523,8 @@ Public Sub closeShowGallery()
     plusHis = 0
     plusHisL = 0
     plusFav = 0
+    ' The lists are read again at the next opening.
+    listHistMost.Clear() : listHistLast.Clear() : listFav.Clear()
 
     MyGCCollect.mediumObject()
 End Sub

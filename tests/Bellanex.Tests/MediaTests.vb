@@ -242,7 +242,7 @@ Public Class MediaTests
     End Function
 
     Private Shared Sub Raise(control As Control, method As String, e As EventArgs)
-        GetType(Control).GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {e})
+        control.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {e})
     End Sub
 
     <Fact>
@@ -323,6 +323,61 @@ Public Class MediaTests
                     Assert.Equal(tabs + 1, main.tcCenter200.TabCount)
                     Assert.True(Ui.WaitFor(Function() main.tcCenter200.TabPages.Cast(Of TabPage)().Any(
                         Function(p) p.Controls.Count > 0 AndAlso CType(p.Controls(0), Gecko.GeckoWebBrowser).Url.AbsoluteUri = expected.Last())))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GalleryPreviewsVisitedAndBookmarkedSitesAndOpensNextAndDeletesThem()
+        Using server As New TestServer()
+            For Each name As String In {"a", "b", "c"}
+                server.Add(name, "text/html", "<html><head><title>Site " & name & "</title></head><body>" & name & "</body></html>")
+            Next
+            Run(Sub()
+                    Dim main = Program.Start()
+                    Program.Go(main.getCurrentBrowser(), server.Url("a"))
+                    Program.Go(main.getCurrentBrowser(), server.Url("b"))
+                    main.addFavorit(server.Url("c"), "Site c", "")
+                    main.tsbtnGallery.PerformClick()
+                    main.tsbtnGallery.PerformClick()
+                    main.tsbtnGallery.PerformClick()
+                    Dim texts = Function(lv As ListView) lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+                    Assert.Equal(texts(main.lv4).Distinct(), texts(main.lv4))
+                    Assert.Contains(server.Url("a"), texts(main.lv4))
+                    Assert.Contains(server.Url("b"), texts(main.lv5))
+                    Assert.Contains(server.Url("c"), texts(main.lv6))
+                    Dim shows = Function(b As Gecko.GeckoWebBrowser, url As String) Ui.WaitFor(Function() Program.Loaded(b) AndAlso b.Url.ToString() = url)
+                    Dim preview = Function(p As Panel) p.Controls.OfType(Of Gecko.GeckoWebBrowser)().Single()
+
+                    ' Next: the most visited preview moves on through the list.
+                    Dim most As Gecko.GeckoWebBrowser = preview(main.pnInside4)
+                    Assert.True(Ui.WaitFor(Function() Program.Loaded(most)))
+                    Dim first As String = most.Url.ToString()
+                    main.btnShowMostV.PerformClick()
+                    Assert.True(Ui.WaitFor(Function() Program.Loaded(most) AndAlso most.Url.ToString() <> first))
+                    Dim shown As String = most.Url.ToString()
+
+                    ' Open: in the current tab, and in the bigger window.
+                    Raise(main.lbl4, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(main.lbl4.Links(0)))
+                    Assert.True(shows(main.getCurrentBrowser(), shown))
+                    main.btnOpenNew4.PerformClick()
+                    Dim big As frmYoutube = Application.OpenForms.OfType(Of frmYoutube)().Single()
+                    Assert.True(shows(big.gwb1, shown))
+                    big.btnDownload.PerformClick()
+                    Assert.False(main.scBellanexBrowser.Panel1Collapsed)
+
+                    ' Delete: the selected site leaves the list and the history file.
+                    main.lv4.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = server.Url("a")).Selected = True
+                    main.tcShowGallery.SelectedTab = main.tpList
+                    main.btnDelete4.PerformClick()
+                    Assert.DoesNotContain(server.Url("a"), texts(main.lv4))
+                    Assert.DoesNotContain(server.Url("a"), IO.File.ReadAllText(Data.Sys("history.xml")))
+                    main.lv6.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = server.Url("c")).Selected = True
+                    Using boxes = AnswerMessageBoxes("Yes")
+                        main.btnDelete6.PerformClick()
+                    End Using
+                    Assert.DoesNotContain(server.Url("c"), texts(main.lv6))
+                    Assert.DoesNotContain(server.Url("c"), IO.File.ReadAllText(Data.Sys("favorits.xml")))
                 End Sub)
         End Using
     End Sub
