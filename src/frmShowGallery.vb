@@ -263,12 +263,12 @@ Public Class frmShowGallery
         frmMain.getCurrentBrowser.Navigate(getCurrentBrowser6.Url.ToString)
     End Sub
     Private Sub CloseTab()
-        CType(pnInside4.Controls(1), WebBrowser).Stop()
-        CType(pnInside4.Controls(1), WebBrowser).Dispose()
-        CType(pnInside5.Controls(1), WebBrowser).Stop()
-        CType(pnInside5.Controls(1), WebBrowser).Dispose()
-        CType(pnInside6.Controls(1), WebBrowser).Stop()
-        CType(pnInside6.Controls(1), WebBrowser).Dispose()
+        getCurrentBrowser4.Stop()
+        getCurrentBrowser4.Dispose()
+        getCurrentBrowser5.Stop()
+        getCurrentBrowser5.Dispose()
+        getCurrentBrowser6.Stop()
+        getCurrentBrowser6.Dispose()
     End Sub
     Private Sub lv4_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles lv4.KeyDown
         If e.KeyCode = Keys.Enter Then
