@@ -427,11 +427,13 @@ Public Class frmImagesListView
             Dim index As Integer = lb1.SelectedIndex
 
             If index <> -1 Then
-                img = GetWebImage(lb1.Items(index).ToString)
+                img = GetWebImage(lb1.Items(index).ToString, False)
                 If Not img Is Nothing Then
                     ' The file name uses the position in the link list, so it can clash with files
                     ' from the main Download button.
                     img.Save(osPath(fBrowse.SelectedPath & "\Image" & index & ".jpg"), Imaging.ImageFormat.Jpeg)
+                Else
+                    MessageBox.Show(failedText(New List(Of String) From {lb1.Items(index).ToString}), Me.Text)
                 End If
             End If
 

@@ -357,12 +357,15 @@ Public Class MediaTests
                     Assert.True(Ui.WaitFor(Function() Program.Loaded(most) AndAlso most.Url.ToString() <> first))
                     Dim shown As String = most.Url.ToString()
 
-                    ' Open: in the current tab, and in the bigger window.
+                    ' Open: in the current tab, and in the bigger window (a bookmark never visited,
+                    ' so without an icon).
                     Raise(main.lbl4, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(main.lbl4.Links(0)))
                     Assert.True(shows(main.getCurrentBrowser(), shown))
-                    main.btnOpenNew4.PerformClick()
+                    Dim bookmark As Gecko.GeckoWebBrowser = preview(main.pnInside6)
+                    Assert.True(Ui.WaitFor(Function() Program.Loaded(bookmark)))
+                    main.btnOpenNew6.PerformClick()
                     Dim big As frmYoutube = Application.OpenForms.OfType(Of frmYoutube)().Single()
-                    Assert.True(shows(big.gwb1, shown))
+                    Assert.True(shows(big.gwb1, bookmark.Url.ToString()))
                     big.btnDownload.PerformClick()
                     Assert.False(main.scBellanexBrowser.Panel1Collapsed)
 
