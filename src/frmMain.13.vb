@@ -845,17 +845,17 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Runs once when the strip has settled after a close: the selected tab's page shows its
+    ''' Runs once when the strip has settled after a close (unless the window is gone): the selected tab's page shows its
     ''' address, title and icon again.
     ''' </summary>
     Private Sub getUrlFromNewTab(sender As Object, e As EventArgs)
         RemoveHandler Application.Idle, AddressOf getUrlFromNewTab
-        If frmBrowsers() IsNot Nothing Then frmBrowsers().refreshTabs(tcCenter200)
+        If Not IsDisposed AndAlso frmBrowsers() IsNot Nothing Then frmBrowsers().refreshTabs(tcCenter200)
     End Sub
 
     Private Sub getUrlFromNewTabSide(sender As Object, e As EventArgs)
         RemoveHandler Application.Idle, AddressOf getUrlFromNewTabSide
-        If frmBrowsers(tcSide200) IsNot Nothing Then frmBrowsers(tcSide200).refreshTabs(tcSide200)
+        If Not IsDisposed AndAlso frmBrowsers(tcSide200) IsNot Nothing Then frmBrowsers(tcSide200).refreshTabs(tcSide200)
     End Sub
 
     ''' <summary>

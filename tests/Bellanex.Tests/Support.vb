@@ -12,6 +12,7 @@ Friend Module Ui
     Private uiThread As Thread
     Private ReadOnly errors As New List(Of String)
     Private watchdog As System.Windows.Forms.Timer
+    Private uiFailure As String
 
     ''' <summary>
     ''' Runs body on the one UI thread of the test run, as the program's code runs on its UI thread
@@ -35,6 +36,7 @@ Friend Module Ui
                                           a()
                                       Next
                                   End Sub)
+            AddHandler AppDomain.CurrentDomain.UnhandledException, Sub(o, e) uiFailure = e.ExceptionObject.ToString()
             uiThread.IsBackground = True
             uiThread.SetApartmentState(ApartmentState.STA)
             uiThread.Start()
@@ -53,7 +55,11 @@ Friend Module Ui
                          done.Set()
                      End Try
                  End Sub)
-        If Not done.Wait(seconds * 1000) Then Throw New TimeoutException("The UI thread did not end.")
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do Until done.Wait(500)
+            If Not uiThread.IsAlive Then Throw New Exception("The UI thread ended: " & uiFailure)
+            If Now > until Then Throw New TimeoutException("The UI thread did not end.")
+        Loop
         If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
 
@@ -148,22 +154,34 @@ Friend Module Data
         Environment.CurrentDirectory = Path.GetDirectoryName(GetType(Data).Assembly.Location)
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Bellanex.My.MySettings.Default.Reset()
+        ' The start-up update check asks this machine (a closed port), not the program's site.
+        Bellanex.My.MySettings.Default.UpdateUrl = "http://127.0.0.1:9/update.xml"
     End Sub
 End Module
 
 Friend Module Program
+    ''' <summary>Where the main window was asked to close (the program would have ended there).</summary>
+    Public ReadOnly Closings As New List(Of String)
+
     ''' <summary>
     ''' Starts the program as its Main does (My.Application's OnStartup, then its main form) and
     ''' waits until the first tab has loaded its start page.
     ''' </summary>
     Function Start(Optional keepData As Boolean = False) As Bellanex.frmMain
         If Not keepData Then Data.Reset()
+        Closings.Clear()
         Dim app As WindowsFormsApplicationBase = Bellanex.My.MyProject.Application
         Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
         Dim args As New StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)(New String() {}))
         Assert.True(CBool(GetType(WindowsFormsApplicationBase).GetMethod("OnStartup", flags).Invoke(app, {args})))
         GetType(WindowsFormsApplicationBase).GetMethod("OnCreateMainForm", flags).Invoke(app, Nothing)
         Dim main As Bellanex.frmMain = Bellanex.My.MyProject.Forms.frmMain
+        ' The program exits from frmMain's FormClosing (Process.Kill): in the tests a close is recorded instead.
+        RemoveHandler main.FormClosing, CType([Delegate].CreateDelegate(GetType(FormClosingEventHandler), main, "frmMain_FormClosing"), FormClosingEventHandler)
+        AddHandler main.FormClosing, Sub(o, e)
+                                         Closings.Add(Environment.StackTrace)
+                                         e.Cancel = True
+                                     End Sub
         main.Show()
         Assert.True(WaitFor(Function() main.tcCenter200.TabCount >= 2 AndAlso Loaded(main.getCurrentBrowser())), "The first tab did not load.")
         Return main
