@@ -26,10 +26,17 @@ Friend Module Ui
                                       ' and the test fails with the message instead of hanging.
                                       watchdog = New System.Windows.Forms.Timer() With {.Interval = 200}
                                       AddHandler watchdog.Tick, Sub()
-                                                                    For Each f As Bellanex.frmExceptionMsg In Application.OpenForms.OfType(Of Bellanex.frmExceptionMsg)().ToList()
+                                                                    Dim shown = Application.OpenForms.OfType(Of Bellanex.frmExceptionMsg)().ToList()
+                                                                    For Each f As Bellanex.frmExceptionMsg In shown
                                                                         errors.Add(Bellanex.My.MySettings.Default.ErrorEvent_Log)
                                                                         f.Dispose()
                                                                     Next
+                                                                    ' The step that failed may have left a dialog waiting for it.
+                                                                    If shown.Count > 0 Then
+                                                                        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                                                            f.Close()
+                                                                        Next
+                                                                    End If
                                                                 End Sub
                                       watchdog.Start()
                                       For Each a As Action In work.GetConsumingEnumerable()
@@ -151,7 +158,7 @@ Friend Module Data
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(root, "config"))
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(root, "data"))
         End If
-        Environment.CurrentDirectory = Path.GetDirectoryName(GetType(Data).Assembly.Location)
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Bellanex.My.MySettings.Default.Reset()
         ' The start-up update check asks this machine (a closed port), not the program's site.

@@ -368,7 +368,7 @@ Public Class UserTests
         Dim dataDir As String = Path.Combine(home, "config", asm.GetCustomAttributes(GetType(Reflection.AssemblyCompanyAttribute), False).Cast(Of Reflection.AssemblyCompanyAttribute).Single().Company,
                                           asm.GetCustomAttributes(GetType(Reflection.AssemblyProductAttribute), False).Cast(Of Reflection.AssemblyProductAttribute).Single().Product, asm.GetName().Version.ToString(), "Data")
         FileIO.FileSystem.CopyDirectory(Data.Folder, dataDir)
-        Dim psi As New ProcessStartInfo("mono", "bellanex.exe") With {.UseShellExecute = False, .WorkingDirectory = Path.GetDirectoryName(GetType(UserTests).Assembly.Location)}
+        Dim psi As New ProcessStartInfo("mono", "bellanex.exe") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
         psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(home, "config")
         psi.EnvironmentVariables("XDG_DATA_HOME") = Path.Combine(home, "data")
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
