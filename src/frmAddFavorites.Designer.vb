@@ -64,7 +64,6 @@ Partial Class frmAddFavorites
         'btnCancel
         '
         Me.btnCancel.BackColor = System.Drawing.Color.White
-        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btnCancel.FlatAppearance.BorderColor = System.Drawing.Color.Maroon
         Me.btnCancel.FlatAppearance.BorderSize = 2
         Me.btnCancel.FlatAppearance.MouseDownBackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
@@ -272,7 +271,6 @@ Partial Class frmAddFavorites
         'btnAddFolder
         '
         Me.btnAddFolder.BackColor = System.Drawing.Color.White
-        Me.btnAddFolder.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnAddFolder.FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.btnAddFolder.FlatAppearance.BorderSize = 2
         Me.btnAddFolder.FlatAppearance.MouseDownBackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
