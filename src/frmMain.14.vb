@@ -125,6 +125,7 @@ Partial Public Class frmMain
                     For Each elementFolder As XmlElement In el.ChildNodes
                         If dUserNameXml(elementFolder.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                             Dim child As New TreeNode(elementFolder.GetAttribute("name"), showIcon_Int(elementFolder.GetAttribute("url")), showIcon_Int(elementFolder.GetAttribute("url")))
+                            child.ToolTipText = elementFolder.GetAttribute("url")
                             parent.Nodes.Add(child)
                         End If
                     Next
@@ -132,6 +133,7 @@ Partial Public Class frmMain
                     For Each elementFolder As XmlElement In el.ChildNodes
                         If dUserNameXml(elementFolder.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                             Dim child As New TreeNode(elementFolder.GetAttribute("name"), showIcon_Int(elementFolder.GetAttribute("url")), showIcon_Int(elementFolder.GetAttribute("url")))
+                            child.ToolTipText = elementFolder.GetAttribute("url")
                             favTreeView.Nodes.Add(child)
                         End If
                     Next
@@ -147,7 +149,8 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' A right-click selects the node and keeps its ToolTipText in adress for the context menu. A
-    ''' double-click navigates to the node's Text in the browser chosen by getSelectedBrowser.
+    ''' double-click navigates to the node's ToolTipText, the bookmark's url, in the browser chosen by
+    ''' getSelectedBrowser.
     ''' </summary>
     Private Sub favTreeView_NodeMouseClick(sender As Object, e As SMWF.TreeNodeMouseClickEventArgs) Handles favTreeView.NodeMouseClick
         If e.Button = SMWF.MouseButtons.Right Then
@@ -157,9 +160,9 @@ Partial Public Class frmMain
         End If
         If e.Clicks = 2 Then
             If getSelectedBrowser() Then
-                getCurrentBrowser.Navigate(e.Node.Text)
+                getCurrentBrowser.Navigate(e.Node.ToolTipText)
             Else
-                getCurrentBrowserSide.Navigate(e.Node.Text)
+                getCurrentBrowserSide.Navigate(e.Node.ToolTipText)
             End If
         End If
     End Sub

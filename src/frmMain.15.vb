@@ -185,6 +185,7 @@ Partial Public Class frmMain
 
     Private Sub AbrirEnVentanaLadoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirEnVentanaLadoToolStripMenuItem.Click
         AbrirVentanaLado()
+        getCurrentBrowserSide().Navigate(adress)
     End Sub
 
     Private Sub openInNewWindowToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles openInNewWindowToolStripMenuItem2.Click
@@ -237,6 +238,7 @@ Partial Public Class frmMain
 
     Private Sub AbrirEnVentanaArribaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirEnVentanaArribaToolStripMenuItem.Click
         AbrirVentanaLado()
+        getCurrentBrowserSide().Navigate(adress)
     End Sub
 
 #End Region

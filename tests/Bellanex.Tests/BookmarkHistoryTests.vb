@@ -100,4 +100,28 @@ Public Class BookmarkHistoryTests
                        Assert.Equal("Alpha page", inDock.Nodes(0).Text)
                    End Sub)
     End Sub
+
+    <Fact>
+    Public Sub QuickAddFromBarThenOpenFromDockByUrl()
+        Dim url As String = Page("Beta"), other As String = Page("Gamma")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Program.Go(main.getCurrentBrowser(), url)
+                   Click(main, "msSideAddToFavBar")
+                   main.tsBarAddFav.PerformClick()
+                   Assert.Equal(url, main.msBarFav.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Beta").ToolTipText)
+                   Program.Go(main.getCurrentBrowser(), other)
+                   main.tsBarFavorites.PerformClick()
+                   Assert.True(WaitFor(Function() main.favTreeView.Nodes.Count > 0))
+                   Dim node = main.favTreeView.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Beta")
+                   Raise(main.favTreeView, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 2, 0, 0))
+                   Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = url), "Double-click did not open the bookmark.")
+                   Raise(main.favTreeView, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Right, 1, 0, 0))
+                   Click(main, "openInNewTabToolStripMenuItem")
+                   Assert.Equal(3, main.tcCenter200.TabCount)
+                   Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = url), "Not opened in a new tab.")
+                   Click(main, "AbrirEnVentanaLadoToolStripMenuItem")
+                   Assert.True(WaitFor(Function() main.getCurrentBrowserSide()?.Url?.ToString() = url), "Not opened in the side pane.")
+               End Sub)
+    End Sub
 End Class
