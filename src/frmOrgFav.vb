@@ -421,7 +421,7 @@ Public Class frmOrgFav
                     For Each favFold As XmlElement In updateFav.DocumentElement.ChildNodes
                         If Not favFold.GetAttribute("folderName").Equals(String.Empty) OrElse favFold.GetAttribute("folderName").Equals(String.Empty) Then
                             For Each fav As XmlElement In favFold.ChildNodes
-                                If fav.GetAttribute("name").Equals(tn.Text) AndAlso fav.GetAttribute("url").Equals(tn.ToolTipText) Then
+                                If fav.GetAttribute("name").Equals(tn.Text) AndAlso fav.GetAttribute("url").Equals(tn.ToolTipText) AndAlso dUserNameXml(fav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                                     fav.SetAttribute("name", newLabelFav)
                                     Exit For
                                 End If
@@ -448,7 +448,7 @@ Public Class frmOrgFav
             For Each favFold As XmlElement In favDelXml.DocumentElement.ChildNodes
                 If Not favFold.GetAttribute("folderName").Equals(String.Empty) OrElse favFold.GetAttribute("folderName").Equals(String.Empty) Then
                     For Each fav As XmlElement In favFold.ChildNodes
-                        If fav.GetAttribute("name").Equals(tn.Text) AndAlso fav.GetAttribute("url").Equals(tn.ToolTipText) Then
+                        If fav.GetAttribute("name").Equals(tn.Text) AndAlso fav.GetAttribute("url").Equals(tn.ToolTipText) AndAlso dUserNameXml(fav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                             favFold.RemoveChild(fav)
                             tvFav.Nodes.Remove(tn)
                             Exit For
@@ -517,7 +517,7 @@ Public Class frmOrgFav
                         If File.Exists(favXml) Then
                             updateFolder.Load(favXml)
                             For Each favFold As XmlElement In updateFolder.DocumentElement.ChildNodes
-                                If favFold.GetAttribute("folderName").Equals(lastLabel) Then
+                                If favFold.GetAttribute("folderName").Equals(lastLabel) AndAlso dUserNameXml(favFold.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                                     favFold.SetAttribute("folderName", newLabel)
                                 End If
                             Next
@@ -541,7 +541,7 @@ Public Class frmOrgFav
             delFolder = New XmlDocument
             delFolder.Load(favXml)
             For Each favFold As XmlElement In delFolder.DocumentElement.ChildNodes
-                If favFold.GetAttribute("folderName").Equals(tvFav.SelectedNode.Text) Then
+                If favFold.GetAttribute("folderName").Equals(tvFav.SelectedNode.Text) AndAlso dUserNameXml(favFold.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                     delFolder.DocumentElement.RemoveChild(favFold)
                     tvFav.Nodes.Remove(tvFav.SelectedNode)
                 End If

@@ -51,7 +51,7 @@ Public Class BookmarkHistoryTests
     End Function
 
     ''' <summary>Runs act on the form of type T once it shows (for dialogs shown with ShowDialog).</summary>
-    Friend Shared Sub WhenShown(Of T As Form)(act As Action(Of T))
+    Friend Shared Function WhenShown(Of T As Form)(act As Action(Of T)) As IDisposable
         Dim tm As New System.Windows.Forms.Timer() With {.Interval = 50}
         AddHandler tm.Tick, Sub()
                                 Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
@@ -60,7 +60,37 @@ Public Class BookmarkHistoryTests
                                 act(f)
                             End Sub
         tm.Start()
+        Return tm
+    End Function
+
+    ''' <summary>
+    ''' Runs open, which shows a T with ShowDialog, and act on that T while it shows; closes it if act
+    ''' left it open, and throws what act threw.
+    ''' </summary>
+    Friend Shared Sub Modal(Of T As Form)(open As Action, act As Action(Of T))
+        Dim err As Exception = Nothing
+        Dim tm = WhenShown(Of T)(Sub(f)
+                            Try
+                                act(f)
+                            Catch ex As Exception
+                                err = ex
+                            End Try
+                            If f.Visible Then f.Close()
+                        End Sub)
+        open()
+        tm.Dispose()
+        If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
+
+    ''' <summary>A user name as the program writes it into the rows of its shared files.</summary>
+    Friend Shared Function Enc(user As String) As String
+        Using des As New Security.Cryptography.TripleDESCryptoServiceProvider()
+            des.Key = Security.Cryptography.MD5.Create().ComputeHash(Text.Encoding.ASCII.GetBytes("outp9073"))
+            des.Mode = Security.Cryptography.CipherMode.ECB
+            Dim b As Byte() = Text.Encoding.ASCII.GetBytes(user)
+            Return Convert.ToBase64String(des.CreateEncryptor().TransformFinalBlock(b, 0, b.Length))
+        End Using
+    End Function
 
     ''' <summary>Raises a control's event as the control itself does (its OnX method).</summary>
     Friend Shared Sub Raise(c As Object, onName As String, e As EventArgs)
@@ -122,6 +152,80 @@ Public Class BookmarkHistoryTests
                    Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = url), "Not opened in a new tab.")
                    Click(main, "AbrirEnVentanaLadoToolStripMenuItem")
                    Assert.True(WaitFor(Function() main.getCurrentBrowserSide()?.Url?.ToString() = url), "Not opened in the side pane.")
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OrganiserRenamesAndDeletesBookmarksAndFolders()
+        Dim url As String = Page("Delta")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   main.addFavorit(url, "Delta", "")
+                   Modal(Of Bellanex.frmOrgFav)(Sub() Click(main, "ManageBookmarksToolStripMenuItem"),
+                       Sub(org)
+                           Dim bookmarks = Member(Of TreeView)(org, "tvOnlyFav"), folders = Member(Of TreeView)(org, "tvFav")
+                           Click(org, "btnNewFolder")
+                           folders.SelectedNode = folders.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Change me!")
+                           Click(org, "btnRenameFolder")
+                           Raise(folders, "OnAfterLabelEdit", New NodeLabelEditEventArgs(folders.SelectedNode, "Trips"))
+                           bookmarks.SelectedNode = bookmarks.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Delta")
+                           Click(org, "btnRename")
+                           Raise(bookmarks, "OnAfterLabelEdit", New NodeLabelEditEventArgs(bookmarks.SelectedNode, "Delta page"))
+                       End Sub)
+                   Assert.NotNull(Xml("favorits.xml").SelectSingleNode("//Folder[@folderName='Trips']"))
+                   Assert.Equal("Delta page", Xml("favorits.xml").SelectSingleNode("//item[@url='" & url & "']/@name").Value)
+                   Assert.Contains(main.msBarFav.Items.Cast(Of ToolStripItem), Function(i) i.Text = "Delta page")
+                   Using AnswerMessageBoxes("Yes")
+                       Modal(Of Bellanex.frmOrgFav)(Sub() Click(main, "ManageBookmarksToolStripMenuItem"),
+                           Sub(org)
+                               Dim bookmarks = Member(Of TreeView)(org, "tvOnlyFav"), folders = Member(Of TreeView)(org, "tvFav")
+                               bookmarks.SelectedNode = bookmarks.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Delta page")
+                               Click(org, "btnDelete")
+                               folders.SelectedNode = folders.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Trips")
+                               Click(org, "btnDeleteFolder")
+                           End Sub)
+                   End Using
+                   Assert.Null(Xml("favorits.xml").SelectSingleNode("//Folder[@folderName='Trips']"))
+                   Assert.Null(Xml("favorits.xml").SelectSingleNode("//item[@url='" & url & "']"))
+                   Assert.DoesNotContain(main.msBarFav.Items.Cast(Of ToolStripItem), Function(i) i.Text = "Delta page")
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OrganiserRenamesAndDeletesOnlyTheUsersOwnRows()
+        Dim url As String = Page("Epsilon")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim fav = Xml("favorits.xml")
+                   For Each row In {"Trips|bob", "|bob", "Trips|sys"}
+                       Dim user As String = row.Split("|"c)(1)
+                       Dim folder = fav.CreateElement("Folder"), item = fav.CreateElement("item")
+                       folder.SetAttribute("folderName", row.Split("|"c)(0))
+                       folder.SetAttribute("UserName", Enc(user))
+                       item.SetAttribute("url", url)
+                       item.SetAttribute("name", "Epsilon")
+                       item.SetAttribute("UserName", Enc(user))
+                       If user = "bob" Then folder.AppendChild(item)
+                       fav.DocumentElement.InsertBefore(folder, If(user = "bob", fav.DocumentElement.FirstChild, Nothing))
+                   Next
+                   fav.Save(Data.Sys("favorits.xml"))
+                   main.addFavorit(url, "Epsilon", "")
+                   Using AnswerMessageBoxes("Yes")
+                       Modal(Of Bellanex.frmOrgFav)(Sub() Click(main, "ManageBookmarksToolStripMenuItem"),
+                           Sub(org)
+                               Dim bookmarks = Member(Of TreeView)(org, "tvOnlyFav"), folders = Member(Of TreeView)(org, "tvFav")
+                               bookmarks.SelectedNode = bookmarks.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Epsilon")
+                               Click(org, "btnRename")
+                               Raise(bookmarks, "OnAfterLabelEdit", New NodeLabelEditEventArgs(bookmarks.SelectedNode, "Mine"))
+                               folders.SelectedNode = folders.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Trips")
+                               Click(org, "btnDeleteFolder")
+                           End Sub)
+                   End Using
+                   Dim doc = Xml("favorits.xml")
+                   Assert.Equal(2, doc.SelectNodes("//Folder[@UserName='" & Enc("bob") & "']/item[@name='Epsilon']").Count)
+                   Assert.Null(doc.SelectSingleNode("//Folder[@folderName='Trips'][@UserName='" & Enc("sys") & "']"))
+                   Assert.Equal("Mine", doc.SelectSingleNode("//item[@url='" & url & "'][@UserName='" & Enc("sys") & "']/@name").Value)
+                   Assert.DoesNotContain(main.msBarFav.Items.Cast(Of ToolStripItem), Function(i) i.Text = "Epsilon")
                End Sub)
     End Sub
 End Class
