@@ -238,7 +238,7 @@ Partial Public Class frmMain
             ' the default "0" is.
             LoadBackGround(newEleme.ChildNodes(3).Attributes(0).Value)
 
-            My.Forms.frmOrgFav.dirSearch(Environment.ExpandEnvironmentVariables("%AppData%\Telvilix\Bellanex SE"))
+            My.Forms.frmOrgFav.dirSearch(Directory.GetParent(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData).FullName)
 
             fillSearchItem()
 

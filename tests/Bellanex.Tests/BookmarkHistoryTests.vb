@@ -228,4 +228,30 @@ Public Class BookmarkHistoryTests
                    Assert.DoesNotContain(main.msBarFav.Items.Cast(Of ToolStripItem), Function(i) i.Text = "Epsilon")
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub RestoreAddsAnOlderVersionsBookmarksToTheLiveFile()
+        Dim url As String = Page("Zeta"), old As String = Page("Eta")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim older As String = Path.Combine(Directory.GetParent(Path.GetDirectoryName(Data.Folder)).FullName, "3.9.0.0", "Data", "Sys")
+                   main.addFavorit(url, "Zeta", "")
+                   Directory.CreateDirectory(older)
+                   Dim copy = Xml("favorits.xml")
+                   copy.SelectSingleNode("//item[@name='Zeta']").Attributes("url").Value = old
+                   copy.Save(Path.Combine(older, "favorits.xml"))
+                   Try
+                       Using AnswerMessageBoxes("Yes")
+                           Modal(Of Bellanex.frmOrgFav)(Sub() Click(main, "ManageBookmarksToolStripMenuItem"), Sub(org) Click(org, "btnRestore"))
+                       End Using
+                   Finally
+                       Directory.Delete(Directory.GetParent(older).Parent.FullName, True)
+                   End Try
+                   Dim fav = Xml("favorits.xml")
+                   Assert.NotNull(fav.SelectSingleNode("//item[@url='" & url & "']"))
+                   Assert.NotNull(fav.SelectSingleNode("//item[@url='" & old & "']"))
+                   Assert.Equal(1, fav.SelectNodes("//Folder[@folderName='Social']").Count)
+                   Assert.Equal(5, fav.SelectNodes("//Folder[@folderName='Social']/item").Count)
+               End Sub)
+    End Sub
 End Class
