@@ -284,11 +284,14 @@ Public Class frmOrgFav
             Dim doc As New XmlDocument
             If File.Exists(favXml) Then
                 doc.Load(favXml)
-                Dim newFold As XmlElement = doc.CreateElement("Folder")
-                newFold.SetAttribute("folderName", "HTML")
-                newFold.SetAttribute("UserName", eUserNameXml(My.Settings.CurrentUser))
-                doc.DocumentElement.InsertAfter(newFold, doc.DocumentElement.FirstChild)
-                doc.Save(favXml)
+                ' A later import fills the user's "HTML" folder again instead of adding another.
+                If Not doc.DocumentElement.ChildNodes.Cast(Of XmlElement).Any(Function(f) f.GetAttribute("folderName").Equals("HTML") AndAlso dUserNameXml(f.GetAttribute("UserName")).Equals(My.Settings.CurrentUser)) Then
+                    Dim newFold As XmlElement = doc.CreateElement("Folder")
+                    newFold.SetAttribute("folderName", "HTML")
+                    newFold.SetAttribute("UserName", eUserNameXml(My.Settings.CurrentUser))
+                    doc.DocumentElement.InsertAfter(newFold, doc.DocumentElement.FirstChild)
+                    doc.Save(favXml)
+                End If
             End If
             For i As Integer = 1 To list.Count - 1
                 If Not Regex.IsMatch(list(i), "\<HR\>") Then 'escape <hr>
@@ -298,7 +301,7 @@ Public Class frmOrgFav
                         url = Regex.Match(list(i).Trim, "HREF=""[^""]*""").ToString
                         url = Regex.Replace(url, "HREF|""|=", "")
                         For Each folderFav As XmlElement In doc.DocumentElement.ChildNodes
-                            If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) Then
+                            If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso dUserNameXml(folderFav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) AndAlso Not folderFav.ChildNodes.Cast(Of XmlElement).Any(Function(f) f.GetAttribute("url").Equals(url)) Then
                                 Dim newFav As XmlElement = doc.CreateElement("item")
                                 newFav.SetAttribute("name", folderName)
                                 newFav.SetAttribute("url", url)
@@ -316,7 +319,7 @@ Public Class frmOrgFav
                             url = Regex.Match(list(i).Trim, "HREF=""[^""]*""").ToString
                             url = Regex.Replace(url, "HREF|""|=", "")
                             For Each folderFav As XmlElement In doc.DocumentElement.ChildNodes
-                                If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) Then
+                                If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso dUserNameXml(folderFav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) AndAlso Not folderFav.ChildNodes.Cast(Of XmlElement).Any(Function(f) f.GetAttribute("url").Equals(url)) Then
                                     Dim newFav As XmlElement = doc.CreateElement("item")
                                     newFav.SetAttribute("name", folderName)
                                     newFav.SetAttribute("url", url)

@@ -51,10 +51,10 @@ Public Class BookmarkHistoryTests
     End Function
 
     ''' <summary>Runs act on the form of type T once it shows (for dialogs shown with ShowDialog).</summary>
-    Friend Shared Function WhenShown(Of T As Form)(act As Action(Of T)) As IDisposable
+    Friend Shared Function WhenShown(Of T As Form)(act As Action(Of T), Optional fits As Func(Of T, Boolean) = Nothing) As IDisposable
         Dim tm As New System.Windows.Forms.Timer() With {.Interval = 50}
         AddHandler tm.Tick, Sub()
-                                Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (fits Is Nothing OrElse fits(x)))
                                 If f Is Nothing Then Return
                                 tm.Dispose()
                                 act(f)
@@ -90,6 +90,15 @@ Public Class BookmarkHistoryTests
             Dim b As Byte() = Text.Encoding.ASCII.GetBytes(user)
             Return Convert.ToBase64String(des.CreateEncryptor().TransformFinalBlock(b, 0, b.Length))
         End Using
+    End Function
+
+    ''' <summary>Answers the next Open/Save file dialog with the given path.</summary>
+    Friend Shared Function AnswerFile(file As String) As IDisposable
+        Return WhenShown(Of Form)(Sub(f)
+                                      Dim name = f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First()
+                                      name.Text = file
+                                      f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+                                  End Sub, Function(f) f.GetType().Name = "DialogForm")
     End Function
 
     ''' <summary>Raises a control's event as the control itself does (its OnX method).</summary>
@@ -252,6 +261,38 @@ Public Class BookmarkHistoryTests
                    Assert.NotNull(fav.SelectSingleNode("//item[@url='" & old & "']"))
                    Assert.Equal(1, fav.SelectNodes("//Folder[@folderName='Social']").Count)
                    Assert.Equal(5, fav.SelectNodes("//Folder[@folderName='Social']/item").Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImportHtmlBookmarksIntoTheUsersHtmlFolderOnce()
+        Dim theta As String = Page("Theta"), iota As String = Page("Iota")
+        Dim file As String = Path.Combine(Path.GetTempPath(), "bellanex-bookmarks.html")
+        IO.File.WriteAllLines(file, {"<!DOCTYPE NETSCAPE-Bookmark-file-1>", "<TITLE>Bookmarks</TITLE>", "<H1>Bookmarks</H1>", "<DL><p>",
+                                     "    <DT><H3 ADD_DATE=""1"">News</H3>", "    <DL><p>", "        <DT><A HREF=""" & theta & """ ADD_DATE=""1"">Theta</A>",
+                                     "    </DL><p>", "    <DT><A HREF=""" & iota & """>Iota</A>", "    <DD>About iota", "</DL><p>"})
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim fav = Xml("favorits.xml")
+                   Dim bobs = fav.CreateElement("Folder")
+                   bobs.SetAttribute("folderName", "HTML")
+                   bobs.SetAttribute("UserName", Enc("bob"))
+                   fav.DocumentElement.PrependChild(bobs)
+                   fav.Save(Data.Sys("favorits.xml"))
+                   For i As Integer = 1 To 2
+                       Modal(Of Bellanex.frmOrgFav)(Sub() Click(main, "ManageBookmarksToolStripMenuItem"),
+                           Sub(org)
+                               Using a = AnswerFile(file), w = AnswerMessageBoxes("OK")
+                                   Click(org, "btnImportHTML")
+                                   Assert.Empty(w.Messages)
+                               End Using
+                               Assert.Contains(Member(Of TreeView)(org, "tvFav").Nodes.Cast(Of TreeNode), Function(n) n.Text = "HTML")
+                           End Sub)
+                   Next
+                   Dim mine = Xml("favorits.xml").SelectNodes("//Folder[@folderName='HTML'][@UserName='" & Enc("sys") & "']")
+                   Assert.Equal(1, mine.Count)
+                   Assert.Equal({"Theta|" & theta, "Iota|" & iota}, mine(0).ChildNodes.Cast(Of XmlElement).Select(Function(i) i.GetAttribute("name") & "|" & i.GetAttribute("url")))
+                   Assert.False(Xml("favorits.xml").SelectSingleNode("//Folder[@UserName='" & Enc("bob") & "']").HasChildNodes)
                End Sub)
     End Sub
 End Class
