@@ -491,6 +491,42 @@ Public Class frmOrgFav
         btnRename.Enabled = True
     End Sub
 
+#Region "Move favorite to a Folder"
+    ' tvOnlyFav takes drops: a bookmark dragged onto a folder, onto a bookmark of a folder or onto
+    ' no node moves into that folder or to the top level.
+    Private Sub tvOnlyFav_ItemDrag(ByVal sender As Object, ByVal e As ItemDragEventArgs) Handles tvOnlyFav.ItemDrag
+        If Not CType(e.Item, TreeNode).ToolTipText.Equals(String.Empty) Then tvOnlyFav.DoDragDrop(e.Item, DragDropEffects.Move)
+    End Sub
+
+    Private Sub tvOnlyFav_DragOver(ByVal sender As Object, ByVal e As DragEventArgs) Handles tvOnlyFav.DragOver
+        e.Effect = DragDropEffects.Move
+    End Sub
+
+    Private Sub tvOnlyFav_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles tvOnlyFav.DragDrop
+        Dim tn As TreeNode = CType(e.Data.GetData(GetType(TreeNode)), TreeNode)
+        Dim target As TreeNode = tvOnlyFav.GetNodeAt(tvOnlyFav.PointToClient(New Point(e.X, e.Y)))
+        Dim folderName As String = String.Empty
+        If target IsNot Nothing Then folderName = If(target.ToolTipText.Equals(String.Empty), target.Text, If(target.Parent Is Nothing, String.Empty, target.Parent.Text))
+        Dim moveFav As New XmlDocument
+        moveFav.Load(favXml)
+        Dim fav As XmlElement = Nothing, folder As XmlElement = Nothing
+        For Each favFold As XmlElement In moveFav.DocumentElement.ChildNodes
+            If dUserNameXml(favFold.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
+                If favFold.GetAttribute("folderName").Equals(folderName) Then folder = favFold
+                For Each f As XmlElement In favFold.ChildNodes
+                    If f.GetAttribute("name").Equals(tn.Text) AndAlso f.GetAttribute("url").Equals(tn.ToolTipText) AndAlso dUserNameXml(f.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then fav = f
+                Next
+            End If
+        Next
+        If fav Is Nothing OrElse folder Is Nothing Then Return
+        folder.AppendChild(fav)
+        moveFav.Save(favXml)
+        Bellanex.frmMain.showFavorites()
+        Bellanex.frmMain.showFavOnLinkBar()
+        loadFav()
+    End Sub
+#End Region
+
 #End Region
 
 #Region "Manage Folder"

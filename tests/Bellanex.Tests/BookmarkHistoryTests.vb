@@ -295,4 +295,25 @@ Public Class BookmarkHistoryTests
                    Assert.False(Xml("favorits.xml").SelectSingleNode("//Folder[@UserName='" & Enc("bob") & "']").HasChildNodes)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub OrganiserMovesABookmarkIntoAFolderByDragAndDrop()
+        Dim url As String = Page("Kappa")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   main.addFavorit(url, "Kappa", "")
+                   Modal(Of Bellanex.frmOrgFav)(Sub() Click(main, "ManageBookmarksToolStripMenuItem"),
+                       Sub(org)
+                           Dim bookmarks = Member(Of TreeView)(org, "tvOnlyFav")
+                           Dim node = bookmarks.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Kappa")
+                           Dim social = bookmarks.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Social")
+                           Dim p As Point = bookmarks.PointToScreen(New Point(social.Bounds.X + 2, social.Bounds.Y + 2))
+                           Raise(bookmarks, "OnDragDrop", New DragEventArgs(New DataObject(node), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move))
+                       End Sub)
+                   Assert.NotNull(Xml("favorits.xml").SelectSingleNode("//Folder[@folderName='Social']/item[@url='" & url & "']"))
+                   Assert.Null(Xml("favorits.xml").SelectSingleNode("//Folder[@folderName='']/item"))
+                   Dim onBar = main.msBarFav.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Social")
+                   Assert.Contains(onBar.DropDownItems.Cast(Of ToolStripItem), Function(i) i.Text = "Kappa")
+               End Sub)
+    End Sub
 End Class
