@@ -217,7 +217,7 @@ Partial Public Class frmBrowser
         For Each s As XmlElement In doc.DocumentElement.ChildNodes()
             ' Removing the matched node changes ChildNodes under the running For Each, so the loop
             ' must end straight after the removal.
-            If s.GetAttribute("url").Equals(url.ToString) AndAlso dUserNameXml(item.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
+            If s.GetAttribute("url").Equals(url.ToString) AndAlso dUserNameXml(s.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                 ' Integer.Parse throws when an existing entry has no numeric "times" attribute,
                 ' and that exception is not caught here.
                 count = Integer.Parse(s.GetAttribute("times")) + 1

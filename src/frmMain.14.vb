@@ -200,6 +200,7 @@ Partial Public Class frmMain
                 ElseIf cboHistory.SelectedItem.Equals(cboString(2)) Then
                     Me.Cursor = Cursors.WaitCursor
                     For Each item As XmlElement In xdoc.DocumentElement.ChildNodes
+                        If Not dUserNameXml(item.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then Continue For
                         ' New Uri throws on a relative or malformed url, and the outer Catch then
                         ' ends the listing with whatever was built so far.
                         Dim urlNode As Uri = New Uri(item.GetAttribute("url"))

@@ -333,17 +333,9 @@ Partial Public Class frmMain
     Private Sub txtSearchTree_TextChanged(sender As Object, e As EventArgs) Handles txtSearchTree.TextChanged
         Try
             If txtSearchTree.Text.Length >= 3 Then
-                FindInTreeView(historyTreeView.Nodes(0).Nodes, txtSearchTree.Text.ToLower)
-                FindInTreeView(historyTreeView.Nodes(1).Nodes, txtSearchTree.Text.ToLower)
-                FindInTreeView(historyTreeView.Nodes(2).Nodes, txtSearchTree.Text.ToLower)
-                FindInTreeView(historyTreeView.Nodes(3).Nodes, txtSearchTree.Text.ToLower)
-                FindInTreeView(historyTreeView.Nodes(4).Nodes, txtSearchTree.Text.ToLower)
+                FindInTreeView(historyTreeView.Nodes, txtSearchTree.Text.ToLower)
             ElseIf txtSearchTree.Text.Length = 0 Then
-                PaintInTreeView(historyTreeView.Nodes(0).Nodes, txtSearchTree.Text.ToLower)
-                PaintInTreeView(historyTreeView.Nodes(1).Nodes, txtSearchTree.Text.ToLower)
-                PaintInTreeView(historyTreeView.Nodes(2).Nodes, txtSearchTree.Text.ToLower)
-                PaintInTreeView(historyTreeView.Nodes(3).Nodes, txtSearchTree.Text.ToLower)
-                PaintInTreeView(historyTreeView.Nodes(4).Nodes, txtSearchTree.Text.ToLower)
+                PaintInTreeView(historyTreeView.Nodes, txtSearchTree.Text.ToLower)
                 historyTreeView.CollapseAll()
             End If
 
@@ -361,7 +353,7 @@ Partial Public Class frmMain
                     tn.BackColor = System.Drawing.Color.Beige
                     tn.TreeView.SelectedNode = tn
                 Else
-                    tncoll.Remove(tn)
+                    tn.BackColor = System.Drawing.Color.White
                 End If
                 FindInTreeView(tn.Nodes, strNode)
             Next

@@ -316,4 +316,70 @@ Public Class BookmarkHistoryTests
                    Assert.Contains(onBar.DropDownItems.Cast(Of ToolStripItem), Function(i) i.Text = "Kappa")
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub VisitsAreRecordedOncePerUrlWithTimesAndLastVisit()
+        Dim a As String = Page("Lambda"), b As String = Page("Muon")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   IO.File.WriteAllText(Data.Sys("history.xml"), "<history><item url=""" & a & """ lastVisited=""" & CStr(Now.AddDays(-3)) & """ friendlyName=""Lambda"" UserName=""" & Enc("bob") & """ times=""7"" /></history>")
+                   For Each url In {a, b, a}
+                       Program.Go(main.getCurrentBrowser(), url)
+                   Next
+                   Dim rows = Xml("history.xml").DocumentElement.ChildNodes.Cast(Of XmlElement).ToList()
+                   Assert.Equal({a & "|2|sys", b & "|1|sys", a & "|7|bob"}, rows.Select(Function(r) r.GetAttribute("url") & "|" & r.GetAttribute("times") & "|" & If(r.GetAttribute("UserName") = Enc("bob"), "bob", "sys")))
+                   Assert.Equal(Today, Date.Parse(rows(0).GetAttribute("lastVisited")).Date)
+                   Assert.Equal("Lambda", rows(0).GetAttribute("friendlyName"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HistoryDockListsByDateVisitsAndSiteAndFindsWithoutRemoving()
+        Dim a As String = Page("Nubia"), b As String = Page("Xigma"), c As String = Page("Omicron")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim rows As New Text.StringBuilder("<history>")
+                   For Each r In {a & "|0|60|sys", b & "|1|3|sys", c & "|10|12|sys", "http://localhost:9/Pi.html|0|1|bob"}
+                       Dim f = r.Split("|"c)
+                       rows.Append("<item url=""" & f(0) & """ lastVisited=""" & CStr(Now.AddDays(-CInt(f(1)))) & """ friendlyName=""x"" UserName=""" & Enc(f(3)) & """ times=""" & f(2) & """ />")
+                   Next
+                   IO.File.WriteAllText(Data.Sys("history.xml"), rows.Append("</history>").ToString())
+                   main.tsBarFavorites.PerformClick()
+                   Dim tree = Member(Of TreeView)(main, "historyTreeView"), mode = Member(Of ComboBox)(main, "cboHistory")
+                   Assert.True(WaitFor(Function() tree.Nodes.Count > 0))
+                   Dim under = Function(i As Integer) String.Join(" ", tree.Nodes(i).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                   mode.SelectedIndex = 0
+                   Assert.Equal({"", c, "", b, a}, Enumerable.Range(0, 5).Select(under))
+                   mode.SelectedIndex = 3
+                   Assert.Equal({a, "", c, "", b}, Enumerable.Range(0, 5).Select(under))
+                   mode.SelectedIndex = 2
+                   Assert.Equal({"127.0.0.1"}, tree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                   Assert.Equal(a & " " & b & " " & c, under(0))
+                   main.txtSearchTree.Text = "xigma"
+                   Assert.Equal(3, tree.Nodes(0).Nodes.Count)
+                   Assert.Equal(Color.Beige, tree.Nodes(0).Nodes(1).BackColor)
+                   Assert.Equal(Color.White, tree.Nodes(0).Nodes(0).BackColor)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HistoryDockOpensAndDeletesAnEntry()
+        Dim a As String = Page("Rho"), b As String = Page("Sigma")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Program.Go(main.getCurrentBrowser(), a)
+                   Program.Go(main.getCurrentBrowser(), b)
+                   main.tsBarFavorites.PerformClick()
+                   Dim tree = Member(Of TreeView)(main, "historyTreeView")
+                   Assert.True(WaitFor(Function() tree.Nodes.Count > 0))
+                   Dim node = tree.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = a)
+                   Raise(tree, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 2, 0, 0))
+                   Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = a), "Double-click did not open the entry.")
+                   Raise(tree, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Right, 1, 0, 0))
+                   Click(main, "tsdeleteHistory")
+                   Assert.Null(Xml("history.xml").SelectSingleNode("//item[@url='" & a & "']"))
+                   Assert.NotNull(Xml("history.xml").SelectSingleNode("//item[@url='" & b & "']"))
+                   Assert.DoesNotContain(tree.Nodes(0).Nodes.Cast(Of TreeNode), Function(n) n.Text = a)
+               End Sub)
+    End Sub
 End Class
