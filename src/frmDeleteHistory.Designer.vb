@@ -63,7 +63,6 @@ Partial Class frmDeleteHistory
         'btnDelete
         '
         Me.btnDelete.BackColor = System.Drawing.Color.Transparent
-        Me.btnDelete.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnDelete.Dock = System.Windows.Forms.DockStyle.Right
         Me.btnDelete.FlatAppearance.BorderSize = 0
         Me.btnDelete.FlatStyle = System.Windows.Forms.FlatStyle.Flat

@@ -112,7 +112,7 @@ Public Class frmDeleteHistory
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
 
         If MessageBox.Show(t1 + vbNewLine + t2, t3, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            If cbHistory.Checked = True Then
+            If cbHistory.Checked = True AndAlso IO.File.Exists(historyXml) Then
                 If IO.File.Exists(historyXml) Then
                     loadXml.Load(historyXml)
                 End If
@@ -122,8 +122,9 @@ Public Class frmDeleteHistory
                     End If
                 Next
                 loadXml.Save(historyXml)
+                frmMain.deleteHistoryGecko()
             End If
-            If cbTmp.Checked = True Then
+            If cbTmp.Checked = True AndAlso IO.File.Exists(linksXml) Then
                 If IO.File.Exists(linksXml) Then
                     loadXml.Load(linksXml)
                 End If
@@ -136,9 +137,9 @@ Public Class frmDeleteHistory
                 'RunDll32.exe InetCpl.cpl,ClearMyTracksByProcess 16 to delete history from form data
                 'RunDll32.exe InetCpl.cpl,ClearMyTracksByProcess 8 to delete history
                 'RunDll32.exe InetCpl.cpl,ClearMyTracksByProcess 32 to delete passwords
-                Process.Start("rundll32.exe", "InetCpl.cpl,ClearMyTracksByProcess 8")
+                If Environment.OSVersion.Platform = PlatformID.Win32NT Then Process.Start("rundll32.exe", "InetCpl.cpl,ClearMyTracksByProcess 8")
             End If
-            If cbDownload.Checked = True Then
+            If cbDownload.Checked = True AndAlso IO.File.Exists(historyXmlDL) Then
                 If IO.File.Exists(historyXmlDL) Then
                     loadXml.Load(historyXmlDL)
                 End If
@@ -150,24 +151,23 @@ Public Class frmDeleteHistory
                 loadXml.Save(historyXmlDL)
             End If
             If cbFormData.Checked = True Then
-                Process.Start("rundll32.exe", "InetCpl.cpl,ClearMyTracksByProcess 16")
-                frmMain.deleteHistoryGecko()
+                If Environment.OSVersion.Platform = PlatformID.Win32NT Then Process.Start("rundll32.exe", "InetCpl.cpl,ClearMyTracksByProcess 16")
             End If
             If cbPass.Checked = True Then
-                Process.Start("rundll32.exe", "InetCpl.cpl,ClearMyTracksByProcess 32")
+                If Environment.OSVersion.Platform = PlatformID.Win32NT Then Process.Start("rundll32.exe", "InetCpl.cpl,ClearMyTracksByProcess 32")
             End If
-            If cbFav.Checked = False Then
+            If cbFav.Checked = False AndAlso IO.File.Exists(favXml) Then
                 If IO.File.Exists(favXml) Then
                     loadXml.Load(favXml)
                 End If
                 For Each el As XmlElement In loadXml.DocumentElement.ChildNodes()
-                    If el.GetAttribute("groupName").Equals("") Then
+                    If el.GetAttribute("folderName").Equals("") Then
                         For Each ell As XmlElement In el.ChildNodes().Cast(Of XmlElement)().ToList()
                             If dUserNameXml(ell.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                                 el.RemoveChild(ell)
                             End If
                         Next
-                    ElseIf el.GetAttribute("groupName").Equals(String.Empty) Then
+                    ElseIf el.GetAttribute("folderName").Equals(String.Empty) Then
                     Else
                         For Each ell As XmlElement In el.ChildNodes().Cast(Of XmlElement)().ToList()
                             If dUserNameXml(ell.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
@@ -178,7 +178,7 @@ Public Class frmDeleteHistory
                 Next
                 loadXml.Save(favXml)
             End If
-            If cbCookies.Checked = False Then
+            If cbCookies.Checked = True Then
                 frmMain.deleteCookies()
             End If
             If cbDefault.Checked = True Then
@@ -188,8 +188,8 @@ Public Class frmDeleteHistory
                     End If
                     createNewDef()
                 Else
-                    If File.Exists(My.Settings.CurrentUser + "Load.xml") Then
-                        File.Delete(My.Settings.CurrentUser + "Load.xml")
+                    If File.Exists(pathUser + "\" + My.Settings.CurrentUser + "Load.xml") Then
+                        File.Delete(pathUser + "\" + My.Settings.CurrentUser + "Load.xml")
                     End If
                     setVisibilityUser()
                 End If

@@ -706,22 +706,15 @@ Partial Public Class frmMain
     Friend Sub deleteCookies()
 
         If getCurrentBrowser() IsNot Nothing Then
-            ' The loop count is the length of the page's cookie string, not a number of cookies.
-            ' RemoveAll clears every cookie in the Gecko profile on the first pass. When the
-            ' page's cookie string is empty the body never runs and nothing is cleared for this
-            ' pane.
-            For index = 0 To getCurrentBrowser.Document.Cookie.Length - 1
-                Dim _cookieMgr = Gecko.Xpcom.QueryInterface(Of Gecko.nsICookieManager)(Gecko.Xpcom.GetService(Of Gecko.nsICookieManager)("@mozilla.org/cookiemanager;1"))
-                _cookieMgr.RemoveAll()
-            Next
+            ' RemoveAll clears every cookie in the Gecko profile, whatever page this pane shows.
+            Dim _cookieMgr = Gecko.Xpcom.QueryInterface(Of Gecko.nsICookieManager)(Gecko.Xpcom.GetService(Of Gecko.nsICookieManager)("@mozilla.org/cookiemanager;1"))
+            _cookieMgr.RemoveAll()
         End If
 
 
         If getCurrentBrowserSide() IsNot Nothing Then
-            For index = 0 To getCurrentBrowserSide.Document.Cookie.Length - 1
-                Dim _cookieMgr = Gecko.Xpcom.QueryInterface(Of Gecko.nsICookieManager)(Gecko.Xpcom.GetService(Of Gecko.nsICookieManager)("@mozilla.org/cookiemanager;1"))
-                _cookieMgr.RemoveAll()
-            Next
+            Dim _cookieMgr = Gecko.Xpcom.QueryInterface(Of Gecko.nsICookieManager)(Gecko.Xpcom.GetService(Of Gecko.nsICookieManager)("@mozilla.org/cookiemanager;1"))
+            _cookieMgr.RemoveAll()
         End If
 
     End Sub

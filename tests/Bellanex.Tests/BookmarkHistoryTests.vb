@@ -382,4 +382,42 @@ Public Class BookmarkHistoryTests
                    Assert.DoesNotContain(tree.Nodes(0).Nodes.Cast(Of TreeNode), Function(n) n.Text = a)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ClearBrowsingDataDoesWhatEachBoxSays()
+        Dim a As String = Page("Tau"), b As String = Page("Upsilon")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Program.Go(main.getCurrentBrowser(), a)
+                   main.addFavorit(a, "Tau", "")
+                   Dim bobs As String = "<item url=""" & a & """ lastVisited=""" & CStr(Now) & """ friendlyName=""x"" UserName=""" & Enc("bob") & """ times=""1"" Name=""x"" />"
+                   Dim history = Xml("history.xml")
+                   history.DocumentElement.InnerXml &= bobs
+                   history.Save(Data.Sys("history.xml"))
+                   Dim fav = Xml("favorits.xml")
+                   fav.DocumentElement.InnerXml &= "<Folder folderName="""" UserName=""" & Enc("bob") & """>" & bobs & "</Folder>"
+                   fav.Save(Data.Sys("favorits.xml"))
+                   IO.File.WriteAllText(Data.Sys("DLhistory.xml"), "<downloads><item UserName=""" & Enc("sys") & """ Name=""f.zip"" />" & bobs & "</downloads>")
+                   Dim jar = Function() CType(GetType(Gecko.GeckoWebBrowser).Assembly.GetType("Gecko.PageLoad").GetField("Cookies", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Net.CookieContainer)
+                   jar().Add(New Uri(a), New Net.Cookie("id", "1"))
+                   Program.Go(main.getCurrentBrowser(), b)
+                   Dim settings = Xml("settings.xml")
+                   settings.DocumentElement.ChildNodes(5).Attributes(0).Value = "about:blank"
+                   settings.Save(Data.Sys("settings.xml"))
+                   Using AnswerMessageBoxes("Yes")
+                       Modal(Of Bellanex.frmDeleteHistory)(Sub() Click(main, "msSideDeleteHistory"),
+                           Sub(f)
+                               Member(Of CheckBox)(f, "cbFav").Checked = False
+                               Click(f, "btnDelete")
+                           End Sub)
+                   End Using
+                   Assert.Equal({Enc("bob")}, Xml("history.xml").SelectNodes("//item/@UserName").Cast(Of XmlNode).Select(Function(n) n.Value))
+                   Assert.Equal({Enc("bob")}, Xml("DLhistory.xml").SelectNodes("//item/@UserName").Cast(Of XmlNode).Select(Function(n) n.Value))
+                   Assert.False(IO.File.Exists(Data.Sys("links.xml")), "A missing file was written under another file's name.")
+                   Assert.Equal({Enc("bob")}, Xml("favorits.xml").SelectNodes("//item/@UserName").Cast(Of XmlNode).Select(Function(n) n.Value))
+                   Assert.Equal("", jar().GetCookieHeader(New Uri(a)))
+                   Assert.False(main.getCurrentBrowser().CanGoBack)
+                   Assert.Equal("https://www.google.com/", Xml("settings.xml").DocumentElement.ChildNodes(5).Attributes(0).Value)
+               End Sub)
+    End Sub
 End Class
