@@ -420,4 +420,22 @@ Public Class BookmarkHistoryTests
                    Assert.Equal("https://www.google.com/", Xml("settings.xml").DocumentElement.ChildNodes(5).Attributes(0).Value)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub HistoryIsDeletedOnCloseWhenTheSettingIsOn()
+        Dim a As String = Page("Phi")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Program.Go(main.getCurrentBrowser(), a)
+                   Dim history = Xml("history.xml")
+                   history.DocumentElement.InnerXml &= "<item url=""" & a & """ lastVisited=""" & CStr(Now) & """ friendlyName=""x"" UserName=""" & Enc("bob") & """ times=""1"" />"
+                   history.Save(Data.Sys("history.xml"))
+                   Dim settings = Xml("settings.xml")
+                   settings.DocumentElement.ChildNodes(4).Attributes(0).Value = "True"
+                   settings.Save(Data.Sys("settings.xml"))
+                   Click(main, "btnTclose")
+                   Assert.False(main.Visible)
+                   Assert.Equal({Enc("bob")}, Xml("history.xml").SelectNodes("//item/@UserName").Cast(Of XmlNode).Select(Function(n) n.Value))
+               End Sub)
+    End Sub
 End Class
