@@ -69,12 +69,15 @@ Public Class frmTop5
                 If Me.dUserNameXml(element.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                     Dim i As Integer
                     Integer.TryParse(element.GetAttribute("times"), i)
-                    If i <= 100 And i >= 5 Then
-                        selectedt.Add(element.GetAttribute("times"))
-                        selectedu.Add(element.GetAttribute("url"))
-                    End If
+                    selectedt.Add(i.ToString())
+                    selectedu.Add(element.GetAttribute("url"))
                 End If
             Next
+            ' With fewer than five sites the last bars stay empty.
+            Do While selectedt.Count < 5
+                selectedt.Add("0")
+                selectedu.Add(String.Empty)
+            Loop
 
             Dim ranked = (From idx In Enumerable.Range(0, selectedt.Count) Order By CInt(selectedt(idx)) Descending Select idx).Take(5).Reverse().ToList()
             Dim t = From idx In ranked Select selectedt(idx)

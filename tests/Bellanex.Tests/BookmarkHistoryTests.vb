@@ -438,4 +438,24 @@ Public Class BookmarkHistoryTests
                    Assert.Equal({Enc("bob")}, Xml("history.xml").SelectNodes("//item/@UserName").Cast(Of XmlNode).Select(Function(n) n.Value))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub TopFiveShowsTheUsersMostVisitedSitesAndOpensOne()
+        Dim urls As String() = {Page("Alpha5"), Page("Beta5"), Page("Gamma5"), Page("Delta5")}
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim rows As New Text.StringBuilder("<history>")
+                   For Each r In {urls(0) & "|150|sys", urls(1) & "|1|sys", urls(2) & "|20|sys", urls(3) & "|3|sys", urls(1) & "|999|bob"}
+                       Dim f = r.Split("|"c)
+                       rows.Append("<item url=""" & f(0) & """ lastVisited=""" & CStr(Now) & """ friendlyName=""x"" UserName=""" & Enc(f(2)) & """ times=""" & f(1) & """ />")
+                   Next
+                   IO.File.WriteAllText(Data.Sys("history.xml"), rows.Append("</history>").ToString())
+                   Raise(Member(Of Button)(main.frmBrowsers(), "btnTop5"), "OnClick", EventArgs.Empty)
+                   Dim top = Shown(Of Bellanex.frmTop5)()
+                   Dim links = {"ll1", "ll2", "ll3", "ll4", "ll5"}.Select(Function(n) Member(Of LinkLabel)(top, n)).ToList()
+                   Assert.Equal({urls(0), urls(2), urls(3), urls(1), ""}, links.Select(Function(l) l.Text))
+                   Click(top, "ll2")
+                   Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = urls(2)))
+               End Sub)
+    End Sub
 End Class
