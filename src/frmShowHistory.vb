@@ -46,7 +46,6 @@ Public Class frmShowHistory
         InitializeComponent()
         'add the Translation function to translate the string
         translation()
-        showHistory()
     End Sub
     'geticon Images
     Private Function showIcon_Img(ByVal hostName As String) As Image
@@ -282,7 +281,7 @@ Public Class frmShowHistory
             Dim frmYESTERDAY As New frmIntoShowHistory
             frmYESTERDAY.lv1.Items.Clear()
             frmYESTERDAY.lv1.StateImageList = imgList
-            frmYESTERDAY.lblDate.Text = "Yesterdary, " & currentDate.AddDays(-1).ToLongDateString
+            frmYESTERDAY.lblDate.Text = "Yesterday, " & currentDate.AddDays(-1).ToLongDateString
             Dim frmWEEK As New frmIntoShowHistory
             frmWEEK.lv1.Items.Clear()
             frmWEEK.lv1.StateImageList = imgList
@@ -350,19 +349,19 @@ Public Class frmShowHistory
                     Me.Cursor = Cursors.Default
                 Next
                 If frmAllEarlier.lv1.Items.Count > 0 Then
-                    favTabPage.Controls.Add(frmAllEarlier.pnMajor)
+                    historyTabPage.Controls.Add(frmAllEarlier.pnMajor)
                 End If
                 If frMONTH.lv1.Items.Count > 0 Then
-                    favTabPage.Controls.Add(frMONTH.pnMajor)
+                    historyTabPage.Controls.Add(frMONTH.pnMajor)
                 End If
                 If frmWEEK.lv1.Items.Count > 0 Then
-                    favTabPage.Controls.Add(frmWEEK.pnMajor)
+                    historyTabPage.Controls.Add(frmWEEK.pnMajor)
                 End If
                 If frmYESTERDAY.lv1.Items.Count > 0 Then
-                    favTabPage.Controls.Add(frmYESTERDAY.pnMajor)
+                    historyTabPage.Controls.Add(frmYESTERDAY.pnMajor)
                 End If
                 If frmTODAY.lv1.Items.Count > 0 Then
-                    favTabPage.Controls.Add(frmTODAY.pnMajor)
+                    historyTabPage.Controls.Add(frmTODAY.pnMajor)
                 End If
             End If
         Catch ex As Exception
