@@ -627,7 +627,7 @@ Public Class frmAddSitesGroup
                 If File.Exists(GroupsXml) Then
                     Dim doc As New System.Xml.XmlDocument
                     doc.Load(GroupsXml)
-                    For Each item As ListViewItem In lv1.CheckedItems
+                    For Each item As ListViewItem In lv1.CheckedItems.Cast(Of ListViewItem)().ToList()
                         If item.Checked Then
                             For Each node As System.Xml.XmlElement In doc.DocumentElement.ChildNodes
 
@@ -658,7 +658,7 @@ Public Class frmAddSitesGroup
                 If File.Exists(userPath & My.Settings.CurrentUser & "Groups.xml") Then
                     Dim doc As New System.Xml.XmlDocument
                     doc.Load(userPath & My.Settings.CurrentUser & "Groups.xml")
-                    For Each item As ListViewItem In lv1.CheckedItems
+                    For Each item As ListViewItem In lv1.CheckedItems.Cast(Of ListViewItem)().ToList()
                         If item.Checked Then
                             For Each node As System.Xml.XmlElement In doc.DocumentElement.ChildNodes
 

@@ -1,0 +1,56 @@
+Imports System.Xml
+Imports Xunit
+Imports Bellanex.Tests.BookmarkHistoryTests
+
+' Site groups, the tab manager, the close-all-tabs dialog and the home page, tried from the main window.
+Public Class GroupTabTests
+
+    ''' <summary>The URLs the centre tabs show, the new-tab tab left out.</summary>
+    Private Shared Function CentreUrls(main As Bellanex.frmMain) As String()
+        Return main.tcCenter200.TabPages.Cast(Of TabPage).Take(main.tcCenter200.TabCount - 1).Select(Function(p) CType(p.Controls(0), Gecko.GeckoWebBrowser).Url.ToString()).ToArray()
+    End Function
+
+    ''' <summary>Picks a group in the dialog's combo as a user does (open the list, choose).</summary>
+    Private Shared Sub ChooseGroup(f As Form, name As String)
+        Dim cbo = Member(Of ComboBox)(f, "cboSitesGroup")
+        Raise(cbo, "OnDropDown", EventArgs.Empty)
+        cbo.SelectedItem = name
+    End Sub
+
+    <Fact>
+    Public Sub SiteGroupIsMadeFilledOpenedInTabsAndDeleted()
+        Dim a As String = Page("Groupone"), b As String = Page("Grouptwo")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Program.Go(main.getCurrentBrowser(), a)
+                   Click(main, "MyGroupsToolStripMenuItem")
+                   Dim g = Shown(Of Bellanex.frmAddSitesGroup)()
+                   Member(Of TextBox)(g, "txtGroupName").Text = "Work"
+                   Click(g, "btnAddGroupName")
+                   ChooseGroup(g, "Work")
+                   Click(g, "btnAddSiteToGroup")
+                   Member(Of TextBox)(g, "txtUrl").Text = b
+                   Member(Of TextBox)(g, "txtFriendlyName").Text = "Second"
+                   ChooseGroup(g, "Work")
+                   Click(g, "btnAddSiteToGroup")
+                   Dim items = Xml("AddGroups.xml").SelectNodes("//Groups[@groupName='Work']/item")
+                   Assert.Equal({"127.0.0.1|" & a, "Second|" & b}, items.Cast(Of XmlElement).Select(Function(i) i.GetAttribute("name") & "|" & i.GetAttribute("url")))
+                   Dim tv = Member(Of TreeView)(g, "tv1")
+                   tv.SelectedNode = tv.Nodes(0).Nodes("Work")
+                   Click(g, "btnOpenGroup")
+                   Assert.True(WaitFor(Function() CentreUrls(main).SequenceEqual({a, b})), String.Join(" ", CentreUrls(main)))
+                   Click(main, "MyGroupsToolStripMenuItem")
+                   g = Shown(Of Bellanex.frmAddSitesGroup)()
+                   tv = Member(Of TreeView)(g, "tv1")
+                   tv.SelectedNode = tv.Nodes(0).Nodes("Work")
+                   Using yes = AnswerMessageBoxes("Yes"), errors = AnswerMessageBoxes("OK")
+                       Click(g, "btnRemoveSite")
+                       Assert.Empty(Xml("AddGroups.xml").SelectNodes("//Groups[@groupName='Work']/item"))
+                       Click(g, "btnRemoveGroup")
+                       Assert.Empty(errors.Messages)
+                   End Using
+                   Assert.Null(Xml("AddGroups.xml").SelectSingleNode("//Groups[@groupName='Work']"))
+                   Assert.NotNull(Xml("AddGroups.xml").SelectSingleNode("//Groups[@groupName='Social']"))
+               End Sub)
+    End Sub
+End Class
