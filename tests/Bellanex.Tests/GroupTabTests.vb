@@ -53,4 +53,32 @@ Public Class GroupTabTests
                    Assert.NotNull(Xml("AddGroups.xml").SelectSingleNode("//Groups[@groupName='Social']"))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub StartUpGroupOpensItsSitesAtTheNextStart()
+        Dim a As String = Page("Morningone"), b As String = Page("Morningtwo")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Click(main, "MyGroupsToolStripMenuItem")
+                   Dim g = Shown(Of Bellanex.frmAddSitesGroup)()
+                   Member(Of TextBox)(g, "txtGroupName").Text = "Morning"
+                   Click(g, "btnAddGroupName")
+                   For Each url In {a, b}
+                       Member(Of TextBox)(g, "txtUrl").Text = url
+                       Member(Of TextBox)(g, "txtFriendlyName").Text = url
+                       ChooseGroup(g, "Morning")
+                       Click(g, "btnAddSiteToGroup")
+                   Next
+                   Dim tv = Member(Of TreeView)(g, "tv1")
+                   tv.SelectedNode = tv.Nodes(0).Nodes("Morning")
+                   Member(Of CheckBox)(g, "cbStartUp").Checked = True
+                   Using AnswerMessageBoxes("Yes")
+                       Click(g, "btnSave")
+                   End Using
+               End Sub)
+        Ui.Run(Sub()
+                   Dim main = Program.Start(keepData:=True)
+                   Assert.True(WaitFor(Function() CentreUrls(main).SequenceEqual({a, b})), String.Join(" ", CentreUrls(main)))
+               End Sub)
+    End Sub
 End Class
