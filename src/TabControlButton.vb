@@ -730,7 +730,7 @@ Public Class TabControlButton
     ''' </summary>
     Protected Overrides Sub OnSelecting(e As TabControlCancelEventArgs)
         MyBase.OnSelecting(e)
-        If e.Action = TabControlAction.Selecting AndAlso Not (e.TabPage Is Nothing) AndAlso Not e.TabPage.Enabled Then
+        If e.Action = TabControlAction.Selecting AndAlso Not (e.TabPage Is Nothing) AndAlso Not e.TabPage.Enabled AndAlso Me.Enabled Then
             e.Cancel = True
         Else
             frm2.Close()

@@ -63,6 +63,9 @@ Partial Public Class frmBrowser
         InitializeComponent()
         ' frmMain.frmBrowsers() finds the form of a tab through its page.
         NewTab.Tag = Me
+        ' The bar's handle is asked for below. Windows then makes the page's handle first; Mono does
+        ' not, and leaves the bar out of the page's window (an X error once the bar is shown).
+        Dim pageHandle As IntPtr = NewTab.Handle
         ChangeProgBarColor(pbCenter, frmBrowser.ProgressBarColor.Yellow)
         ' The UI culture is set before translation() runs, because every rm.GetString lookup there
         ' picks its language from Thread.CurrentThread.CurrentUICulture.

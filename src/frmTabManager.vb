@@ -93,7 +93,7 @@ Public Class frmTabManager
         Else
             myXmlDocument.Load(tabUrlXml)
             For Each newE As XmlElement In myXmlDocument.DocumentElement.ChildNodes
-                If newE.GetAttribute("tabNumber").Equals(number) Then
+                If newE.GetAttribute("tabNumber").Equals(CStr(number)) AndAlso newE.GetAttribute("side").Equals(side) Then
                     myXmlDocument.DocumentElement.RemoveChild(newE)
                 End If
             Next
@@ -722,6 +722,7 @@ Public Class frmTabManager
                         doc.DocumentElement.RemoveChild(newE)
                     End If
                 Next
+                doc.Save(tabUrlXml)
                 ' removeSideRdm reads tcSide200.SelectedIndex, so it must run before closeTabSide
                 ' changes the selection.
                 removeSideRdm()
@@ -768,6 +769,7 @@ Public Class frmTabManager
                         doc.DocumentElement.RemoveChild(newE)
                     End If
                 Next
+                doc.Save(tabUrlXml)
                 ' removeRdm takes the selected index now, before closeTab changes which tab is
                 ' selected.
                 removeRdm(frmMain.tcCenter200.SelectedIndex)
@@ -939,9 +941,13 @@ Public Class frmTabManager
         lblSaved.Visible = False
     End Sub
 
+    ''' <summary>
+    ''' Not disposed here: under Mono a form that disposes itself while its ShowDialog ends stays the
+    ''' active form, and a drop-down made then (by a tab opened from this dialog that finishes
+    ''' loading) throws and ends the program.
+    ''' </summary>
     Private Sub frmTabManager_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If Not Me Is Nothing Then
-            MyBase.Dispose()
             MyGCCollect.collectMe(Me)
         End If
     End Sub

@@ -17,6 +17,12 @@ Public Class GroupTabTests
         cbo.SelectedItem = name
     End Sub
 
+    ''' <summary>Selects one item of a list as a click does (the others lose their selection).</summary>
+    Private Shared Sub Pick(list As ListView, index As Integer)
+        list.SelectedItems.Clear()
+        list.Items(index).Selected = True
+    End Sub
+
     <Fact>
     Public Sub SiteGroupIsMadeFilledOpenedInTabsAndDeleted()
         Dim a As String = Page("Groupone"), b As String = Page("Grouptwo")
@@ -79,6 +85,34 @@ Public Class GroupTabTests
         Ui.Run(Sub()
                    Dim main = Program.Start(keepData:=True)
                    Assert.True(WaitFor(Function() CentreUrls(main).SequenceEqual({a, b})), String.Join(" ", CentreUrls(main)))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TabManagerListsTabsWithThumbnailsOpensOneAndRemovesOne()
+        Dim a As String = Page("Tabone"), b As String = Page("Tabtwo")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Program.Go(main.getCurrentBrowser(), a)
+                   main.addNewTab()
+                   Program.Go(main.getCurrentBrowser(), b)
+                   Modal(Of Bellanex.frmTabManager)(Sub() Click(main, "TabManagerToolStripMenuItem"),
+                       Sub(m)
+                           Dim list = Member(Of ListView)(m, "lv1")
+                           Assert.Equal({"Tabone|" & a, "Tabtwo|" & b}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.ToolTipText))
+                           Assert.True(list.Items.Cast(Of ListViewItem).All(Function(i) Member(Of ImageList)(m, "imgList").Images.ContainsKey("127.0.0.1") AndAlso i.ImageIndex = Member(Of ImageList)(m, "imgList").Images.IndexOfKey("127.0.0.1")))
+                           Pick(list, 0)
+                           Assert.Equal(0, main.tcCenter200.SelectedIndex)
+                           Click(m, "OpenNewTabToolStripMenuItem")
+                       End Sub)
+                   Assert.Equal({a, b, a}, CentreUrls(main))
+                   Modal(Of Bellanex.frmTabManager)(Sub() Click(main, "TabManagerToolStripMenuItem"),
+                       Sub(m)
+                           Pick(Member(Of ListView)(m, "lv1"), 1)
+                           Click(m, "btnDelete")
+                       End Sub)
+                   Assert.Equal({a, a}, CentreUrls(main))
+                   Assert.Null(Xml("tabUrl.xml").SelectSingleNode("//link[@url='" & b & "']"))
                End Sub)
     End Sub
 End Class
