@@ -133,6 +133,7 @@ Public Class BookmarkHistoryTests
                        main.tsbtnFav.PerformClick()
                        Dim inMenu = main.ListaDeFavoritosToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Work")
                        Assert.Equal("Alpha page", inMenu.DropDownItems(0).Text)
+                       main.tsbtnFav.DropDown.Close()
                        main.tsBarFavorites.PerformClick()
                        Assert.True(WaitFor(Function() main.favTreeView.Nodes.Count > 0))
                        Dim inDock = main.favTreeView.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Work")

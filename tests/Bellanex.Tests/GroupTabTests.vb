@@ -115,4 +115,34 @@ Public Class GroupTabTests
                    Assert.Null(Xml("tabUrl.xml").SelectSingleNode("//link[@url='" & b & "']"))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub CloseAllTabsDialogClosesTheCurrentTabOrAllAndRemembers()
+        Dim a As String = Page("Closeone"), b As String = Page("Closetwo")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Program.Go(main.getCurrentBrowser(), a)
+                   main.addNewTab()
+                   Program.Go(main.getCurrentBrowser(), b)
+                   Modal(Of Bellanex.frmCloseAllTab)(Sub() Click(main, "btnTclose"),
+                       Sub(f)
+                           Member(Of CheckBox)(f, "cb1").Checked = True
+                           Click(f, "btnCloseCurrent")
+                       End Sub)
+                   Assert.Equal({a}, CentreUrls(main))
+                   Assert.Equal("True", Xml("settings.xml").DocumentElement.ChildNodes(7).Attributes(0).Value)
+                   main.addNewTab()
+                   Click(main, "btnTclose")
+                   Assert.Empty(Application.OpenForms.OfType(Of Bellanex.frmCloseAllTab)())
+                   Assert.True(Shown(Of Bellanex.frmAds)().Visible)
+                   Assert.False(main.Visible)
+               End Sub)
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   main.addNewTab()
+                   Modal(Of Bellanex.frmCloseAllTab)(Sub() Click(main, "btnTclose"), Sub(f) Click(f, "btnCloseAll"))
+                   Assert.True(Shown(Of Bellanex.frmAds)().Visible)
+                   Assert.Equal("False", Xml("settings.xml").DocumentElement.ChildNodes(7).Attributes(0).Value)
+               End Sub)
+    End Sub
 End Class
