@@ -128,6 +128,7 @@ Public Class frmAddFavorites
     End Sub
 
     Private Sub cbAddToGroup_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbAddToGroup.CheckedChanged
+        If Not cbAddToGroup.Checked Then Return
         Dim f As New frmAddSitesGroup
         f.url = txtURL.Text
         f.nameSite = txtWebSite.Text

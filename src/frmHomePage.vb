@@ -121,6 +121,8 @@ Public Class frmHomePage
     Private Sub cbAddToGroup_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbAddToGroup.CheckedChanged
         If cbAddToGroup.Checked = True Then
             Dim addGroup As New frmAddSitesGroup
+            addGroup.url = wB.Url.ToString
+            addGroup.nameSite = wB.Url.Host
             ' This is modal. When the group dialog returns, this dialog closes without saving a
             ' homepage choice.
             addGroup.ShowDialog(Me)

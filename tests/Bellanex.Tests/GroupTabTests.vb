@@ -145,4 +145,32 @@ Public Class GroupTabTests
                    Assert.Equal("False", Xml("settings.xml").DocumentElement.ChildNodes(7).Attributes(0).Value)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub HomePageFromTheCurrentPageOrBlankIsUsedByTheHomeButtonAndTheNextStart()
+        Dim home As String = Page("Homeward"), other As String = Page("Elsewhere")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Program.Go(main.getCurrentBrowser(), home)
+                   Modal(Of Bellanex.frmHomePage)(Sub() Click(main, "tsNavigatorHomeChange"),
+                       Sub(f)
+                           f.rb3.Checked = True
+                           f.btnOK.PerformClick()
+                       End Sub)
+                   Assert.Equal("about:blank", Xml("settings.xml").DocumentElement.ChildNodes(5).Attributes(0).Value)
+                   Modal(Of Bellanex.frmHomePage)(Sub() Click(main, "tsNavigatorHomeChange"),
+                       Sub(f)
+                           f.rb1.Checked = True
+                           f.btnOK.PerformClick()
+                       End Sub)
+                   Program.Go(main.getCurrentBrowser(), other)
+                   Click(main, "msSideGoHomePage")
+                   Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = home))
+               End Sub)
+        Ui.Run(Sub()
+                   Dim main = Program.Start(keepData:=True)
+                   Click(main, "tsNavigatorHomePage")
+                   Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = home))
+               End Sub)
+    End Sub
 End Class
