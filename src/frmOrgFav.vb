@@ -643,8 +643,8 @@ Public Class frmOrgFav
         Try
             For Each d As String In Directory.GetDirectories(dir)
                 'check if Directory is older than the current version
-                Dim varDirCont As String = Path.GetFileName(d)
-                If CInt(varDirCont.Replace(".", "")) < CInt(GetType(frmOrgFav).Assembly.GetName().Version.ToString().Replace(".", "")) Then
+                Dim varDirCont As Version = Nothing
+                If Version.TryParse(Path.GetFileName(d), varDirCont) AndAlso varDirCont < GetType(frmOrgFav).Assembly.GetName().Version Then
                     For Each f As String In Directory.GetFiles(d, "favorits.xml", SearchOption.AllDirectories)
                         If f.Contains("favorits.xml") Then
                             If File.Exists(temporaryFileName) Then

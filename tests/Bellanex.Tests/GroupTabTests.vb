@@ -111,6 +111,7 @@ Public Class GroupTabTests
                            Pick(Member(Of ListView)(m, "lv1"), 1)
                            Click(m, "btnDelete")
                        End Sub)
+                   Application.RaiseIdle(EventArgs.Empty)
                    Assert.Equal({a, a}, CentreUrls(main))
                    Assert.Null(Xml("tabUrl.xml").SelectSingleNode("//link[@url='" & b & "']"))
                End Sub)
@@ -129,6 +130,7 @@ Public Class GroupTabTests
                            Member(Of CheckBox)(f, "cb1").Checked = True
                            Click(f, "btnCloseCurrent")
                        End Sub)
+                   Application.RaiseIdle(EventArgs.Empty)
                    Assert.Equal({a}, CentreUrls(main))
                    Assert.Equal("True", Xml("settings.xml").DocumentElement.ChildNodes(7).Attributes(0).Value)
                    main.addNewTab()
