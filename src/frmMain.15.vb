@@ -168,9 +168,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub openInNewWindowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles openInNewWindowToolStripMenuItem.Click
-        Dim newWindow As New frmMain
-        newWindow.Show()
-        newWindow.getCurrentBrowser().Navigate(adress)
+        ' A new window is a new process, as the other "new window" items start it; the address is
+        ' handed on as its argument.
+        Process.Start(New ProcessStartInfo With {.FileName = Path.Combine(Environment.CurrentDirectory, "bellanex.exe"), .Arguments = """" & adress & """"})
     End Sub
 
     Private Sub deleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles deleteToolStripMenuItem.Click
@@ -231,9 +231,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub AbrirEnVentanaAbajoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirEnVentanaAbajoToolStripMenuItem.Click
-        Dim newWindow As New frmMain
-        newWindow.Show()
-        newWindow.getCurrentBrowser().Navigate(adress)
+        ' A new window is a new process, as the other "new window" items start it; the address is
+        ' handed on as its argument.
+        Process.Start(New ProcessStartInfo With {.FileName = Path.Combine(Environment.CurrentDirectory, "bellanex.exe"), .Arguments = """" & adress & """"})
     End Sub
 
     Private Sub AbrirEnVentanaArribaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirEnVentanaArribaToolStripMenuItem.Click
