@@ -168,9 +168,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub openInNewWindowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles openInNewWindowToolStripMenuItem.Click
-        Dim newWindow As New frmMain
-        newWindow.Show()
-        newWindow.getCurrentBrowser().Navigate(adress)
+        ' A new window is a new process, as the other "new window" items start it; the address is
+        ' handed on as its argument.
+        Process.Start(New ProcessStartInfo With {.FileName = Path.Combine(Environment.CurrentDirectory, "bellanex.exe"), .Arguments = """" & adress & """"})
     End Sub
 
     Private Sub deleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles deleteToolStripMenuItem.Click
@@ -185,6 +185,7 @@ Partial Public Class frmMain
 
     Private Sub AbrirEnVentanaLadoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirEnVentanaLadoToolStripMenuItem.Click
         AbrirVentanaLado()
+        getCurrentBrowserSide().Navigate(adress)
     End Sub
 
     Private Sub openInNewWindowToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles openInNewWindowToolStripMenuItem2.Click
@@ -230,13 +231,14 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub AbrirEnVentanaAbajoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirEnVentanaAbajoToolStripMenuItem.Click
-        Dim newWindow As New frmMain
-        newWindow.Show()
-        newWindow.getCurrentBrowser().Navigate(adress)
+        ' A new window is a new process, as the other "new window" items start it; the address is
+        ' handed on as its argument.
+        Process.Start(New ProcessStartInfo With {.FileName = Path.Combine(Environment.CurrentDirectory, "bellanex.exe"), .Arguments = """" & adress & """"})
     End Sub
 
     Private Sub AbrirEnVentanaArribaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirEnVentanaArribaToolStripMenuItem.Click
         AbrirVentanaLado()
+        getCurrentBrowserSide().Navigate(adress)
     End Sub
 
 #End Region

@@ -284,11 +284,14 @@ Public Class frmOrgFav
             Dim doc As New XmlDocument
             If File.Exists(favXml) Then
                 doc.Load(favXml)
-                Dim newFold As XmlElement = doc.CreateElement("Folder")
-                newFold.SetAttribute("folderName", "HTML")
-                newFold.SetAttribute("UserName", eUserNameXml(My.Settings.CurrentUser))
-                doc.DocumentElement.InsertAfter(newFold, doc.DocumentElement.FirstChild)
-                doc.Save(favXml)
+                ' A later import fills the user's "HTML" folder again instead of adding another.
+                If Not doc.DocumentElement.ChildNodes.Cast(Of XmlElement).Any(Function(f) f.GetAttribute("folderName").Equals("HTML") AndAlso dUserNameXml(f.GetAttribute("UserName")).Equals(My.Settings.CurrentUser)) Then
+                    Dim newFold As XmlElement = doc.CreateElement("Folder")
+                    newFold.SetAttribute("folderName", "HTML")
+                    newFold.SetAttribute("UserName", eUserNameXml(My.Settings.CurrentUser))
+                    doc.DocumentElement.InsertAfter(newFold, doc.DocumentElement.FirstChild)
+                    doc.Save(favXml)
+                End If
             End If
             For i As Integer = 1 To list.Count - 1
                 If Not Regex.IsMatch(list(i), "\<HR\>") Then 'escape <hr>
@@ -298,7 +301,7 @@ Public Class frmOrgFav
                         url = Regex.Match(list(i).Trim, "HREF=""[^""]*""").ToString
                         url = Regex.Replace(url, "HREF|""|=", "")
                         For Each folderFav As XmlElement In doc.DocumentElement.ChildNodes
-                            If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) Then
+                            If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso dUserNameXml(folderFav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) AndAlso Not folderFav.ChildNodes.Cast(Of XmlElement).Any(Function(f) f.GetAttribute("url").Equals(url)) Then
                                 Dim newFav As XmlElement = doc.CreateElement("item")
                                 newFav.SetAttribute("name", folderName)
                                 newFav.SetAttribute("url", url)
@@ -316,7 +319,7 @@ Public Class frmOrgFav
                             url = Regex.Match(list(i).Trim, "HREF=""[^""]*""").ToString
                             url = Regex.Replace(url, "HREF|""|=", "")
                             For Each folderFav As XmlElement In doc.DocumentElement.ChildNodes
-                                If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) Then
+                                If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso dUserNameXml(folderFav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) AndAlso Not folderFav.ChildNodes.Cast(Of XmlElement).Any(Function(f) f.GetAttribute("url").Equals(url)) Then
                                     Dim newFav As XmlElement = doc.CreateElement("item")
                                     newFav.SetAttribute("name", folderName)
                                     newFav.SetAttribute("url", url)
@@ -421,7 +424,7 @@ Public Class frmOrgFav
                     For Each favFold As XmlElement In updateFav.DocumentElement.ChildNodes
                         If Not favFold.GetAttribute("folderName").Equals(String.Empty) OrElse favFold.GetAttribute("folderName").Equals(String.Empty) Then
                             For Each fav As XmlElement In favFold.ChildNodes
-                                If fav.GetAttribute("name").Equals(tn.Text) AndAlso fav.GetAttribute("url").Equals(tn.ToolTipText) Then
+                                If fav.GetAttribute("name").Equals(tn.Text) AndAlso fav.GetAttribute("url").Equals(tn.ToolTipText) AndAlso dUserNameXml(fav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                                     fav.SetAttribute("name", newLabelFav)
                                     Exit For
                                 End If
@@ -448,7 +451,7 @@ Public Class frmOrgFav
             For Each favFold As XmlElement In favDelXml.DocumentElement.ChildNodes
                 If Not favFold.GetAttribute("folderName").Equals(String.Empty) OrElse favFold.GetAttribute("folderName").Equals(String.Empty) Then
                     For Each fav As XmlElement In favFold.ChildNodes
-                        If fav.GetAttribute("name").Equals(tn.Text) AndAlso fav.GetAttribute("url").Equals(tn.ToolTipText) Then
+                        If fav.GetAttribute("name").Equals(tn.Text) AndAlso fav.GetAttribute("url").Equals(tn.ToolTipText) AndAlso dUserNameXml(fav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                             favFold.RemoveChild(fav)
                             tvFav.Nodes.Remove(tn)
                             Exit For
@@ -488,6 +491,42 @@ Public Class frmOrgFav
         btnRename.Enabled = True
     End Sub
 
+#Region "Move favorite to a Folder"
+    ' tvOnlyFav takes drops: a bookmark dragged onto a folder, onto a bookmark of a folder or onto
+    ' no node moves into that folder or to the top level.
+    Private Sub tvOnlyFav_ItemDrag(ByVal sender As Object, ByVal e As ItemDragEventArgs) Handles tvOnlyFav.ItemDrag
+        If Not CType(e.Item, TreeNode).ToolTipText.Equals(String.Empty) Then tvOnlyFav.DoDragDrop(e.Item, DragDropEffects.Move)
+    End Sub
+
+    Private Sub tvOnlyFav_DragOver(ByVal sender As Object, ByVal e As DragEventArgs) Handles tvOnlyFav.DragOver
+        e.Effect = DragDropEffects.Move
+    End Sub
+
+    Private Sub tvOnlyFav_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles tvOnlyFav.DragDrop
+        Dim tn As TreeNode = CType(e.Data.GetData(GetType(TreeNode)), TreeNode)
+        Dim target As TreeNode = tvOnlyFav.GetNodeAt(tvOnlyFav.PointToClient(New Point(e.X, e.Y)))
+        Dim folderName As String = String.Empty
+        If target IsNot Nothing Then folderName = If(target.ToolTipText.Equals(String.Empty), target.Text, If(target.Parent Is Nothing, String.Empty, target.Parent.Text))
+        Dim moveFav As New XmlDocument
+        moveFav.Load(favXml)
+        Dim fav As XmlElement = Nothing, folder As XmlElement = Nothing
+        For Each favFold As XmlElement In moveFav.DocumentElement.ChildNodes
+            If dUserNameXml(favFold.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
+                If favFold.GetAttribute("folderName").Equals(folderName) Then folder = favFold
+                For Each f As XmlElement In favFold.ChildNodes
+                    If f.GetAttribute("name").Equals(tn.Text) AndAlso f.GetAttribute("url").Equals(tn.ToolTipText) AndAlso dUserNameXml(f.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then fav = f
+                Next
+            End If
+        Next
+        If fav Is Nothing OrElse folder Is Nothing Then Return
+        folder.AppendChild(fav)
+        moveFav.Save(favXml)
+        Bellanex.frmMain.showFavorites()
+        Bellanex.frmMain.showFavOnLinkBar()
+        loadFav()
+    End Sub
+#End Region
+
 #End Region
 
 #Region "Manage Folder"
@@ -517,7 +556,7 @@ Public Class frmOrgFav
                         If File.Exists(favXml) Then
                             updateFolder.Load(favXml)
                             For Each favFold As XmlElement In updateFolder.DocumentElement.ChildNodes
-                                If favFold.GetAttribute("folderName").Equals(lastLabel) Then
+                                If favFold.GetAttribute("folderName").Equals(lastLabel) AndAlso dUserNameXml(favFold.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                                     favFold.SetAttribute("folderName", newLabel)
                                 End If
                             Next
@@ -541,7 +580,7 @@ Public Class frmOrgFav
             delFolder = New XmlDocument
             delFolder.Load(favXml)
             For Each favFold As XmlElement In delFolder.DocumentElement.ChildNodes
-                If favFold.GetAttribute("folderName").Equals(tvFav.SelectedNode.Text) Then
+                If favFold.GetAttribute("folderName").Equals(tvFav.SelectedNode.Text) AndAlso dUserNameXml(favFold.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                     delFolder.DocumentElement.RemoveChild(favFold)
                     tvFav.Nodes.Remove(tvFav.SelectedNode)
                 End If
@@ -601,18 +640,18 @@ Public Class frmOrgFav
 
 #Region "Restore bookmarks"
     Friend Function dirSearch(ByVal dir As String) As Boolean
-        Dim temporaryFileName As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Data\Sys\favorits.xml"
         Try
             For Each d As String In Directory.GetDirectories(dir)
                 'check if Directory is older than the current version
-                Dim varDirCont As String = d.Remove(0, d.Length - 8)
-                If CInt(varDirCont.Replace(".", "")) < CInt(Application.ProductVersion.Replace(".", "")) Then
+                Dim varDirCont As Version = Nothing
+                If Version.TryParse(Path.GetFileName(d), varDirCont) AndAlso varDirCont < GetType(frmOrgFav).Assembly.GetName().Version Then
                     For Each f As String In Directory.GetFiles(d, "favorits.xml", SearchOption.AllDirectories)
                         If f.Contains("favorits.xml") Then
                             If File.Exists(temporaryFileName) Then
                                 File.Delete(temporaryFileName)
                             End If
                             File.Copy(f, temporaryFileName)
+                            mergeFav()
                         End If
                     Next
                 End If
@@ -622,6 +661,31 @@ Public Class frmOrgFav
         End Try
         Return True
     End Function
+
+    ' The copy in tempFav.xml joins the live file: its folders are matched by name and user, and
+    ' only the bookmarks the live file lacks are added.
+    Private Sub mergeFav()
+        If Not File.Exists(favXml) Then
+            File.Copy(temporaryFileName, favXml)
+            Return
+        End If
+        Dim oldFav As New XmlDocument, liveFav As New XmlDocument
+        oldFav.Load(temporaryFileName)
+        liveFav.Load(favXml)
+        For Each oldFold As XmlElement In oldFav.DocumentElement.ChildNodes
+            Dim liveFold As XmlElement = Nothing
+            For Each favFold As XmlElement In liveFav.DocumentElement.ChildNodes
+                If favFold.GetAttribute("folderName").Equals(oldFold.GetAttribute("folderName")) AndAlso favFold.GetAttribute("UserName").Equals(oldFold.GetAttribute("UserName")) Then liveFold = favFold
+            Next
+            If liveFold Is Nothing Then liveFold = liveFav.DocumentElement.AppendChild(liveFav.ImportNode(oldFold, False))
+            For Each oldItem As XmlElement In oldFold.ChildNodes
+                If Not liveFold.ChildNodes.Cast(Of XmlElement).Any(Function(fav) fav.GetAttribute("url").Equals(oldItem.GetAttribute("url")) AndAlso fav.GetAttribute("UserName").Equals(oldItem.GetAttribute("UserName"))) Then
+                    liveFold.AppendChild(liveFav.ImportNode(oldItem, True))
+                End If
+            Next
+        Next
+        liveFav.Save(favXml)
+    End Sub
 #End Region
 
     Private Sub btnImportHTML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImportHTML.Click
@@ -629,7 +693,7 @@ Public Class frmOrgFav
     End Sub
 
     Private Sub btnRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestore.Click
-        Dim varDir As String = System.Environment.ExpandEnvironmentVariables("%AppData%\Telvilix\Bellanex SE")
+        Dim varDir As String = Directory.GetParent(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData).FullName
         If MessageBox.Show(t7, t8, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.No Then
             If dirSearch(varDir) Then
                 loadFav()
