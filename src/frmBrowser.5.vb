@@ -103,7 +103,7 @@ Partial Public Class frmBrowser
         AddHandler _nWb.Navigated, AddressOf GeckoWb_Navigated
         AddHandler _nWb.DomContextMenu, AddressOf GeckoWb_ContextMenu
         AddHandler _nWb.NSSError, AddressOf gwBrowser_NSSError
-        AddHandler LauncherDialog.Download, AddressOf geckoDetect_download
+        AddHandler LauncherDialog.Download, Sub(s, ev) If s Is _nWb Then geckoDetect_download(s, ev)
         AddHandler _nWb.DomClick, AddressOf GeckoWb_MouseDown
         AddHandler _nWb.DomMouseOver, AddressOf GekoWB_MouseOver
         AddHandler _nWb.DomMouseScroll, AddressOf gwBrowser_MouseScroll
@@ -433,7 +433,7 @@ Partial Public Class frmBrowser
                 e.Cancel = True : Return
             End If
             For Each item In My.Settings.popUpSiteCol
-                If item.Contains(hostName) Then
+                If g1.Url.AbsoluteUri.Contains(item) Then
                     If My.Settings.popUpTab Then
                         frmMain.addNewTabMenuCenter(e.Uri)
                         e.Cancel = True : Return
@@ -467,10 +467,10 @@ Partial Public Class frmBrowser
                 frmOnlineSearch.Close()
             End If
             For Each BlockUrl In My.Settings.BlockedSites
-                If e.Uri.Host.Contains(BlockUrl) Then
+                If e.Uri.AbsoluteUri.Contains(BlockUrl) Then
                     pbCenter.Visible = False
                     e.Cancel = True
-                    g1.Navigate(My.Resources.Blocked)
+                    g1.Navigate("file://" + Path.Combine(Environment.CurrentDirectory, My.Resources.Blocked))
                     translateHomePage(g1) : Return
                 End If
             Next

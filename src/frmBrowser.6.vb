@@ -157,12 +157,12 @@ Partial Public Class frmBrowser
             Return True
         Else
 
-            ' The first image whose parent's href equals the status text exactly wins, and its src
-            ' is used.
+            ' The first image whose parent's href, made absolute like the status text, equals it
+            ' wins, and its absolute src is used.
             For Each element In _webBrowser.Document.Images
 
-                If st.Equals(element.ParentElement.GetAttribute("href")) Then
-                    valueKey = element.GetAttribute("src")
+                If st.Equals(New Uri(_webBrowser.Url, element.ParentElement.GetAttribute("href")).AbsoluteUri) Then
+                    valueKey = New Uri(_webBrowser.Url, element.GetAttribute("src")).AbsoluteUri
 
                     Return True
 
@@ -193,8 +193,8 @@ Partial Public Class frmBrowser
     ''' <summary>
     ''' Every handler wired here works on g1, not on the browser passed in, so wiring a different
     ''' browser makes its events update g1's controls. Calling this twice on the same browser makes
-    ''' each event run twice. LauncherDialog.Download is a shared event, so each call adds one more
-    ''' download handler.
+    ''' each event run twice. LauncherDialog.Download is a shared event: each tab's handler takes
+    ''' only the downloads of its own browser.
     ''' </summary>
     Public Sub handlerSide(ByVal _webBrowser As GeckoWebBrowser)
         AddHandler _webBrowser.DocumentCompleted, AddressOf GeckoWbSide_DocumentCompleted
@@ -212,7 +212,7 @@ Partial Public Class frmBrowser
         AddHandler _webBrowser.NSSError, AddressOf gwBrowserSide_NSSError
         AddHandler _webBrowser.DomMouseScroll, AddressOf gwBrowserSide_MouseScroll
         AddHandler _webBrowser.DomKeyDown, AddressOf gwBrowserSide_KeyDown
-        AddHandler LauncherDialog.Download, AddressOf geckoDetect_download
+        AddHandler LauncherDialog.Download, Sub(s, ev) If s Is _webBrowser Then geckoDetect_download(s, ev)
         ' DomClick goes to this Side handler, not to GeckoWb_MouseDown.
         AddHandler _webBrowser.DomClick, AddressOf GeckoWbSide_MouseDown
         AddHandler _webBrowser.DomMouseOver, AddressOf GekoWB_MouseOver
@@ -242,15 +242,14 @@ Partial Public Class frmBrowser
         If My.Settings.zoomedImage = True Then
             If parseImageStatus(g1.StatusText, g1) = True Then
                 frmOverImage.StartPosition = FormStartPosition.Manual
-                frmOverImage.Location = New Point(e.ClientX, e.ClientY)
+                frmOverImage.Location = DirectCast(sender, Control).PointToScreen(New Point(e.ClientX, e.ClientY))
                 ' A hover over an image link arms a 3000 ms delay. Any other hover closes the
-                ' preview.
+                ' preview when it shows.
                 tmImage.Interval = 3000
                 tmImage.Start()
             Else
 
-                frmOverImage.Close()
-                frmOverImage.Dispose()
+                If frmOverImage.Visible Then frmOverImage.Close()
 
             End If
         End If
@@ -285,11 +284,11 @@ Partial Public Class frmBrowser
 
         txtUrl.Text = NewTab.Text
 
-        ' The match is a substring of the host. An entry "ample.com" also blocks "example.com",
-        ' and an empty entry would match every host. Exit For keeps it to one cancel and one
+        ' The match is a substring of the address, so an entry is a host or a whole URL. An entry
+        ' "ample.com" also blocks "example.com", and an empty entry would match every address. Exit For keeps it to one cancel and one
         ' redirect.
         For Each element In My.Settings.BlockedSites
-            If e.Uri.Host.Contains(element) Then
+            If e.Uri.AbsoluteUri.Contains(element) Then
                 pbCenter.Visible = False
                 DirectCast(e, CancelEventArgs).Cancel = True
                 ' The path is built from the current working directory, not the application
@@ -383,7 +382,7 @@ Partial Public Class frmBrowser
             Else
 
                 For Each strP In My.Settings.popUpSiteCol
-                    If strP.Contains(tempSi) Then
+                    If g1.Url.AbsoluteUri.Contains(strP) Then
 
                         If My.Settings.popUpTab Then
                             frmMain.addNewTabMenuSide(e.Uri)

@@ -485,7 +485,7 @@ Partial Public Class frmBrowser
 
     Private Sub txtUrl_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtUrl.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If Not txtUrl.Text = String.Empty OrElse Not txtUrl.Text.Equals(t20) OrElse Not txtUrl.Text.Equals(t22) Then
+            If Not txtUrl.Text = String.Empty AndAlso Not txtUrl.Text.Equals(t20) AndAlso Not txtUrl.Text.Equals(t22) Then
                 Try
                     If txtUrl.Text.StartsWith("http") Or txtUrl.Text.StartsWith("www") Then
                         g1.Stop()

@@ -274,8 +274,8 @@ Partial Public Class frmBrowser
 
     Private Sub menNoLinksCenter_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles menNoLinksCenter.Opening
         If Me.g1 IsNot Nothing Then
-            btnBack.Enabled = g1.CanGoBack
-            btnFoward.Enabled = g1.CanGoForward
+            BackwardToolStripMenuItem.Enabled = g1.CanGoBack
+            FowardToolStripMenuItem.Enabled = g1.CanGoForward
         End If
     End Sub
     Private Sub AddToMyGroupsToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddToMyGroupsToolStripMenuItem1.Click
@@ -301,9 +301,9 @@ Partial Public Class frmBrowser
     End Sub
     Private Sub InspeccionarElementoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InspeccionarElementoToolStripMenuItem.Click
         Dim j As New frmDocExplorer
-        ' Only a URL that IsValidUrl accepts is loaded into the inspector.
-        If Me.g1 IsNot Nothing AndAlso IsValidUrl(g1.Url.ToString) Then
-            j.deWB.Navigate(g1.Url.ToString)
+        ' The inspector is handed the markup of the page this tab loaded, whatever its address.
+        If Me.g1 IsNot Nothing Then
+            j.deWB.DocumentText = g1.Document.DocumentElement.OuterHtml
             j.sDoc = j.deWB.Document
             With j
                 .deWB.AllowNavigation = False
@@ -484,6 +484,7 @@ Partial Public Class frmBrowser
             Me.Cursor = Cursors.WaitCursor
             frmSourceUrl.Icon = getIcon(g1)
             frmSourceUrl.Text = g1.Url.Host
+            frmSourceUrl.Show()
             frmSourceUrl.GeckoSource.ViewSource(g1.Url.ToString)
             ' The cursor is reset on both paths, so a failure never leaves the wait cursor
             ' showing.

@@ -262,6 +262,7 @@ Public Class frmChooseTabPage
                 frmSourceUrl.Icon = getIcon(getCurrentTc.TabPages(k).Controls(0))
 
                 frmSourceUrl.Text = CType(getCurrentTc.TabPages(k).Controls(0), Gecko.GeckoWebBrowser).Url.Host
+                frmSourceUrl.Show()
                 frmSourceUrl.GeckoSource.ViewSource(CType(getCurrentTc.TabPages(k).Controls(0), Gecko.GeckoWebBrowser).Url.ToString)
             End If
         Next

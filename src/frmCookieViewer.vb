@@ -79,7 +79,9 @@ Public Class frmCookieViewer
     Friend Sub LoadCookies()
         tvCookies.Nodes.Clear()
 
-        ' EndsWith is case-sensitive, so ".TXT" files are neither listed nor deleted.
+        ' EndsWith is case-sensitive, so ".TXT" files are neither listed nor deleted. A system
+        ' without a cookie folder (an empty path, as on Linux) lists none.
+        If Not Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Cookies)) Then Return
         For Each ck As String In System.IO.Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.Cookies))
             If ck.EndsWith(".txt") = True Then
                 Dim cki As New FileInfo(ck)

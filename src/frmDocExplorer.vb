@@ -7,8 +7,9 @@ Imports Hap = HtmlAgilityPack
 
 ''' <summary>
 ''' "Inspect element": the source of the page a tab loaded (rtbSource), the tree of its elements
-''' (tvDom) and the properties of the selected element (pg). Callers hand over the page with
-''' deWB.Navigate(url) and copy deWB.DocumentText into rtbSource; the tree follows rtbSource.
+''' (tvDom) and the properties of the selected element (pg). Callers hand over the tab's page
+''' with deWB.DocumentText (or deWB.Navigate(url)) and copy deWB.DocumentText into rtbSource; the
+''' tree follows rtbSource.
 ''' The form is shown with ShowDialog, or only its pnMajor is docked in the main window
 ''' (frmMain.scBottomDev.Panel2): there btnDockParent moves it into a window of its own and
 ''' btnClose takes it out of the dock.

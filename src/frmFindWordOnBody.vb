@@ -4,6 +4,7 @@ Imports System.Globalization
 Imports System.Threading
 Imports System.Text
 Imports System.Collections.Generic
+Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' Finds a typed word in the current page body, shows a count and highlights every match in yellow.
@@ -23,7 +24,8 @@ Public Class frmFindWordOnBody
     End Sub
 
     ''' <summary>
-    ''' "Center" selects the main browser; any other setting value selects the side browser.
+    ''' "Center" selects the main browser; any other setting value selects the side browser. Only
+    ''' the body's text is searched, not its tags.
     ''' </summary>
     Private Function getCurrentOuter() As String
         Dim current As String
@@ -32,7 +34,7 @@ Public Class frmFindWordOnBody
         Else
             current = frmMain.getCurrentBrowserSide.Document.Body.OuterHtml
         End If
-        Return current
+        Return Regex.Replace(current, "<[^>]*>", " ")
     End Function
 
     Private Sub btnSearch_Click(sender As System.Object, e As System.EventArgs) Handles btnSearch.Click
@@ -44,24 +46,19 @@ Public Class frmFindWordOnBody
                 ' An exception here or below, including from a search word longer than the markup,
                 ' is swallowed by the empty Catch, leaving the label unchanged.
                 count = FindIndexes(search, getCurrentOuter).Count
-                If count <> -1 Then
-                    lblFoundCount.Text = t1 & " " & count + 1 & " " & t2
-                Else
-                    lblFoundCount.Text = t1 & " " & count & " " & t2
-                End If
+                lblFoundCount.Text = t1 & " " & count & " " & t2
 
                 If My.Settings.SelectedTabControl = "Center" Then
-                    ' Replace is case-sensitive and runs on the raw markup, and the result is
-                    ' written back as the body content, so earlier highlights stay in the page.
-                    Dim sbHaystack As New StringBuilder(frmMain.getCurrentBrowser.Document.Body.OuterHtml)
+                    ' Replace is case-sensitive and runs on the text between the tags of the body
+                    ' content, and the result is written back as the body content, so earlier
+                    ' highlights stay in the page.
+                    Dim sbHaystack As New StringBuilder(frmMain.getCurrentBrowser.Document.Body.InnerHtml)
                     Dim sNeedle As String = "<span style='background-color: rgb(255, 255, 0);'>" & txtSearchWord.Text & "</span>"
-                    sbHaystack.Replace(txtSearchWord.Text, sNeedle)
-                    frmMain.getCurrentBrowser.Document.Body.InnerHtml = sbHaystack.ToString
+                    frmMain.getCurrentBrowser.Document.Body.InnerHtml = Regex.Replace(sbHaystack.ToString, "(?<=^|>)[^<]+", Function(m) m.Value.Replace(txtSearchWord.Text, sNeedle))
                 Else
-                    Dim sbHaystack As New StringBuilder(frmMain.getCurrentBrowserSide.Document.Body.OuterHtml)
+                    Dim sbHaystack As New StringBuilder(frmMain.getCurrentBrowserSide.Document.Body.InnerHtml)
                     Dim sNeedle As String = "<span style='background-color: rgb(255, 255, 0);'>" & txtSearchWord.Text & "</span>"
-                    sbHaystack.Replace(txtSearchWord.Text, sNeedle)
-                    frmMain.getCurrentBrowserSide.Document.Body.InnerHtml = sbHaystack.ToString
+                    frmMain.getCurrentBrowserSide.Document.Body.InnerHtml = Regex.Replace(sbHaystack.ToString, "(?<=^|>)[^<]+", Function(m) m.Value.Replace(txtSearchWord.Text, sNeedle))
                 End If
 
                 ' Clearing the box readies it for the next search.
@@ -73,14 +70,14 @@ Public Class frmFindWordOnBody
 
     ''' <summary>
     ''' Returns the start positions of non-overlapping matches, each search resuming one needle
-    ''' length past the last position. Example: "ab" in "xxabyab" searches from 2, finds 2, then
-    ''' from 4 finds 5, then from 7 gets -1, giving {2, 5}.
+    ''' length past the last position. Example: "ab" in "abyab" searches from 0, finds 0, then
+    ''' from 2 finds 3, then from 5 gets -1, giving {0, 3}.
     ''' </summary>
     Private Function FindIndexes(ByVal searchWord As String, ByVal src As String) As List(Of Integer)
         Dim haystack As String = src
         Dim needle As String = searchWord
 
-        Dim index As Integer = 0
+        Dim index As Integer = -needle.Length
         Dim result As New List(Of Integer)
 
         While index >= 0

@@ -470,6 +470,7 @@ Partial Public Class frmMain
         Try
             Me.Cursor = Cursors.WaitCursor
             My.Forms.frmSourceUrl.ShowIcon = False
+            My.Forms.frmSourceUrl.Show()
             ' A browser without a Url throws here, and the catch reports it after restoring the
             ' cursor.
             My.Forms.frmSourceUrl.GeckoSource.ViewSource(getCurrentBrowser().Url.ToString())
@@ -616,6 +617,8 @@ Partial Public Class frmMain
 
     Private Sub printToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSidePrint.Click
         Dim preview As New frmPrintPreview
+        ' Shown first: the page's DocumentCompleted (print dialog, then close) comes after.
+        preview.Show()
         If getSelectedBrowser() Then
             ' The preview loads the page again from its address, so it shows a fresh copy rather
             ' than the current state of the page.
@@ -623,17 +626,16 @@ Partial Public Class frmMain
         Else
             preview.wbPrintPreview.Navigate(getCurrentBrowserSide().Url.ToString())
         End If
-        preview.Show()
     End Sub
 
+    ''' <summary>The print preview is frmPrint: the page in a browser of its own, at page size.</summary>
     Private Sub printPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSidePrintPreview.Click
-        Dim preview As New frmPrintPreview
         If getSelectedBrowser() Then
-            preview.wbPrintPreview.Navigate(getCurrentBrowser().Url.ToString())
+            frmPrint.gPrint.Navigate(getCurrentBrowser().Url.ToString())
         Else
-            preview.wbPrintPreview.Navigate(getCurrentBrowserSide().Url.ToString())
+            frmPrint.gPrint.Navigate(getCurrentBrowserSide().Url.ToString())
         End If
-        preview.Show()
+        My.Application.printFrm(frmPrint)
     End Sub
 
     Private Sub propertiesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSideProperties.Click

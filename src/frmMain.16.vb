@@ -44,6 +44,7 @@ Partial Public Class frmMain
         ' paths so it never stays as a wait cursor.
         Try
             Me.Cursor = Cursors.WaitCursor
+            frmSourceUrl.Show()
             If getSelectedBrowser() Then
                 frmSourceUrl.GeckoSource.ViewSource(getCurrentBrowser.Url.ToString)
             Else
@@ -90,15 +91,15 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub largestToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSideMoreZoom.Click
-        ' Lowers the shared InitialZoom by 0.1 and applies it only to the main-pane browser, even
+        ' Raises the shared InitialZoom by 0.1 and applies it only to the main-pane browser, even
         ' when the side pane is selected. The value is not clamped here.
-        InitialZoom -= 0.1F
+        InitialZoom += 0.1F
 
         getCurrentBrowser.GetMarkupDocumentViewer().SetFullZoomAttribute(InitialZoom)
     End Sub
 
     Private Sub largerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSideLessZoom.Click
-        InitialZoom += 0.1F
+        InitialZoom -= 0.1F
 
         getCurrentBrowser.GetMarkupDocumentViewer().SetFullZoomAttribute(InitialZoom)
     End Sub
@@ -168,11 +169,11 @@ Partial Public Class frmMain
                                    With frmBrowser
                                        If getSelectedBrowser() Then
                                            If getCurrentBrowser() IsNot Nothing Then
-                                               .deWB.Navigate(getCurrentBrowser.Url.ToString)
+                                               .deWB.DocumentText = getCurrentBrowser.Document.DocumentElement.OuterHtml
                                            End If
                                        Else
                                            If getCurrentBrowserSide() IsNot Nothing Then
-                                               .deWB.Navigate(getCurrentBrowserSide.Url.ToString)
+                                               .deWB.DocumentText = getCurrentBrowserSide.Document.DocumentElement.OuterHtml
                                            End If
                                        End If
 
@@ -187,8 +188,9 @@ Partial Public Class frmMain
 
                                    End With
 
-                                   ' The dock opens only if it was collapsed. Its first panel is
-                                   ' then hidden so the inspector takes the space.
+                                   ' The dock opens if it was collapsed, its first panel then hidden so
+                                   ' the inspector takes the space; an open dock keeps its first panel
+                                   ' beside the inspector.
                                    If scMainBrowser.Panel2Collapsed Then
                                        scMainBrowser.Panel2Collapsed = False
                                        scBottomDev.Panel2Collapsed = False
@@ -196,6 +198,7 @@ Partial Public Class frmMain
                                            scBottomDev.Panel1Collapsed = True
                                        End If
                                    End If
+                                   scBottomDev.Panel2Collapsed = False
                                End Sub)
         ' RunSynchronously runs the task body on the calling UI thread and returns when it
         ' finishes, so the controls it creates and the split containers it changes are touched

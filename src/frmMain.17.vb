@@ -52,11 +52,7 @@ Partial Public Class frmMain
         Dim t As Task = New Task(Sub()
                                      Dim fe As New frmDocExplorer
                                      If getCurrentBrowser() IsNot Nothing Then
-                                         If IsValidUrl(getCurrentBrowser.Url.ToString) Then
-                                             fe.deWB.Navigate(getCurrentBrowser.Url.ToString())
-                                         Else
-                                             fe.deWB.Navigate("about:blank")
-                                         End If
+                                         fe.deWB.DocumentText = getCurrentBrowser.Document.DocumentElement.OuterHtml
                                      End If
                                      fe.sDoc = fe.deWB.Document
                                      With fe

@@ -405,10 +405,12 @@ Partial Public Class frmMain
         ' If getIcon throws here, the Catch skips the rest of this block, including ViewSource.
         frmSourceUrl.Icon = getIcon(getCurrentBrowser())
         frmSourceUrl.Text = getCurrentBrowser().Url.Host
+        frmSourceUrl.Show()
         frmSourceUrl.GeckoSource.ViewSource(getCurrentBrowser().Url.ToString())
       Else
         frmSourceUrl.Icon = getIcon(getCurrentBrowserSide())
         frmSourceUrl.Text = getCurrentBrowserSide().Url.Host
+        frmSourceUrl.Show()
         frmSourceUrl.GeckoSource.ViewSource(getCurrentBrowserSide().Url.ToString())
       End If
       frmSourceUrl.GeckoSource.Dock = DockStyle.Bottom
@@ -496,10 +498,12 @@ Partial Public Class frmMain
       If My.Settings.SelectedTabControl = "Center" Then
         frmSourceUrl.Icon = getIcon(getCurrentBrowser())
         frmSourceUrl.Text = getCurrentBrowser().Url.Host
+        frmSourceUrl.Show()
         frmSourceUrl.GeckoSource.ViewSource(getCurrentBrowser().Url.ToString())
       Else
         frmSourceUrl.Icon = getIcon(getCurrentBrowserSide())
         frmSourceUrl.Text = getCurrentBrowserSide().Url.Host
+        frmSourceUrl.Show()
         frmSourceUrl.GeckoSource.ViewSource(getCurrentBrowserSide().Url.ToString())
       End If
       frmSourceUrl.GeckoSource.Dock = DockStyle.Bottom
@@ -526,8 +530,8 @@ Partial Public Class frmMain
       Return True
     Else
       For Each img As Gecko.GeckoHtmlElement In _webBrowser.Document.Images
-        If st.Equals(img.ParentElement.GetAttribute("href")) Then
-          valueKey = img.GetAttribute("src")
+        If st.Equals(New Uri(_webBrowser.Url, img.ParentElement.GetAttribute("href")).AbsoluteUri) Then
+          valueKey = New Uri(_webBrowser.Url, img.GetAttribute("src")).AbsoluteUri
           Return True
         End If
       Next

@@ -39,7 +39,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private WithEvents downloader As New FileDownloader(False)
 
-    Dim InitialZoom As Single = 0.1
+    Dim InitialZoom As Single = 1.0F
     Dim wbList As New List(Of String)()
     Dim searchWith As String = "Search with"
     Friend wName As String = String.Empty

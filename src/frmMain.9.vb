@@ -355,9 +355,9 @@ Partial Public Class frmMain
             Dim it As System.Collections.Specialized.StringEnumerator = My.Settings.popUpSiteCol.GetEnumerator
             While it.MoveNext
                 Dim siteName2 As String = it.Current
-                ' Each stored entry is tested for containing the current page's host, not the
-                ' popup's host. If the host appears inside any allowed entry, the popup opens.
-                If siteName2.Contains(siteName) = True Then
+                ' The current page's address (not the popup's) is tested for containing a stored
+                ' entry (a host or a URL). If it holds any allowed entry, the popup opens.
+                If getCurrentBrowser.Url.AbsoluteUri.Contains(siteName2) = True Then
                     e.Cancel = False
                     Return
                 End If
@@ -385,7 +385,7 @@ Partial Public Class frmMain
             Dim it As System.Collections.Specialized.StringEnumerator = My.Settings.BlockedSites.GetEnumerator
             While it.MoveNext
                 Dim siteName As String = it.Current
-                If e.Uri.Host.Contains(siteName) = True Then
+                If e.Uri.AbsoluteUri.Contains(siteName) = True Then
                     pbCenter.Visible = False
                     ' The navigation is cancelled before the local page is loaded, so the blocked
                     ' URL never starts loading. The path is resolved against the current
@@ -471,14 +471,14 @@ Partial Public Class frmMain
                 If parseLinkAlive(linkText) = True Then
                     If parseImageStatus(linkText, getCurrentBrowser) = True Then
                         Me.ContextMenuStrip = menuImagesCenter
-                        ContextMenuStrip.Show(CType(sender, Control), PointToClient(New Point(e.ClientX, e.ClientY)))
+                        ContextMenuStrip.Show(CType(sender, Control), New Point(e.ClientX, e.ClientY))
                         Return
                     End If
                     Me.ContextMenuStrip = menuLinksCenter
-                    ContextMenuStrip.Show(CType(sender, Control), PointToClient(New Point(e.ClientX, e.ClientY)))
+                    ContextMenuStrip.Show(CType(sender, Control), New Point(e.ClientX, e.ClientY))
                 Else
                     Me.ContextMenuStrip = menNoLinksCenter
-                    ContextMenuStrip.Show(CType(sender, Control), PointToClient(New Point(e.ClientX, e.ClientY)))
+                    ContextMenuStrip.Show(CType(sender, Control), New Point(e.ClientX, e.ClientY))
                 End If
             End If
         End If

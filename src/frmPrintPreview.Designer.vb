@@ -22,7 +22,7 @@ Partial Class frmPrintPreview
     'Non modificarla nell'editor del codice.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.wbPrintPreview = New System.Windows.Forms.WebBrowser()
+        Me.wbPrintPreview = New PrintBrowser()
         Me.SuspendLayout()
         '
         'wbPrintPreview
@@ -47,5 +47,5 @@ Partial Class frmPrintPreview
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents wbPrintPreview As System.Windows.Forms.WebBrowser
+    Friend WithEvents wbPrintPreview As PrintBrowser
 End Class

@@ -50,7 +50,7 @@ Public Class frmSecureWeb
         With frmCookieViewer
             ' Manual start position keeps the Location set on the next line.
             .StartPosition = FormStartPosition.Manual
-            .Location = Me.PointToClient(Cursor.Position)
+            .Location = Cursor.Position
             ' Any value other than "Center" uses the side panel's browser.
             If My.Settings.SelectedTabControl = "Center" Then
                 My.Settings.CurrentGecko = frmMain.getCurrentBrowser()

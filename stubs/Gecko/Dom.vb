@@ -47,6 +47,13 @@ Namespace Gecko
             End Get
         End Property
 
+        ''' <summary>The root (html) element: its OuterHtml is the page's markup.</summary>
+        Public ReadOnly Property DocumentElement As GeckoHtmlElement
+            Get
+                Return Wrap(Dom.DocumentNode.SelectSingleNode("//html"))
+            End Get
+        End Property
+
         Public Function GetElementById(id As String) As GeckoHtmlElement
             Return Wrap(Dom.DocumentNode.Descendants().FirstOrDefault(Function(n) n.NodeType = HtmlNodeType.Element AndAlso n.Id = id))
         End Function
