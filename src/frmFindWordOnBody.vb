@@ -69,19 +69,19 @@ Public Class frmFindWordOnBody
     End Sub
 
     ''' <summary>
-    ''' Returns the start positions of non-overlapping matches, each search resuming one needle
-    ''' length past the last position. Example: "ab" in "abyab" searches from 0, finds 0, then
-    ''' from 2 finds 3, then from 5 gets -1, giving {0, 3}.
+    ''' Returns the start positions of non-overlapping matches, the first search from the start,
+    ''' each later one resuming one needle length past the last position. Example: "ab" in
+    ''' "abyab" searches from 0, finds 0, then from 2 finds 3, then from 5 gets -1, giving {0, 3}.
     ''' </summary>
     Private Function FindIndexes(ByVal searchWord As String, ByVal src As String) As List(Of Integer)
         Dim haystack As String = src
         Dim needle As String = searchWord
 
-        Dim index As Integer = -needle.Length
+        Dim index As Integer = 0
         Dim result As New List(Of Integer)
 
         While index >= 0
-            index = haystack.IndexOf(needle, index + needle.Length)
+            index = haystack.IndexOf(needle, If(result.Count = 0, 0, index + needle.Length))
 
             If index >= 0 Then
                 result.Add(index)

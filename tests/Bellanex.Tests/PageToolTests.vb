@@ -1,0 +1,219 @@
+Imports System.Reflection
+Imports Gecko
+Imports Xunit
+Imports Bellanex
+
+' The page tools of a browser tab, each tried from the program's start against pages on 127.0.0.1.
+
+Public Class PageToolTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+    Private Const Page As String = "<html><head><title>Tools</title></head><body><h1>Fruit</h1>" &
+        "<p id=""p1"" class=""apple"">An apple and a pear.</p><p>Another apple.</p>" &
+        "<a href=""two.html"">second page</a> <a href=""two.html"" target=""_blank"">pop page</a> " &
+        "<a href=""big.html""><img src=""pic.png"" alt=""linked picture""></a></body></html>"
+
+#Region "Helpers"
+    ''' <summary>
+    ''' Starts the program (with the user's settings, e.g. tab buttons turned on in the options)
+    ''' and loads the test page (and its pieces) in the first tab.
+    ''' </summary>
+    Private Shared Function Open(server As TestServer, ByRef main As frmMain, Optional settings As Action(Of Bellanex.My.MySettings) = Nothing) As frmBrowser
+        server.Add("tools.html", "text/html", Page)
+        server.Add("two.html", "text/html", "<html><head><title>Two</title></head><body><p>Page two</p></body></html>")
+        server.Add("pic.png", "image/png", Png(Color.Red))
+        Data.Reset()
+        If settings IsNot Nothing Then settings(Bellanex.My.MySettings.Default)
+        main = Program.Start(keepData:=True)
+        Program.Go(main.getCurrentBrowser(), server.Url("tools.html"))
+        Return Tab(main.tcCenter200.SelectedTab)
+    End Function
+
+    ''' <summary>The frmBrowser whose page a tab is (its handlers are wired to the tab's browser).</summary>
+    Private Shared Function Tab(page As TabPage) As frmBrowser
+        Dim g = DirectCast(page.Controls(0), GeckoWebBrowser)
+        Dim d = DirectCast(GetType(GeckoWebBrowser).GetField("DocumentCompletedEvent", Flags).GetValue(g), [Delegate])
+        Return d.GetInvocationList().Select(Function(x) x.Target).OfType(Of frmBrowser)().First()
+    End Function
+
+    Private Shared Function Png(c As Color) As Byte()
+        Using b As New Bitmap(8, 8), s As New IO.MemoryStream()
+            Using g = Graphics.FromImage(b)
+                g.Clear(c)
+            End Using
+            b.Save(s, Imaging.ImageFormat.Png)
+            Return s.ToArray()
+        End Using
+    End Function
+
+    ''' <summary>A private member of the program's forms (a WithEvents control or a field).</summary>
+    Private Shared Function Member(Of T)(o As Object, name As String) As T
+        Dim p = o.GetType().GetProperty(name, Flags)
+        Return DirectCast(If(p IsNot Nothing, p.GetValue(o), o.GetType().GetField(name, Flags).GetValue(o)), T)
+    End Function
+
+    ''' <summary>Calls a private handler of a form as the UI would.</summary>
+    Private Shared Sub Handler(o As Object, name As String, e As EventArgs)
+        o.GetType().GetMethod(name, Flags).Invoke(o, {o, e})
+    End Sub
+
+    Private Shared Function Click(o As Object, name As String) As ToolStripMenuItem
+        Dim item = Member(Of ToolStripMenuItem)(o, name)
+        item.PerformClick()
+        Return item
+    End Function
+
+    ''' <summary>A mouse action of the user on the given text of a page (its view is the browser's text box).</summary>
+    Private Shared Sub Mouse(b As GeckoWebBrowser, text As String, action As String, Optional button As MouseButtons = MouseButtons.None)
+        Dim view = DirectCast(b.Controls(0), RichTextBox)
+        Dim p = view.GetPositionFromCharIndex(view.Text.IndexOf(text) + 1)
+        Dim e As New MouseEventArgs(button, 1, p.X + 1, p.Y + 3, 0)
+        GetType(Control).GetMethod("OnMouse" & action, Flags).Invoke(view, {e})
+    End Sub
+
+    Private Shared Sub ClickText(b As GeckoWebBrowser, text As String, button As MouseButtons)
+        Mouse(b, text, "Move")
+        Mouse(b, text, "Down", button)
+        Mouse(b, text, "Up", button)
+    End Sub
+
+    Private Shared Function Shown(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+    End Function
+
+    ''' <summary>Answers a file dialog (Open/Save) with the given path.</summary>
+    Private Shared Sub FileDialog(f As Form, path As String)
+        Dim name = f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First()
+        name.Text = path
+        f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+    End Sub
+
+    Private Shared Function TempFile(extension As String) As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "bellanex-" & Guid.NewGuid().ToString("N") & extension)
+    End Function
+#End Region
+
+    <Fact>
+    Public Sub ViewSourceShowsThePagesMarkup()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Open(server, main)
+                       main.tsNavigatorSourceEdit.PerformClick()
+                       Dim source = Bellanex.My.MyProject.Forms.frmSourceUrl
+                       Assert.True(source.Visible)
+                       Assert.True(Ui.WaitFor(Function() source.GeckoSource.Controls(0).Text.Contains("<p id=""p1"" class=""apple"">An apple")))
+                       Assert.Equal(server.Url("tools.html"), source.GeckoSource.Url.ToString())
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FindWordCountsAndMarksTheWordInTheText()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Open(server, main)
+                       main.SearchWordToolStripMenuItem.PerformClick()
+                       Dim find = Shown(Of frmFindWordOnBody)()
+                       find.txtSearchWord.Text = "apple"
+                       find.btnSearch.PerformClick()
+                       Assert.Equal("Found word: 2 times", find.lblFoundCount.Text)
+                       Dim body = main.getCurrentBrowser().Document.Body
+                       Assert.DoesNotContain("<body", body.InnerHtml)
+                       Assert.Contains("<p id=""p1"" class=""apple"">An <span style='background-color: rgb(255, 255, 0);'>apple</span> and", body.InnerHtml)
+                       find.txtSearchWord.Text = "nothing"
+                       find.btnSearch.PerformClick()
+                       Assert.Equal("Found word: 0 times", find.lblFoundCount.Text)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ZoomInOutAndToAPercentage()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Open(server, main)
+                       Dim view = main.getCurrentBrowser().Controls(0)
+                       Dim size = view.Font.Size
+                       Click(main, "msSideMoreZoom")
+                       Assert.Equal(size * 1.1F, view.Font.Size, 2)
+                       Click(main, "msSideLessZoom")
+                       Click(main, "msSideLessZoom")
+                       Assert.Equal(size * 0.9F, view.Font.Size, 2)
+                       main.tsMenu200.PerformClick()
+                       Assert.Equal(size * 1.5F, view.Font.Size, 2)
+                       Assert.Equal("200%", main.tsbtnZoom.Text)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LightsOffCoversThePageUntilClickedAgain()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main, Sub(s) s.turnOff = True)
+                       tab.btnLight.PerformClick()
+                       Dim dark = Bellanex.My.MyProject.Forms.frm2
+                       Assert.True(dark.Visible)
+                       Assert.Equal(tab.g1.ClientSize, dark.Size)
+                       tab.btnLight.PerformClick()
+                       Assert.False(Application.OpenForms.OfType(Of frm2)().Any(Function(f) f.Visible))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TurboModeAndThePageSize()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       Assert.False(tab.btnTurboMode.Visible)
+                       Member(Of ToolStripMenuItem)(tab, "turboMode").PerformClick()
+                       Assert.True(tab.btnTurboMode.Visible)
+                       Assert.True(Bellanex.My.MySettings.Default.turboMode)
+                       Assert.Equal(48, GeckoPreferences.Default("network.http.max-connections"))
+                       tab.btnTurboMode.PerformClick()
+                       Dim turbo = Bellanex.My.MyProject.Forms.frmTurboWindow
+                       Assert.True(turbo.Visible)
+                       Assert.Equal("Download Size: " & (Page.Length / 1024).ToString("###.##") & " KB", turbo.lblSaving.Text)
+                       Assert.StartsWith("Load Time: ", turbo.lblVelocity.Text)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub InspectElementShowsTheTabsPage()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       ' The page the tab shows changes after loading: the inspector must show that one.
+                       main.getCurrentBrowser().Document.GetElementById("p1").InnerHtml = "Changed"
+                       Dim seen As String = Nothing, element As Object = Nothing
+                       Dim t As New Timer With {.Interval = 50}
+                       AddHandler t.Tick, Sub()
+                                              Dim f = Shown(Of frmDocExplorer)()
+                                              If f Is Nothing Then Return
+                                              t.Stop()
+                                              seen = f.rtbSource.Text
+                                              element = f.pg.SelectedObject
+                                              f.Close()
+                                          End Sub
+                       t.Start()
+                       tab.InspeccionarElementoToolStripMenuItem.PerformClick()
+                       t.Dispose()
+                       Assert.Contains("<p id=""p1"" class=""apple"">Changed</p>", seen)
+                       Assert.Equal("html", DirectCast(element, frmDocExplorer.DocElement).TagName)
+
+                       main.msSideWebInspector.PerformClick()
+                       Dim docked = main.scBottomDev.Panel2.Controls.OfType(Of Panel)().Single()
+                       Assert.False(main.scMainBrowser.Panel2Collapsed)
+                       Assert.False(main.scBottomDev.Panel2Collapsed)
+                       Assert.Contains("Changed", docked.Controls.Find("rtbSource", True).Single().Text)
+                   End Using
+               End Sub)
+    End Sub
+End Class
