@@ -10,7 +10,7 @@ Public Class frmPartialScreen
             translation()
     End Sub
     
-    Private Sub frmPartialScreen_Closing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.Closing
+    Private Sub frmPartialScreen_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
             Clipboard.Clear()
     End Sub
 

@@ -82,13 +82,42 @@ Public Class PageToolTests
 
     ''' <summary>Answers a file dialog (Open/Save) with the given path.</summary>
     Private Shared Sub FileDialog(f As Form, path As String)
-        Dim name = f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First()
-        name.Text = path
+        Dim dialog = f.GetType().GetField("owner", Flags).GetValue(f)
+        DirectCast(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dialog), ComboBox).Text = path
         f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+
     End Sub
 
     Private Shared Function TempFile(extension As String) As String
         Return IO.Path.Combine(IO.Path.GetTempPath(), "bellanex-" & Guid.NewGuid().ToString("N") & extension)
+    End Function
+
+    ''' <summary>
+    ''' While it lives, acts once on each visible form that fits (a modal dialog the code under
+    ''' test shows) and keeps them.
+    ''' </summary>
+    Private NotInheritable Class Answer
+        Implements IDisposable
+        Public ReadOnly Seen As New List(Of Form)
+        Private ReadOnly timer As New Timer With {.Interval = 50}
+
+        Sub New(fits As Func(Of Form, Boolean), act As Action(Of Form))
+            AddHandler timer.Tick, Sub()
+                                       For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not Seen.Contains(x) AndAlso fits(x)).ToList()
+                                           Seen.Add(f)
+                                           act(f)
+                                       Next
+                                   End Sub
+            timer.Start()
+        End Sub
+
+        Sub Dispose() Implements IDisposable.Dispose
+            timer.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Function Titled(title As String) As Func(Of Form, Boolean)
+        Return Function(f) f.Text = title
     End Function
 #End Region
 
@@ -213,6 +242,182 @@ Public Class PageToolTests
                        Assert.False(main.scMainBrowser.Panel2Collapsed)
                        Assert.False(main.scBottomDev.Panel2Collapsed)
                        Assert.Contains("Changed", docked.Controls.Find("rtbSource", True).Single().Text)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrintThePageAndItsPreview()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Open(server, main)
+                       Using print As New Answer(Titled("Print"), Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick())
+                           Click(main, "msSidePrint")
+                           Assert.Single(print.Seen)
+                       End Using
+                       Assert.Empty(Application.OpenForms.OfType(Of frmPrintPreview)())
+
+                       Click(main, "msSidePrintPreview")
+                       Dim preview = Bellanex.My.MyProject.Forms.frmPrint
+                       Assert.True(preview.Visible)
+                       Assert.True(Ui.WaitFor(Function() Program.Loaded(preview.gPrint)))
+                       Assert.Equal("Tools", preview.gPrint.DocumentTitle)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CaptureTheVisiblePageAndSaveIt()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Open(server, main)
+                       main.Bounds = New Rectangle(0, 0, 900, 650) ' the page lies on the screen
+                       Ui.Pump(0.3)
+                       main.tsNavigatorWholePageEdit.PerformClick()
+                       Dim capture = Shown(Of frmCaptureGlobalPage)()
+                       Assert.True(Ui.WaitFor(Function() capture.pb1.Image IsNot Nothing))
+                       Dim file = TempFile(".png")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, file))
+                           capture.btnSave.PerformClick()
+                       End Using
+                       Using saved = Image.FromFile(file)
+                           Assert.Equal(capture.pb1.Image.Size, saved.Size)
+                       End Using
+                       capture.btnCancel.PerformClick()
+                       Assert.False(IO.File.Exists(Bellanex.My.MyProject.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\CapturaTemporal.bmp"))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CaptureARegionAndSaveIt()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main, Sub(s) s.takePartialPic = True)
+                       tab.btnPartialPic.PerformClick()
+                       Dim overlay = Shown(Of frm1)()
+                       Ui.Pump(0.3)
+                       Dim drag = Sub(action As String, p As Point)
+                                      Cursor.Position = p
+                                      GetType(Control).GetMethod("OnMouse" & action, Flags).Invoke(overlay, {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
+                                  End Sub
+                       drag("Down", New Point(100, 120))
+                       drag("Move", New Point(300, 270))
+                       drag("Up", New Point(300, 270))
+                       Dim region = Bellanex.My.MyProject.Forms.frmPartialScreen
+                       Assert.True(region.Visible)
+                       Assert.Equal(New Size(200, 150), region.pb1.Image.Size)
+                       Dim file = TempFile(".png")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, file))
+                           region.btnSave.PerformClick()
+                       End Using
+                       Using saved = Image.FromFile(file)
+                           Assert.Equal(New Size(200, 150), saved.Size)
+                       End Using
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenALocalHtmlDocument()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Open(server, main)
+                       Dim file = TempFile(".html")
+                       IO.File.WriteAllText(file, "<html><head><title>Local</title></head><body><p>From disk</p></body></html>")
+                       Using New Answer(Function(f) TypeOf f Is frmOpenDoc, Sub(f)
+                                                                               Member(Of TextBox)(f, "txtPath").Text = file
+                                                                               Member(Of Button)(f, "btnOk").PerformClick()
+                                                                           End Sub)
+                           Click(main, "msSideOpen")
+                       End Using
+                       Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().DocumentTitle = "Local"))
+                       Assert.Contains("From disk", main.getCurrentBrowser().Controls(0).Text)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveThePageAsHtml()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       Dim file = TempFile(".html")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, file))
+                           tab.CopyWebsiteToolStripMenuItem.PerformClick()
+                       End Using
+                       Assert.Contains("<p id=""p1"" class=""apple"">An apple and a pear.</p>", IO.File.ReadAllText(file))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TranslateOpensTheTranslatorInANewTab()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       ' The translator's host is reached through a proxy on this machine.
+                       GeckoPreferences.User("network.proxy.type") = 1
+                       GeckoPreferences.User("network.proxy.http") = "127.0.0.1"
+                       GeckoPreferences.User("network.proxy.http_port") = New Uri(server.Base).Port
+                       Try
+                           Dim tabs = main.tcCenter200.TabCount
+                           tab.GoogleToolStripMenuItem.PerformClick()
+                           Assert.Equal(tabs + 1, main.tcCenter200.TabCount)
+                           Dim translated = main.getCurrentBrowser()
+                           Assert.NotSame(tab.g1, translated)
+                           Assert.True(Ui.WaitFor(Function() Not translated.IsBusy))
+                           Assert.Equal("http://translate.google.com/translate?sl=auto&tl=en&u=" & server.Url("tools.html"), translated.Url.ToString())
+                       Finally
+                           GeckoPreferences.User("network.proxy.type") = Nothing
+                           GeckoPreferences.User("network.proxy.http") = Nothing
+                           GeckoPreferences.User("network.proxy.http_port") = Nothing
+                       End Try
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheProgramShowsTheDonateWindow()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Open(server, main)
+                       main.btnTclose.PerformClick()
+                       Assert.NotNull(Shown(Of frmAds)())
+                       Assert.False(main.Visible)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SecurityAndCookiesOfThePage()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       tab.btnSecurity.PerformClick()
+                       Dim viewer = Bellanex.My.MyProject.Forms.frmCookieViewer
+                       Assert.True(viewer.Visible)
+                       Assert.Equal("127.0.0.1", viewer.lblHostName.Text)
+                       Assert.Equal("Your connection to the server is unencrypted", viewer.lblEncrypt.Text)
+                       Dim links = DirectCast(viewer.tp3.Controls.Find("lb1", True).Single(), ListBox)
+                       Assert.Equal({"two.html", "two.html", "big.html"}, links.Items.Cast(Of String)())
+
+                       Dim listed As String() = Nothing
+                       Using New Answer(Function(f) TypeOf f Is frmSecureWeb, Sub(f)
+                                                                                 listed = DirectCast(f, frmSecureWeb).lb1.Items.Cast(Of String)().ToArray()
+                                                                                 f.Close()
+                                                                             End Sub)
+                           Click(main, "msSideSecurityInfo")
+                       End Using
+                       Assert.Equal({"two.html", "two.html", "big.html"}, listed)
                    End Using
                End Sub)
     End Sub
