@@ -432,7 +432,10 @@ Partial Public Class frmBrowser
                 ' that asks for Windows authentication can still pass the request.
                 prx.Credentials = System.Net.CredentialCache.DefaultCredentials
                 request.Proxy = prx
-                Dim bmap As Image = Image.FromStream(request.GetResponse.GetResponseStream)
+                Dim bmap As Image
+                Using response As WebResponse = request.GetResponse
+                    bmap = New Bitmap(Image.FromStream(response.GetResponseStream))
+                End Using
                 If bmap IsNot Nothing Then
                     Clipboard.SetImage(bmap)
 
@@ -451,7 +454,10 @@ Partial Public Class frmBrowser
                 Dim prx As IWebProxy = System.Net.WebRequest.DefaultWebProxy
                 prx.Credentials = System.Net.CredentialCache.DefaultCredentials
                 request.Proxy = prx
-                Dim bmap As Image = Image.FromStream(request.GetResponse.GetResponseStream)
+                Dim bmap As Image
+                Using response As WebResponse = request.GetResponse
+                    bmap = New Bitmap(Image.FromStream(response.GetResponseStream))
+                End Using
                 If bmap IsNot Nothing Then
 
                     Dim dlg As New System.Windows.Forms.SaveFileDialog()

@@ -106,7 +106,7 @@ Public Class frmSearchImages
 
         If Not st.StartsWith("http") Then
 
-            st = "http://" & gwb.Url.Host & st
+            st = New Uri(gwb.Url, st).AbsoluteUri
             Return st
         Else
 
@@ -129,7 +129,11 @@ Public Class frmSearchImages
             Dim fetchURL As String = Trim(ImageURL)
 
             Try
-                Return System.Drawing.Image.FromStream(System.Net.WebRequest.Create(fetchURL).GetResponse.GetResponseStream)
+                ' The response is closed (a copy of the picture is kept), or the host's few
+                ' connections stay taken and the next picture waits for one.
+                Using response As System.Net.WebResponse = System.Net.WebRequest.Create(fetchURL).GetResponse
+                    Return New Bitmap(System.Drawing.Image.FromStream(response.GetResponseStream))
+                End Using
 
 
             Catch ex As Exception

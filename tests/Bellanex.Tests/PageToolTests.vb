@@ -421,4 +421,210 @@ Public Class PageToolTests
                    End Using
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub PopUpsAreBlockedUntilAllowed()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       Dim popUp = server.Url("two.html")
+                       Dim openPopUp = Function() As GeckoWebBrowser
+                                           main.tcCenter200.SelectedTab = tab.NewTab
+                                           Dim tabs = main.tcCenter200.TabCount
+                                           ClickText(tab.g1, "pop page", MouseButtons.Left)
+                                           If main.tcCenter200.TabCount = tabs Then Return Nothing
+                                           Dim opened = main.getCurrentBrowser()
+                                           Assert.True(Ui.WaitFor(Function() Program.Loaded(opened)))
+                                           Return opened
+                                       End Function
+                       ' Blocked: the alert button shows, the address is kept.
+                       Assert.Null(openPopUp())
+                       Assert.True(tab.btnPopUp.Visible)
+                       Assert.Equal(popUp, Bellanex.My.MySettings.Default.popUpOnce)
+                       tab.btnPopUp.PerformClick()
+                       Bellanex.My.MyProject.Forms.frmPopUp.btnAllowOnce.PerformClick()
+                       Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().Url.ToString() = popUp))
+                       ' Allowed once only: blocked again; then allowed always.
+                       Assert.Null(openPopUp())
+                       tab.btnPopUp.PerformClick()
+                       Bellanex.My.MyProject.Forms.frmPopUp.btnAllowP.PerformClick()
+                       Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().Url.ToString() = popUp))
+                       Assert.Contains("127.0.0.1", Bellanex.My.MySettings.Default.popUpSiteCol.Cast(Of String)())
+                       ' Now it opens in a pop-up window, which can move it into a tab for good.
+                       Assert.Null(openPopUp())
+                       Dim window = Shown(Of frmLoadPopUp)()
+                       Assert.True(Ui.WaitFor(Function() Program.Loaded(window.g1)))
+                       Assert.Equal(popUp, window.g1.Url.ToString())
+                       window.cb1.Checked = True
+                       Assert.True(Bellanex.My.MySettings.Default.popUpTab)
+                       Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().Url.ToString() = popUp))
+                       Assert.Equal(popUp, openPopUp().Url.ToString())
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PopUpsOfAnAllowedDomainOpen()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       ' Allowed as the defaults are ("facebook.com" for www.facebook.com): a part of the host.
+                       Dim tab = Open(server, main, Sub(s)
+                                                        s.popUpSiteCol.Add("0.0.1")
+                                                        s.popUpTab = True
+                                                    End Sub)
+                       ClickText(tab.g1, "pop page", MouseButtons.Left)
+                       Assert.NotSame(tab.g1, main.getCurrentBrowser())
+                       Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().Url.ToString() = server.Url("two.html")))
+                       Assert.False(tab.btnPopUp.Visible)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ABlockedSiteShowsTheBlockedPage()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       ' Entered as the defaults are: a whole address.
+                       Bellanex.My.MySettings.Default.BlockedSites.Add(server.Base.TrimEnd("/"c))
+                       Program.Go(tab.g1, server.Url("two.html"))
+                       Assert.True(Ui.WaitFor(Function() Program.Loaded(tab.g1) AndAlso tab.g1.Url.IsFile))
+                       Assert.EndsWith("custom/blocked.html", tab.g1.Url.ToString().Replace("\", "/"))
+                       Assert.NotNull(tab.g1.Document.GetElementById("DocumentTitle29"))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BackForwardAndTheAddressBar()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       Dim start = Function() tab.g1.Url.IsFile
+                       Assert.True(tab.btnBack.Enabled)
+                       Assert.False(tab.btnFoward.Enabled)
+                       tab.btnBack.PerformClick()
+                       Assert.True(Ui.WaitFor(Function() start() AndAlso Program.Loaded(tab.g1)))
+                       Assert.False(tab.btnBack.Enabled)
+                       Assert.True(tab.btnFoward.Enabled)
+                       tab.btnFoward.PerformClick()
+                       Assert.True(Ui.WaitFor(Function() Not start() AndAlso Program.Loaded(tab.g1)))
+                       Assert.True(tab.btnBack.Enabled)
+                       Assert.False(tab.btnFoward.Enabled)
+                       ' Enter on the bar's hint text does not search; Enter on an address goes there.
+                       tab.txtUrl.Text = "Enter or search websites"
+                       Handler(tab, "txtUrl_KeyDown", New KeyEventArgs(Keys.Enter))
+                       Assert.False(tab.g1.IsBusy)
+                       Assert.Equal(server.Url("tools.html"), tab.g1.Url.ToString())
+                       tab.txtUrl.Text = server.Url("two.html")
+                       Handler(tab, "txtUrl_KeyDown", New KeyEventArgs(Keys.Enter))
+                       Assert.True(Ui.WaitFor(Function() Program.Loaded(tab.g1) AndAlso tab.g1.DocumentTitle = "Two"))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ADownloadOpensOneDialogWhateverTheTabs()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       server.Add("file.zip", "application/zip", New Byte() {1, 2, 3})
+                       main.addNewTab()
+                       main.addNewTab()
+                       Using dialogs As New Answer(Function(f) TypeOf f Is frmNdownload, Sub(f) f.Close())
+                           tab.g1.Navigate(server.Url("file.zip"))
+                           Ui.Pump(2)
+                           Assert.Single(dialogs.Seen)
+                           Assert.Equal(server.Url("file.zip"), DirectCast(dialogs.Seen(0), frmNdownload).SourceURL)
+                       End Using
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CopyAndSaveAPictureOfThePage()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       ' A linked picture: the pointer's address is the link's, the menu still acts on the picture.
+                       ClickText(tab.g1, "[linked picture]", MouseButtons.Right)
+                       Assert.True(tab.menuImagesCenter.Visible)
+                       tab.copyPictureLink.PerformClick()
+                       Assert.Equal(server.Url("pic.png"), Clipboard.GetText())
+                       tab.CopyPictureContentToolStripMenuItem.PerformClick()
+                       Assert.True(Clipboard.ContainsImage())
+                       Dim file = TempFile(".png")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, file))
+                           tab.savePicture.PerformClick()
+                       End Using
+                       Using saved As New Bitmap(file)
+                           Assert.Equal(Color.Red.ToArgb(), saved.GetPixel(1, 1).ToArgb())
+                       End Using
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenAPictureOfThePageAndSaveIt()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main, Sub(s) s.pictureManager = True)
+                       For i = 1 To 6
+                           server.Add("p" & i & ".png", "image/png", Png(Color.Blue))
+                       Next
+                       server.Add("six.html", "text/html", "<html><head><title>Six</title></head><body>" &
+                                  String.Concat(Enumerable.Range(1, 6).Select(Function(i) "<img src=""p" & i & ".png"">")) & "</body></html>")
+                       Program.Go(tab.g1, server.Url("six.html"))
+                       tab.btnSearchImages.PerformClick()
+                       Dim pictures = Bellanex.My.MyProject.Forms.frmSearchImages
+                       Assert.Equal(Color.Blue.ToArgb(), DirectCast(pictures.pb1.Image, Bitmap).GetPixel(1, 1).ToArgb())
+                       Dim file = TempFile(".png"), zoomed As Image = Nothing
+                       Using save As New Answer(Titled("Save As"), Sub(f) FileDialog(f, file)),
+                             show As New Answer(Function(f) TypeOf f Is frmPictureBox, Sub(f)
+                                                                                   zoomed = DirectCast(f, frmPictureBox).pb1.Image
+                                                                                   DirectCast(f, frmPictureBox).btnDownload.PerformClick()
+                                                                               End Sub)
+                           GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(pictures.pb1, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+                       End Using
+                       Assert.Same(pictures.pb1.Image, zoomed)
+                       Using saved As New Bitmap(file)
+                           Assert.Equal(Color.Blue.ToArgb(), saved.GetPixel(1, 1).ToArgb())
+                       End Using
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HoveringAPictureShowsItsZoomOnce()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main, Sub(s) s.zoomedImage = True)
+                       Dim forms As Object = Bellanex.My.MyProject.Forms
+                       Dim zoom = Function() TryCast(forms.GetType().GetField("m_frmOverImage", Flags).GetValue(forms), frmOverImage)
+                       Using downloads As New Answer(Function(f) TypeOf f Is frmNdownload, Sub(f) f.Close())
+                           Mouse(tab.g1, "[linked picture]", "Move")
+                           Assert.True(Ui.WaitFor(Function() zoom() IsNot Nothing AndAlso zoom().Visible, 6))
+                           Dim view = tab.g1.Controls(0)
+                           Dim at = view.PointToScreen(DirectCast(view, RichTextBox).GetPositionFromCharIndex(view.Text.IndexOf("[linked picture]") + 1))
+                           Assert.InRange(zoom().Location.X - at.X, 0, 3)
+                           Assert.Empty(downloads.Seen)
+                       End Using
+                       ' Leaving the picture closes the zoom; further moves keep the one (hidden) form.
+                       Mouse(tab.g1, "Fruit", "Move")
+                       Assert.False(zoom() IsNot Nothing AndAlso zoom().Visible)
+                       Mouse(tab.g1, "Another", "Move")
+                       Dim kept = zoom()
+                       Mouse(tab.g1, "An apple", "Move")
+                       Assert.Same(kept, zoom())
+                   End Using
+               End Sub)
+    End Sub
 End Class
