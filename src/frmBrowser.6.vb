@@ -285,8 +285,8 @@ Partial Public Class frmBrowser
         txtUrl.Text = NewTab.Text
 
         ' The match is a substring of the address, so an entry is a host or a whole URL. An entry
-        ' "ample.com" also blocks "example.com", and an empty entry would match every address. Exit For keeps it to one cancel and one
-        ' redirect.
+        ' "ample.com" also blocks "example.com", and an empty entry would match every address.
+        ' Exit For keeps it to one cancel and one redirect.
         For Each element In My.Settings.BlockedSites
             If e.Uri.AbsoluteUri.Contains(element) Then
                 pbCenter.Visible = False

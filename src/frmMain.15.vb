@@ -628,7 +628,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    ''' <summary>The print preview is frmPrint: the page in a browser of its own, at page size.</summary>
+    ''' <summary>The print preview is frmPrint: the page in a print window of its own (printFrm).</summary>
     Private Sub printPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSidePrintPreview.Click
         If getSelectedBrowser() Then
             frmPrint.gPrint.Navigate(getCurrentBrowser().Url.ToString())

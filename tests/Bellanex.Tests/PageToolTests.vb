@@ -56,11 +56,9 @@ Public Class PageToolTests
         o.GetType().GetMethod(name, Flags).Invoke(o, {o, e})
     End Sub
 
-    Private Shared Function Click(o As Object, name As String) As ToolStripMenuItem
-        Dim item = Member(Of ToolStripMenuItem)(o, name)
-        item.PerformClick()
-        Return item
-    End Function
+    Private Shared Sub Click(o As Object, name As String)
+        Member(Of ToolStripMenuItem)(o, name).PerformClick()
+    End Sub
 
     ''' <summary>A mouse action of the user on the given text of a page (its view is the browser's text box).</summary>
     Private Shared Sub Mouse(b As GeckoWebBrowser, text As String, action As String, Optional button As MouseButtons = MouseButtons.None)
@@ -85,7 +83,6 @@ Public Class PageToolTests
         Dim dialog = f.GetType().GetField("owner", Flags).GetValue(f)
         DirectCast(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dialog), ComboBox).Text = path
         f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
-
     End Sub
 
     Private Shared Function TempFile(extension As String) As String
@@ -222,18 +219,13 @@ Public Class PageToolTests
                        ' The page the tab shows changes after loading: the inspector must show that one.
                        main.getCurrentBrowser().Document.GetElementById("p1").InnerHtml = "Changed"
                        Dim seen As String = Nothing, element As Object = Nothing
-                       Dim t As New Timer With {.Interval = 50}
-                       AddHandler t.Tick, Sub()
-                                              Dim f = Shown(Of frmDocExplorer)()
-                                              If f Is Nothing Then Return
-                                              t.Stop()
-                                              seen = f.rtbSource.Text
-                                              element = f.pg.SelectedObject
-                                              f.Close()
-                                          End Sub
-                       t.Start()
-                       tab.InspeccionarElementoToolStripMenuItem.PerformClick()
-                       t.Dispose()
+                       Using New Answer(Function(f) TypeOf f Is frmDocExplorer, Sub(f)
+                                                                                   seen = DirectCast(f, frmDocExplorer).rtbSource.Text
+                                                                                   element = DirectCast(f, frmDocExplorer).pg.SelectedObject
+                                                                                   f.Close()
+                                                                               End Sub)
+                           tab.InspeccionarElementoToolStripMenuItem.PerformClick()
+                       End Using
                        Assert.Contains("<p id=""p1"" class=""apple"">Changed</p>", seen)
                        Assert.Equal("html", DirectCast(element, frmDocExplorer.DocElement).TagName)
 
