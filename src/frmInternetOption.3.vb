@@ -187,6 +187,10 @@ Partial Public Class frmInternetOption
             cbBellanexHP.Checked = CBool(nn.ChildNodes(14).Attributes(0).Value)
         End If
 
+        ' The stored default engine (node 6) checks the search provider of that name.
+        For Each rb As RadioButton In {rbS1, rbS2, rbS3}
+            rb.Checked = rb.Text.Equals(settings.DocumentElement.ChildNodes(6).Attributes(0).Value)
+        Next
         lblVersion.Text = t4 & " " & Application.ProductVersion
         cbDualMode.Checked = My.Settings.dualModeOpen
         cbMultiTab.Checked = My.Settings.multiTab

@@ -234,9 +234,9 @@ Partial Public Class frmInternetOption
             If Not System.IO.File.Exists(settingsXml) Then
                 Exit Sub
             End If
-            settings.Load(settingsXml)
+            settings.Load(path + My.Settings.CurrentUser + "Load.xml")
             settings.DocumentElement.ChildNodes(5).Attributes(0).Value = "about:blank"
-            settings.Save(settingsXml)
+            settings.Save(path + My.Settings.CurrentUser + "Load.xml")
             txtUrlHome.Text = "about:blank"
             cbBellanexHP.Checked = False
         End If
@@ -350,12 +350,15 @@ Partial Public Class frmInternetOption
     End Sub
     Private Sub rb1_CheckedChanged(sender As Object, e As EventArgs) Handles rb1.CheckedChanged
         My.Settings.SearchUpdates = "Startup"
+        savedShow()
     End Sub
     Private Sub rb2_CheckedChanged(sender As Object, e As EventArgs) Handles rb2.CheckedChanged
         My.Settings.SearchUpdates = "Week"
+        savedShow()
     End Sub
     Private Sub rb3_CheckedChanged(sender As Object, e As EventArgs) Handles rb3.CheckedChanged
         My.Settings.SearchUpdates = "Never"
+        savedShow()
     End Sub
 
     Private Sub cbBellanexHp_CheckedChanged(sender As Object, e As EventArgs) Handles cbBellanexHP.CheckedChanged

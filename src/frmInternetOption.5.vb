@@ -25,7 +25,7 @@ Partial Public Class frmInternetOption
                 frmMain.IniciarSesionToolStripMenuItem.Text = frmMain.tsTopCloseSession.Text
             End If
         ElseIf rbEnglish.Checked Then
-            My.Settings.CurrentCulture = "es-US"
+            My.Settings.CurrentCulture = "en-US"
             My.Settings.CultureSystem = False
             Thread.CurrentThread.CurrentUICulture = New CultureInfo("en-US")
             frmMain.translation()
@@ -87,6 +87,7 @@ Partial Public Class frmInternetOption
         cbTakePic.Checked = My.Settings.takePartialPic
         cbTop5.Checked = My.Settings.top5
         cbShare.Checked = My.Settings.shareOnline
+        cbReadMode.Checked = My.Settings.readMode
     End Sub
 
     ''' <summary>

@@ -423,13 +423,12 @@ Partial Class frmInternetOption
         Me.rbS2.Size = New System.Drawing.Size(49, 17)
         Me.rbS2.TabIndex = 6
         Me.rbS2.TabStop = True
-        Me.rbS2.Text = "Bing!"
+        Me.rbS2.Text = "Bing"
         Me.rbS2.UseVisualStyleBackColor = True
         '
         'rbS1
         '
         Me.rbS1.AutoSize = True
-        Me.rbS1.Checked = True
         Me.rbS1.Location = New System.Drawing.Point(37, 39)
         Me.rbS1.Name = "rbS1"
         Me.rbS1.Size = New System.Drawing.Size(59, 17)
