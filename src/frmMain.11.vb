@@ -123,9 +123,9 @@ Partial Public Class frmMain
 			Case True
 				s = "file://" & Path.Combine(Environment.CurrentDirectory, "custom/home.html")
 			Case Else
-				settings.Load(settingsXml)
-				' Uses the first attribute of the sixth child (index 5), and reloads settingsXml
-				' on every call.
+				settings.Load(If(getCurrentuser(), settingsXml, pathUser & "\" & My.Settings.CurrentUser & "Load.xml"))
+				' Uses the first attribute of the sixth child (index 5), and reloads the user's
+				' settings file on every call.
 				s = settings.DocumentElement.ChildNodes(5).Attributes(0).Value
 		End Select
 		Return s

@@ -37,7 +37,7 @@ Public Class SettingsTests
         Return page
     End Function
 
-    ''' <summary>The settings file's node value (shared settings.xml, or a user's Load.xml).</summary>
+    ''' <summary>The settings file's node value (sharedFile settings.xml, or a user's Load.xml).</summary>
     Private Shared Function Node(index As Integer, Optional file As String = Nothing) As String
         Dim d As New XmlDocument()
         d.Load(If(file, Data.Sys("settings.xml")))
@@ -93,5 +93,38 @@ Public Class SettingsTests
                    Assert.True(Ctl(Of RadioButton)(page, "rb2").Checked)
                    main.Dispose()
                End Sub)
+    End Sub
+    <Fact>
+    Public Sub ALoggedInUsersChoicesGoToItsOwnFileAndAreReadBack()
+        Dim userFile, sharedFile As String
+        Using web As New TestServer()
+            web.Add("home.html", "text/html", "<html><head><title>Ann's home</title></head><body>home</body></html>")
+            Ui.Run(Sub()
+                       Program.Start().Dispose()
+                       userFile = Path.Combine(Data.Folder, "Users", "annLoad.xml")
+                       File.Copy(Data.Sys("settings.xml"), userFile)
+                       Bellanex.My.MySettings.Default.CurrentUser = "ann"
+                       Dim main = Program.Start(keepData:=True)
+                       sharedFile = File.ReadAllText(Data.Sys("settings.xml"))
+                       Dim page = OpenSettings(main)
+                       Ctl(Of Button)(page, "btnBlankUrl").PerformClick()
+                       Assert.Equal("about:blank", Node(5, userFile))
+                       Ctl(Of TextBox)(page, "txtUrlHome").Text = web.Url("home.html")
+                       Ctl(Of Button)(page, "btnCurrentUrl").PerformClick()
+                       Ctl(Of CheckBox)(page, "cbScroll").Checked = Not Ctl(Of CheckBox)(page, "cbScroll").Checked
+                       Ctl(Of RadioButton)(page, "rbS2").Checked = True
+                       Assert.Equal({web.Url("home.html"), "Bing", "False"}, {Node(5, userFile), Node(6, userFile), Node(14, userFile)})
+                       Assert.Equal(sharedFile, File.ReadAllText(Data.Sys("settings.xml")))
+                       main.Dispose()
+                   End Sub)
+            Bellanex.My.MySettings.Default.Reload()
+            Ui.Run(Sub()
+                       Dim main = Program.Start(keepData:=True)
+                       Assert.Equal(web.Url("home.html"), main.getCurrentBrowser().Url.ToString())
+                       Assert.Equal(web.Url("home.html"), main.tsNavigatorHomePage.Text)
+                       Assert.Equal(sharedFile, File.ReadAllText(Data.Sys("settings.xml")))
+                       main.Dispose()
+                   End Sub)
+        End Using
     End Sub
 End Class
