@@ -66,6 +66,7 @@ Partial Public Class frmBrowser
                     My.Settings.CurrentGecko = g1
                     Dim frmTempsInternetOption As New frmInternetOption
                     frmTempsInternetOption.translation()
+                    frmTempsInternetOption.tcSettings.SelectedIndex = 4
                     ' Only the panel is moved into the tab page; the options form itself is not
                     ' shown. Adding the panel to newPage takes it out of the form's own controls.
                     frmTempsInternetOption.pnMajor.Dock = DockStyle.Fill
@@ -633,6 +634,7 @@ Partial Public Class frmBrowser
                     My.Settings.CurrentGecko = g1
                     Dim frmTempsInternetOption As New frmInternetOption
                     frmTempsInternetOption.translation()
+                    frmTempsInternetOption.tcSettings.SelectedIndex = 4
                     frmTempsInternetOption.pnMajor.Dock = DockStyle.Fill
                     frmTempsInternetOption.pnMajor.Name = "pnBrowser"
                     Dim newPage As New TabPage

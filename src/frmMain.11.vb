@@ -344,11 +344,11 @@ Partial Public Class frmMain
 			trmUpdate.Interval = 1000
 			trmUpdate.Start()
 		ElseIf My.Settings.SearchUpdates = "Week" Then
-			' Runs only when today's short date equals the stored date plus exactly 7 days. A
-			' check stored on day N fires on day N+7, and a first start on day N+8 or later skips
-			' it.
-			If My.Settings.SearchUpdatesDate.AddDays(7).ToShortDateString.Equals(Now.ToShortDateString) Then
+			' Runs when a week or more has passed since the stored date. The date is saved at once,
+			' since the program ends without saving its settings.
+			If Now >= My.Settings.SearchUpdatesDate.AddDays(7) Then
 				My.Settings.SearchUpdatesDate = Date.Now
+				My.Settings.Save()
 				trmUpdate.Interval = 1000
 				trmUpdate.Start()
 			End If

@@ -672,6 +672,8 @@ Partial Public Class frmMain
         Else
             My.Settings.CurrentGecko = getCurrentBrowserSide()
         End If
+        Dim about As New frmAbout
+        about.ShowDialog()
     End Sub
 
     ''' <summary>

@@ -521,8 +521,8 @@ Partial Public Class frmMain
                         obj.translation()
                         obj.pnMajor.Dock = DockStyle.Fill
                         obj.pnMajor.Name = "pnBrowser"
-                        ' Same as "showSetting33", except that the settings open on page 5.
-                        obj.tcSettings.SelectedIndex = 5I
+                        ' Same as "showSetting33", except that the settings open on the About page (4).
+                        obj.tcSettings.SelectedIndex = 4I
                         Dim tp As New TabPage()
                         tp.Controls.Add(obj.pnMajor)
                         tp.BorderStyle = BorderStyle.None

@@ -50,6 +50,79 @@ Public Class SettingsTests
         End Get
     End Property
 
+    ''' <summary>The visible open form of type T, waiting for it to show.</summary>
+    Private Shared Function Shown(Of T As Form)(Optional seconds As Double = 10) As T
+        Dim f As T = Nothing
+        Assert.True(Ui.WaitFor(Function()
+                                   f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                   Return f IsNot Nothing
+                               End Function, seconds), GetType(T).Name & " did not show.")
+        Return f
+    End Function
+
+    ''' <summary>Runs act on the form of type T once it shows (a dialog shown with ShowDialog), then closes it.</summary>
+    Private Shared Sub WhenShown(Of T As Form)(act As Action(Of T))
+        Dim tm As New System.Windows.Forms.Timer() With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                If f Is Nothing Then Return
+                                tm.Dispose()
+                                Try
+                                    act(f)
+                                Finally
+                                    f.Close()
+                                End Try
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>A local update source: update.xml naming the given version and setup.exe.</summary>
+    Private Shared Sub Publish(web As TestServer, version As String)
+        web.Add("update.xml", "text/xml", "<update version=""" & version & """ url=""setup.exe"">Faster tabs|New themes</update>")
+        web.Add("setup.exe", "application/octet-stream", "MZ setup")
+        Bellanex.My.MySettings.Default.UpdateUrl = web.Url("update.xml")
+    End Sub
+
+    ''' <summary>Starts the program with its start-up update check off (it would answer in the middle of a test).</summary>
+    Private Shared Function StartWithoutUpdateCheck() As Bellanex.frmMain
+        Data.Reset()
+        Bellanex.My.MySettings.Default.SearchUpdates = "Never"
+        Return Program.Start(keepData:=True)
+    End Function
+
+    <Fact>
+    Public Sub AboutShowsTheVersionAndDownloadsANewerVersion()
+        Using web As New TestServer()
+            Ui.Run(Sub()
+                       Dim main = StartWithoutUpdateCheck()
+                       Publish(web, "99.0.0.0")
+                       Dim status As Bellanex.frmDownloadStatus = Nothing
+                       Dim asked As New List(Of String)
+                       WhenShown(Of Bellanex.frmAbout)(Sub(about)
+                                                           Assert.Equal("Version " & Bellanex.My.MyProject.Application.Info.Version.ToString(), about.LabelVersion.Text)
+                                                           Using answer = Ui.AnswerMessageBoxes("Yes")
+                                                               about.btnUpdate.PerformClick()
+                                                               Assert.True(Ui.WaitFor(Function() answer.Messages.Count > 0))
+                                                               asked.AddRange(answer.Messages)
+                                                           End Using
+                                                           Using answer = Ui.AnswerMessageBoxes("No")
+                                                               status = Shown(Of Bellanex.frmDownloadStatus)()
+                                                               Assert.Contains("New themes", status.txtNew.Text)
+                                                               Assert.True(Ui.WaitFor(Function() answer.Messages.Count > 0))
+                                                               asked.AddRange(answer.Messages)
+                                                           End Using
+                                                       End Sub)
+                       Member(Of ToolStripMenuItem)(main, "msSideAcercaDe").PerformClick()
+                       Assert.Equal(2, asked.Count)
+                       Assert.Contains("99.0.0.0", asked(0))
+                       Dim setup As String = Path.Combine(Bellanex.My.MyProject.Computer.FileSystem.SpecialDirectories.MyDocuments, "BellanexUpdate.exe")
+                       Assert.Equal("MZ setup", File.ReadAllText(setup))
+                       File.Delete(setup)
+                       main.Dispose()
+                   End Sub)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SettingsChoicesAreSavedAndReadBackAtTheNextStart()
         Const home As String = "http://127.0.0.1:9/home"
@@ -124,6 +197,76 @@ Public Class SettingsTests
                        Assert.Equal(web.Url("home.html"), main.tsNavigatorHomePage.Text)
                        Assert.Equal(sharedFile, File.ReadAllText(Data.Sys("settings.xml")))
                        main.Dispose()
+                   End Sub)
+        End Using
+    End Sub
+    <Fact>
+    Public Sub ChosenLanguageIsStoredAndUsedByThePagesAndFormsOpenedNext()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim page = OpenSettings(main)
+                   Ctl(Of RadioButton)(page, "rbSpanish").Checked = True
+                   Assert.Equal("es-AR", Bellanex.My.MySettings.Default.CurrentCulture)
+                   main.addNewTab()
+                   Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().Controls(0).Text.Contains("Mostrar configuraciones")))
+                   Ctl(Of RadioButton)(page, "rbEnglish").Checked = True
+                   Assert.Equal("en-US", Bellanex.My.MySettings.Default.CurrentCulture)
+                   Using about As New Bellanex.frmAbout()
+                       about.Show()
+                       Assert.Equal("en-US", Threading.Thread.CurrentThread.CurrentUICulture.Name)
+                   End Using
+                   main.addNewTab()
+                   Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().Controls(0).Text.Contains("Show settings")))
+                   main.Dispose()
+               End Sub)
+    End Sub
+    <Fact>
+    Public Sub AboutPageOfTheSettingsSearchesUpdatesAndTellsTheAnswer()
+        Using web As New TestServer()
+            Ui.Run(Sub()
+                       Dim main = StartWithoutUpdateCheck()
+                       Dim page = OpenSettings(main, "About")
+                       Assert.Equal("x6", Ctl(Of TabControl)(page, "tcSettings").SelectedTab.Name)
+                       Assert.Contains(Bellanex.My.MyProject.Application.Info.Version.ToString(), Ctl(Of Label)(page, "lblVersion").Text)
+                       Publish(web, Bellanex.My.MyProject.Application.Info.Version.ToString())
+                       Ctl(Of Button)(page, "btnSearchNow").PerformClick()
+                       Shown(Of Bellanex.frmUpdateMsgOK)().Close()
+                       Bellanex.My.MySettings.Default.UpdateUrl = web.Url("missing.xml")
+                       Using answer = Ui.AnswerMessageBoxes("OK")
+                           Ctl(Of Button)(page, "btnSearchNow").PerformClick()
+                           Assert.True(Ui.WaitFor(Function() answer.Messages.Count > 0))
+                           Assert.Contains("404", answer.Messages(0))
+                       End Using
+                       main.Dispose()
+                   End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WeeklyUpdateCheckRunsAtTheFirstStartAWeekOnAndKeepsItsDate()
+        Using web As New TestServer()
+            Dim checkedOn As Date
+            Ui.Run(Sub()
+                       Data.Reset()
+                       Publish(web, "99.0.0.0")
+                       Bellanex.My.MySettings.Default.SearchUpdates = "Week"
+                       Bellanex.My.MySettings.Default.SearchUpdatesDate = Now.AddDays(-9)
+                       Using answer = Ui.AnswerMessageBoxes("No")
+                           Dim main = Program.Start(keepData:=True)
+                           Assert.True(Ui.WaitFor(Function() answer.Messages.Count > 0), "No weekly check.")
+                           Assert.Contains("99.0.0.0", answer.Messages(0))
+                           main.Dispose()
+                       End Using
+                   End Sub)
+            Bellanex.My.MySettings.Default.Reload()
+            Assert.Equal(Today, Bellanex.My.MySettings.Default.SearchUpdatesDate.Date)
+            Ui.Run(Sub()
+                       Using answer = Ui.AnswerMessageBoxes("No")
+                           Dim main = Program.Start(keepData:=True)
+                           Ui.Pump(3)
+                           Assert.Empty(answer.Messages)
+                           main.Dispose()
+                       End Using
                    End Sub)
         End Using
     End Sub
