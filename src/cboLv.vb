@@ -141,7 +141,7 @@ Public Class cboLv
                 Else
                     Dim fs As New frmAddEngine
                     Hide()
-                    fs.ShowDialog()
+                    If fs.ShowDialog() = DialogResult.OK Then ListOfEngines()
                     Exit For
                 End If
 

@@ -1,20 +1,17 @@
 Imports System.IO
 Imports System.Resources
-Imports System.Security.Cryptography
-Imports System.Text
 Imports System.Xml
 
 ''' <summary>
 ''' Adds a search engine for the current user to Data\Sys\SearchEngine.xml, in the layout of
 ''' frmMain.LoadSearchEngine: &lt;providers&gt;&lt;engine url name UserName/&gt;, where url is the
-''' address the search text is appended to and UserName is My.Settings.CurrentUser encrypted with
-''' key "outp9073" ("sys" = no one logged in). An engine of the same name for the same user gets
-''' the new address. Closes with DialogResult.OK once saved; the callers refill their engine lists.
+''' address the search text is appended to and UserName is My.Settings.CurrentUser encrypted by
+''' frmMain.Encrypt with key "outp9073" ("sys" = no one logged in). An engine of the same name for
+''' the same user gets the new address. Closes with DialogResult.OK once saved; the callers refill
+''' their engine lists.
 ''' </summary>
 Public Class frmAddEngine
     Friend EngineXml As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Data\Sys\SearchEngine.xml"
-    Private DES As New TripleDESCryptoServiceProvider
-    Private MD5 As New MD5CryptoServiceProvider
 
     Dim t1 As String = "Enter a name for the search engine."
     Dim t2 As String = "Enter the search address. It must start with http:// or https://."
@@ -66,7 +63,7 @@ Public Class frmAddEngine
             doc.AppendChild(doc.CreateElement("providers"))
         End If
         ' ECB gives the same text for the same name, so entries compare encrypted.
-        Dim user As String = eUserNameXml(My.Settings.CurrentUser)
+        Dim user As String = frmMain.Encrypt(My.Settings.CurrentUser, "outp9073")
         Dim engine As XmlElement = doc.DocumentElement.ChildNodes.OfType(Of XmlElement)().
             FirstOrDefault(Function(x) x.GetAttribute("UserName") = user AndAlso x.GetAttribute("name") = name)
         If engine Is Nothing Then
@@ -78,11 +75,4 @@ Public Class frmAddEngine
         engine.SetAttribute("UserName", user)
         doc.Save(EngineXml)
     End Sub
-
-    Private Function eUserNameXml(userName As String) As String
-        DES.Key = MD5.ComputeHash(Encoding.ASCII.GetBytes("outp9073"))
-        DES.Mode = CipherMode.ECB
-        Dim buffer As Byte() = Encoding.ASCII.GetBytes(userName)
-        Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(buffer, 0, buffer.Length))
-    End Function
 End Class

@@ -39,8 +39,8 @@ Public Class frmOnlineSearch
     Public Sub New()
         ' Llamada necesaria para el Diseñador de Windows Forms.
         InitializeComponent()
-        ListOfEngines()
         translation()
+        ListOfEngines()
         DisplayStyle()
     End Sub
 
@@ -196,7 +196,7 @@ Public Class frmOnlineSearch
                 Else
                     Dim addEng As New frmAddEngine
                     Me.Hide()
-                    addEng.ShowDialog()
+                    If addEng.ShowDialog() = DialogResult.OK Then ListOfEngines()
                 End If
                 Exit For
             End If

@@ -14,6 +14,17 @@ Public Class SettingsTests
         Return CType(o.GetType().GetField(name, Flags).GetValue(o), T)
     End Function
 
+    ''' <summary>
+    ''' Starts the program with its update source on this machine and no update check at start-up
+    ''' (the check would answer in the middle of a test).
+    ''' </summary>
+    Private Shared Function Start() As Bellanex.frmMain
+        Data.Reset()
+        Bellanex.My.MySettings.Default.SearchUpdates = "Never"
+        Bellanex.My.MySettings.Default.UpdateUrl = "http://127.0.0.1:9/update.xml"
+        Return Program.Start(keepData:=True)
+    End Function
+
     ''' <summary>Clicks the text of a page element as the mouse does (the engine raises DomClick).</summary>
     Private Shared Sub ClickText(b As Gecko.GeckoWebBrowser, text As String)
         Dim view As RichTextBox = DirectCast(b.Controls(0), RichTextBox)
@@ -76,6 +87,12 @@ Public Class SettingsTests
         tm.Start()
     End Sub
 
+    ''' <summary>Clicks an item of a tool strip as the mouse does (Mono's PerformClick raises no ItemClicked).</summary>
+    Private Shared Sub ClickItem(item As ToolStripItem)
+        item.Select()
+        GetType(ToolStrip).GetMethod("OnItemClicked", Flags).Invoke(item.Owner, {New ToolStripItemClickedEventArgs(item)})
+    End Sub
+
     ''' <summary>A local update source: update.xml naming the given version and setup.exe.</summary>
     Private Shared Sub Publish(web As TestServer, version As String)
         web.Add("update.xml", "text/xml", "<update version=""" & version & """ url=""setup.exe"">Faster tabs|New themes</update>")
@@ -83,18 +100,11 @@ Public Class SettingsTests
         Bellanex.My.MySettings.Default.UpdateUrl = web.Url("update.xml")
     End Sub
 
-    ''' <summary>Starts the program with its start-up update check off (it would answer in the middle of a test).</summary>
-    Private Shared Function StartWithoutUpdateCheck() As Bellanex.frmMain
-        Data.Reset()
-        Bellanex.My.MySettings.Default.SearchUpdates = "Never"
-        Return Program.Start(keepData:=True)
-    End Function
-
     <Fact>
     Public Sub AboutShowsTheVersionAndDownloadsANewerVersion()
         Using web As New TestServer()
             Ui.Run(Sub()
-                       Dim main = StartWithoutUpdateCheck()
+                       Dim main = Start()
                        Publish(web, "99.0.0.0")
                        Dim status As Bellanex.frmDownloadStatus = Nothing
                        Dim asked As New List(Of String)
@@ -127,7 +137,7 @@ Public Class SettingsTests
     Public Sub SettingsChoicesAreSavedAndReadBackAtTheNextStart()
         Const home As String = "http://127.0.0.1:9/home"
         Ui.Run(Sub()
-                   Dim main = Program.Start()
+                   Dim main = Start()
                    Dim page = OpenSettings(main)
                    Ctl(Of CheckBox)(page, "cbBellanexHP").Checked = False
                    Ctl(Of TextBox)(page, "txtUrlHome").Text = home
@@ -173,7 +183,7 @@ Public Class SettingsTests
         Using web As New TestServer()
             web.Add("home.html", "text/html", "<html><head><title>Ann's home</title></head><body>home</body></html>")
             Ui.Run(Sub()
-                       Program.Start().Dispose()
+                       Start().Dispose()
                        userFile = Path.Combine(Data.Folder, "Users", "annLoad.xml")
                        File.Copy(Data.Sys("settings.xml"), userFile)
                        Bellanex.My.MySettings.Default.CurrentUser = "ann"
@@ -203,7 +213,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub ChosenLanguageIsStoredAndUsedByThePagesAndFormsOpenedNext()
         Ui.Run(Sub()
-                   Dim main = Program.Start()
+                   Dim main = Start()
                    Dim page = OpenSettings(main)
                    Ctl(Of RadioButton)(page, "rbSpanish").Checked = True
                    Assert.Equal("es-AR", Bellanex.My.MySettings.Default.CurrentCulture)
@@ -224,7 +234,7 @@ Public Class SettingsTests
     Public Sub AboutPageOfTheSettingsSearchesUpdatesAndTellsTheAnswer()
         Using web As New TestServer()
             Ui.Run(Sub()
-                       Dim main = StartWithoutUpdateCheck()
+                       Dim main = Start()
                        Dim page = OpenSettings(main, "About")
                        Assert.Equal("x6", Ctl(Of TabControl)(page, "tcSettings").SelectedTab.Name)
                        Assert.Contains(Bellanex.My.MyProject.Application.Info.Version.ToString(), Ctl(Of Label)(page, "lblVersion").Text)
@@ -267,6 +277,32 @@ Public Class SettingsTests
                            Assert.Empty(answer.Messages)
                            main.Dispose()
                        End Using
+                   End Sub)
+        End Using
+    End Sub
+    <Fact>
+    Public Sub AddedSearchEngineIsListedAndSearchesWithItsAddress()
+        Using web As New TestServer()
+            web.Add("find", "text/html", "<html><head><title>Found</title></head><body>results</body></html>")
+            Ui.Run(Sub()
+                       Dim main = Start()
+                       Dim suggest As Bellanex.frmOnlineSearch = Bellanex.My.MyProject.Forms.frmOnlineSearch
+                       suggest.Show()
+                       WhenShown(Of Bellanex.frmAddEngine)(Sub(add)
+                                                               add.txtName.Text = "Local"
+                                                               add.txtUrl.Text = web.Url("find?q=")
+                                                               add.btnAdd.PerformClick()
+                                                           End Sub)
+                       Dim more As ToolStripItem = suggest.tsLoadhistory.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = "More...")
+                       ClickItem(more)
+                       Dim local As ToolStripItem = suggest.tsLoadhistory.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Local")
+                       suggest.Show()
+                       ClickItem(local)
+                       Dim tab As Bellanex.frmBrowser = DirectCast(main.tcCenter200.SelectedTab.Tag, Bellanex.frmBrowser)
+                       tab.txtUrl.Text = "kittens"
+                       GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(tab.txtUrl, {New KeyEventArgs(Keys.Enter)})
+                       Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().Url.ToString() = web.Url("find?q=kittens")))
+                       main.Dispose()
                    End Sub)
         End Using
     End Sub
