@@ -71,6 +71,7 @@ Public Class frmSettings
             strUser = My.Settings.ProxyUser.IndexOf("\")
             txtDomain.Text = My.Settings.ProxyUser.Substring(0, strUser)
             txtUser.Text = My.Settings.ProxyUser.Remove(0, strUser + 1)
+            txtPassword.Text = My.Settings.ProxyPass
         Else
 
             cb1Proxy.Checked = True
@@ -110,9 +111,12 @@ Public Class frmSettings
             txtPassword.Text = String.Empty
             txtProxyPort.Text = String.Empty
             txtProxyServer.Text = String.Empty
-
+        Else
+            ' No proxy of the program's own: a direct connection, as at a start with the proxy off.
+            Gecko.GeckoPreferences.Default("network.proxy.type") = 0
+            My.Settings.ProxyEnabled = False
         End If
-
+        My.Settings.Save()
     End Sub
 
     Private Sub cb1Proxy_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb1Proxy.CheckedChanged

@@ -306,4 +306,36 @@ Public Class SettingsTests
                    End Sub)
         End Using
     End Sub
+    <Fact>
+    Public Sub ProxyIsSetForTheEngineAndTurnedOffAgain()
+        Dim prefs As Gecko.GeckoPreferences = Gecko.GeckoPreferences.Default
+        Ui.Run(Sub()
+                   Dim main = Start()
+                   Dim page = OpenSettings(main)
+                   WhenShown(Of Bellanex.frmSettings)(Sub(proxy)
+                                                          proxy.cb1Proxy.Checked = False
+                                                          proxy.txtProxyServer.Text = "127.0.0.1"
+                                                          proxy.txtProxyPort.Text = "3128"
+                                                          proxy.txtDomain.Text = "corp"
+                                                          proxy.txtUser.Text = "ann"
+                                                          proxy.txtPassword.Text = "secret"
+                                                          proxy.btnClose.PerformClick()
+                                                      End Sub)
+                   Ctl(Of Button)(page, "btnProxy").PerformClick()
+                   Assert.Equal({"1", "127.0.0.1", "3128", "127.0.0.1", "3128", "corp\ann", "secret"},
+                                {"type", "http", "http_port", "ssl", "ssl_port", "login", "password"}.Select(Function(k) CStr(prefs("network.proxy." & k))).ToArray())
+                   Bellanex.My.MySettings.Default.Reload()
+                   Assert.True(Bellanex.My.MySettings.Default.ProxyEnabled)
+                   WhenShown(Of Bellanex.frmSettings)(Sub(proxy)
+                                                          Assert.Equal({"127.0.0.1", "3128", "corp", "ann", "secret"}, {proxy.txtProxyServer.Text, proxy.txtProxyPort.Text, proxy.txtDomain.Text, proxy.txtUser.Text, proxy.txtPassword.Text})
+                                                          proxy.cb1Proxy.Checked = True
+                                                          proxy.btnClose.PerformClick()
+                                                      End Sub)
+                   Ctl(Of Button)(page, "btnProxy").PerformClick()
+                   Assert.Equal(0, prefs("network.proxy.type"))
+                   Bellanex.My.MySettings.Default.Reload()
+                   Assert.False(Bellanex.My.MySettings.Default.ProxyEnabled)
+                   main.Dispose()
+               End Sub)
+    End Sub
 End Class
