@@ -28,6 +28,7 @@ Partial Class frmInternetOption
     Friend WithEvents rbS1 As System.Windows.Forms.RadioButton
     Friend WithEvents lblDropDown As System.Windows.Forms.Label
     Friend WithEvents gbThemes As System.Windows.Forms.GroupBox
+    Friend WithEvents btnThemes As System.Windows.Forms.Button
     Friend WithEvents PictureBox9 As System.Windows.Forms.PictureBox
     Friend WithEvents rbBlue As System.Windows.Forms.RadioButton
     Friend WithEvents PictureBox8 As System.Windows.Forms.PictureBox

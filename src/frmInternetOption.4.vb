@@ -579,6 +579,12 @@ Partial Public Class frmInternetOption
         savedShow()
     End Sub
 #Region "Temas"
+    ''' <summary>The program's background pictures, beside its colour themes.</summary>
+    Private Sub btnThemes_Click(sender As Object, e As EventArgs) Handles btnThemes.Click
+        Dim frm As New frmThemes
+        frm.ShowDialog()
+    End Sub
+
     Private Sub rbOrange_CheckedChanged(sender As Object, e As EventArgs) Handles rbOrange.CheckedChanged
         ' Only the newly checked theme writes its number: gray is 0, orange 1, green 2 and blue 3.
         ' Save persists it immediately.

@@ -34,6 +34,7 @@ Partial Class frmInternetOption
         Me.rbS2 = New System.Windows.Forms.RadioButton()
         Me.rbS1 = New System.Windows.Forms.RadioButton()
         Me.btnSearchProvider = New System.Windows.Forms.Button()
+        Me.btnThemes = New System.Windows.Forms.Button()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
         Me.cbZoomedImage = New System.Windows.Forms.CheckBox()
         Me.lblDropDown = New System.Windows.Forms.Label()
@@ -305,12 +306,22 @@ Partial Class frmInternetOption
         Me.gbThemes.Controls.Add(Me.rbGray)
         Me.gbThemes.Controls.Add(Me.rbGreen)
         Me.gbThemes.Controls.Add(Me.rbOrange)
+        Me.gbThemes.Controls.Add(Me.btnThemes)
         Me.gbThemes.Location = New System.Drawing.Point(27, 544)
         Me.gbThemes.Name = "gbThemes"
         Me.gbThemes.Size = New System.Drawing.Size(587, 115)
         Me.gbThemes.TabIndex = 6
         Me.gbThemes.TabStop = False
         Me.gbThemes.Text = "Themes"
+        '
+        'btnThemes
+        '
+        Me.btnThemes.Location = New System.Drawing.Point(540, 86)
+        Me.btnThemes.Name = "btnThemes"
+        Me.btnThemes.Size = New System.Drawing.Size(44, 23)
+        Me.btnThemes.TabIndex = 13
+        Me.btnThemes.Text = "..."
+        Me.btnThemes.UseVisualStyleBackColor = True
         '
         'PictureBox9
         '

@@ -82,8 +82,12 @@ Partial Public Class frmMain
 		Me.BackColor = My.Settings.backgroundColor
 		tsNavigatorCboBar.BackColor = My.Settings.backgroundColor
 	End Sub
-	Private Sub LoadBackGround(ByVal colorNumber As Integer)
+	Friend Sub LoadBackGround(ByVal colorNumber As Integer)
 		Dim c As Integer = colorNumber
+		' The number is also the background picture chosen in frmThemes.
+		Using themes As New frmThemes
+			Me.BackgroundImage = themes.picture(c)
+		End Using
 		' 0 gives the light scheme and 1 the dark one; any other value falls back to light.
 		' Colours go into My.Settings before rePaintControls reads them.
 		Select Case c

@@ -289,7 +289,25 @@ Public Class frmThemes
             settings.Load(xmlFile)
             settings.DocumentElement.ChildNodes(3).Attributes(0).Value = CStr(imgNumber)
             settings.Save(xmlFile)
+            frmMain.LoadBackGround(imgNumber)
         End If
     End Sub
+
+    ''' <summary>
+    ''' The picture stored under a number (frmMain reads it at start-up): 0 the default background,
+    ''' 1 to 6 the built-in ones, 7 and 8 the user's own; Nothing when a user picture was removed.
+    ''' </summary>
+    Friend Function picture(ByVal imgNumber As Integer) As Image
+        Dim userPic As String = If(imgNumber = 7, tempAdd1, tempAdd2)
+        Select Case imgNumber
+            Case 1 To 6
+                Return {pb1, pb2, pb3, pb4, pb5, pb6}(imgNumber - 1).Image
+            Case 7, 8
+                If Not IO.File.Exists(userPic) Then Return Nothing
+                Return Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(userPic)))
+            Case Else
+                Return My.Resources.white_bg1
+        End Select
+    End Function
 
 End Class

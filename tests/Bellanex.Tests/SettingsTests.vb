@@ -338,4 +338,35 @@ Public Class SettingsTests
                    main.Dispose()
                End Sub)
     End Sub
+    <Fact>
+    Public Sub BackgroundPictureChosenInThemesIsTheOneTheMainWindowShowsAtTheNextStart()
+        Dim red As String = Path.Combine(Path.GetTempPath(), "bellanex-red.png")
+        Dim scheme As Color
+        Using bmp As New Bitmap(20, 10)
+            Graphics.FromImage(bmp).Clear(Color.Red)
+            bmp.Save(red)
+        End Using
+        Ui.Run(Sub()
+                   Dim main = Start()
+                   Dim page = OpenSettings(main)
+                   WhenShown(Of Bellanex.frmThemes)(Sub(themes)
+                                                        themes.pb7.ImageLocation = red
+                                                        Using Ui.AnswerMessageBoxes("Yes")
+                                                            GetType(Control).GetMethod("OnClick", Flags).Invoke(themes.pb7, {EventArgs.Empty})
+                                                        End Using
+                                                    End Sub)
+                   Ctl(Of Button)(page, "btnThemes").PerformClick()
+                   Assert.Equal("7", Node(3))
+                   Assert.Equal(Color.Red.ToArgb(), DirectCast(main.BackgroundImage, Bitmap).GetPixel(5, 5).ToArgb())
+                   scheme = main.BackColor
+                   main.Dispose()
+               End Sub)
+        Bellanex.My.MySettings.Default.Reload()
+        Ui.Run(Sub()
+                   Dim main = Program.Start(keepData:=True)
+                   Assert.Equal(Color.Red.ToArgb(), DirectCast(main.BackgroundImage, Bitmap).GetPixel(5, 5).ToArgb())
+                   Assert.Equal(scheme, main.BackColor)
+                   main.Dispose()
+               End Sub)
+    End Sub
 End Class
