@@ -88,6 +88,8 @@ Public Class frmSecurityCenter
 
 	Private Sub loadPhishing()
 		Me.lb3.Items.Clear()
+		' Runs after every change too: the lists are saved here, as the program ends without saving.
+		My.Settings.Save()
 		' Errors while reading the stored list are ignored, and the items added so far stay in the
 		' list box.
 		On Error Resume Next
@@ -99,6 +101,7 @@ Public Class frmSecurityCenter
 
 	Private Sub loadPopUp()
 		Me.lb1.Items.Clear()
+		My.Settings.Save()
 		On Error Resume Next
 		'Management of "Block popups" exceptions
 
@@ -109,6 +112,7 @@ Public Class frmSecurityCenter
 
 	Private Sub loadBlockedSite()
 		Me.lb2.Items.Clear()
+		My.Settings.Save()
 		On Error Resume Next
 
 		For Each i As String In My.Settings.BlockedSites
@@ -118,6 +122,7 @@ Public Class frmSecurityCenter
 
 	Private Sub loadCertificates()
 		Me.lb4.Items.Clear()
+		My.Settings.Save()
 		On Error Resume Next
 
 		For Each i As String In My.Settings.listOfCertificates

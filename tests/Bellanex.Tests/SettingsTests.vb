@@ -369,4 +369,44 @@ Public Class SettingsTests
                    main.Dispose()
                End Sub)
     End Sub
+    <Fact>
+    Public Sub SecurityListsAreAddedToRemovedFromSavedAndListedBack()
+        Dim lists As String() = {"1", "2", "3", "4"}
+        Dim boxes As String() = {"txtPopUp", "txtBs", "txtPs", "txtCert"}
+        Ui.Run(Sub()
+                   Dim main = Start()
+                   Dim page = OpenSettings(main)
+                   Dim tabs = Ctl(Of TabControl)(page, "tcSettings")
+                   tabs.SelectedTab = tabs.TabPages("x3")
+                   For i As Integer = 0 To 3
+                       Ctl(Of TabControl)(page, "tcExceptions").SelectedIndex = i
+                       For Each site As String In {"http://one.example/", "http://two.example/"}
+                           Ctl(Of TextBox)(page, boxes(i)).Text = site
+                           Ctl(Of Button)(page, "btnAdd" & lists(i)).PerformClick()
+                       Next
+                       Dim lb = Ctl(Of ListBox)(page, "lb" & lists(i))
+                       lb.SelectedItem = "http://one.example/"
+                       Ctl(Of Button)(page, "btnRemove" & lists(i)).PerformClick()
+                   Next
+                   main.Dispose()
+               End Sub)
+        Bellanex.My.MySettings.Default.Reload()
+        Assert.Equal({"http://two.example/"}, Bellanex.My.MySettings.Default.BlockedSites.Cast(Of String)().Where(Function(x) x Like "http://*o.example/"))
+        Ui.Run(Sub()
+                   Dim main = Program.Start(keepData:=True)
+                   Dim page = OpenSettings(main)
+                   Dim tabs = Ctl(Of TabControl)(page, "tcSettings")
+                   tabs.SelectedTab = tabs.TabPages("x3")
+                   For i As Integer = 0 To 3
+                       Dim listed = Ctl(Of ListBox)(page, "lb" & lists(i)).Items.Cast(Of String)().Where(Function(x) x Like "http://*o.example/").ToArray()
+                       Assert.Equal({"http://two.example/"}, listed)
+                   Next
+                   Ctl(Of TabControl)(page, "tcExceptions").SelectedIndex = 1
+                   Ctl(Of Button)(page, "btnRemoveAll2").PerformClick()
+                   Assert.Empty(Ctl(Of ListBox)(page, "lb2").Items)
+                   main.Dispose()
+               End Sub)
+        Bellanex.My.MySettings.Default.Reload()
+        Assert.Empty(Bellanex.My.MySettings.Default.BlockedSites)
+    End Sub
 End Class
