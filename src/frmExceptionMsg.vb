@@ -58,11 +58,12 @@ Public Class frmExceptionMsg
     End Sub
 
     ''' <summary>
-    ''' Wired to btnRestart despite its name. It starts a new bellanex.exe from the current directory,
-    ''' then kills this process, so no closing events or cleanup run afterwards.
+    ''' Wired to btnRestart despite its name. It starts a new bellanex.exe from the current directory
+    ''' (a plain path: Mono starts no "file://" address), then kills this process, so no closing
+    ''' events or cleanup run afterwards.
     ''' </summary>
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnRestart.Click
-        System.Diagnostics.Process.Start("file://" & IO.Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
+        System.Diagnostics.Process.Start(IO.Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
         System.Diagnostics.Process.GetCurrentProcess().Kill()
     End Sub
 

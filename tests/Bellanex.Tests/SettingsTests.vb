@@ -409,4 +409,96 @@ Public Class SettingsTests
         Bellanex.My.MySettings.Default.Reload()
         Assert.Empty(Bellanex.My.MySettings.Default.BlockedSites)
     End Sub
+    <Fact>
+    Public Sub DownloadFolderChosenInTheSettingsIsStoredAndShownAgain()
+        Dim folder As String = Path.GetTempPath()
+        Ui.Run(Sub()
+                   Dim main = Start()
+                   Dim page = OpenSettings(main)
+                   Dim tabs = Ctl(Of TabControl)(page, "tcSettings")
+                   tabs.SelectedTab = tabs.TabPages("x4")
+                   Dim link = Ctl(Of LinkLabel)(page, "ll1")
+                   Dim clickLink As Action = Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+                   WhenShown(Of Bellanex.frmChangeHomeURL)(Sub(change)
+                                                               change.txtFolder.Text = folder
+                                                               change.btnChange.PerformClick()
+                                                           End Sub)
+                   clickLink()
+                   Assert.Equal(folder, Node(9))
+                   Dim shown As String = Nothing
+                   WhenShown(Of Bellanex.frmChangeHomeURL)(Sub(change) shown = change.txtFolder.Text)
+                   clickLink()
+                   Assert.Equal(folder, shown)
+                   main.Dispose()
+               End Sub)
+    End Sub
+    <Fact>
+    Public Sub FeedbackThatCannotBeSentTellsTheUserAndStaysOpen()
+        Ui.Run(Sub()
+                   Dim main = Start()
+                   Dim told As New List(Of String)
+                   Dim stayed As Boolean
+                   WhenShown(Of Bellanex.frmFeedback)(Sub(feedback)
+                                                          Assert.Contains("suggestion", feedback.rtb1.Text)
+                                                          feedback.rtb1.Text = "Tabs are great"
+                                                          Using answer = Ui.AnswerMessageBoxes("OK")
+                                                              feedback.btnSend.PerformClick()
+                                                              Assert.True(Ui.WaitFor(Function() answer.Messages.Count > 0))
+                                                              told.AddRange(answer.Messages)
+                                                          End Using
+                                                          stayed = feedback.Visible AndAlso feedback.rtb1.Text = "Tabs are great"
+                                                      End Sub)
+                   Member(Of ToolStripMenuItem)(main, "msSideHelp").PerformClick()
+                   Assert.NotEmpty(told(0))
+                   Assert.DoesNotContain("Message has been send", told(0))
+                   Assert.True(stayed)
+                   main.Dispose()
+               End Sub)
+    End Sub
+    ''' <summary>Runs a command and returns what it printed.</summary>
+    Private Shared Function Run(file As String, args As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo(file, args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim text As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return text
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ErrorMessageShowsAndRestartsTheProgram()
+        ' The program runs as a child process: a restart ends the process that asks for it.
+        Dim root As String = Path.Combine(Path.GetTempPath(), "bellanex-restart-" & Guid.NewGuid().ToString("N"))
+        Dim settings As String = Path.Combine(root, "config", "Telvilix", "Bellanex SE", "4.0.0.0", "Data", "Sys", "settings.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(settings))
+        File.WriteAllText(settings, "<settings/>")
+        Dim start As New ProcessStartInfo("mono", "bellanex.exe") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        start.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(root, "config")
+        start.EnvironmentVariables("XDG_DATA_HOME") = Path.Combine(root, "data")
+        Ui.Run(Sub()
+                   Dim child As Process = Process.Start(start)
+                   Try
+                       Dim window As String = ""
+                       Assert.True(Ui.WaitFor(Function()
+                                                  window = Run("xdotool", "search --onlyvisible --pid " & child.Id & " --name ""^Error message$""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
+                                                  Return window IsNot Nothing
+                                              End Function, 60), "No error message.")
+                       File.Delete(settings)
+                       Ui.Pump(2)
+                       Dim at As String() = Run("xdotool", "getwindowgeometry --shell " & window).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                       Dim x As Integer = CInt(at.First(Function(l) l.StartsWith("X=")).Substring(2)) + 200
+                       Dim y As Integer = CInt(at.First(Function(l) l.StartsWith("Y=")).Substring(2)) + 137
+                       Run("xdotool", "mousemove " & x & " " & y & " click 1")
+                       Assert.True(child.WaitForExit(30000), "The program did not end.")
+                       Dim restarted As Process = Nothing
+                       Assert.True(Ui.WaitFor(Function()
+                                                  restarted = Process.GetProcesses().FirstOrDefault(Function(p) p.Id <> child.Id AndAlso p.ProcessName.StartsWith("mono") AndAlso
+                                                      File.ReadAllText("/proc/" & p.Id & "/environ").Contains(root))
+                                                  Return restarted IsNot Nothing AndAlso File.Exists(settings)
+                                              End Function, 60), "The program did not start again.")
+                       restarted.Kill()
+                   Finally
+                       If Not child.HasExited Then child.Kill()
+                   End Try
+               End Sub)
+    End Sub
 End Class
