@@ -174,6 +174,10 @@ Public Class SettingsTests
                    Assert.False(Ctl(Of CheckBox)(page, "cbPopUp").Checked)
                    Assert.Equal(20D, Ctl(Of NumericUpDown)(page, "nud1").Value)
                    Assert.True(Ctl(Of RadioButton)(page, "rb2").Checked)
+                   Ctl(Of RadioButton)(page, "rbS1").Checked = True
+                   Ctl(Of RadioButton)(page, "rb3").Checked = True
+                   Assert.Equal("Google", Node(6))
+                   Assert.Equal("Never", Bellanex.My.MySettings.Default.SearchUpdates)
                    main.Dispose()
                End Sub)
     End Sub
