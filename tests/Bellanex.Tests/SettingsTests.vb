@@ -505,4 +505,26 @@ Public Class SettingsTests
                    End Try
                End Sub)
     End Sub
+    <Fact>
+    Public Sub MediaPageOpensTheProgramsTools()
+        Ui.Run(Sub()
+                   Dim main = Start()
+                   Dim page = OpenSettings(main)
+                   Dim tabs = Ctl(Of TabControl)(page, "tcSettings")
+                   tabs.SelectedTab = tabs.TabPages("x2")
+                   Ctl(Of Button)(page, "btnDual").PerformClick()
+                   Assert.False(main.scAllBrowser.Panel2Collapsed)
+                   Ctl(Of Button)(page, "btnGallery").PerformClick()
+                   Assert.False(main.scBellanexBrowser.Panel1Collapsed)
+                   Dim shown As New List(Of String)
+                   WhenShown(Of Bellanex.frmTabManager)(Sub(f) shown.Add("tab manager"))
+                   Ctl(Of Button)(page, "btnTabManager").PerformClick()
+                   WhenShown(Of Bellanex.frmOrgFav)(Sub(f) shown.Add("bookmarks"))
+                   Ctl(Of Button)(page, "btnBookmarks").PerformClick()
+                   WhenShown(Of Bellanex.frmAddSitesGroup)(Sub(f) shown.Add("groups"))
+                   Ctl(Of Button)(page, "btnGroups").PerformClick()
+                   Assert.True(Ui.WaitFor(Function() shown.Count = 3), String.Join(", ", shown))
+                   main.Dispose()
+               End Sub)
+    End Sub
 End Class
