@@ -48,7 +48,7 @@ Public Class SettingsTests
         Return page
     End Function
 
-    ''' <summary>The settings file's node value (sharedFile settings.xml, or a user's Load.xml).</summary>
+    ''' <summary>The settings file's node value (the shared settings.xml, or a user's Load.xml).</summary>
     Private Shared Function Node(index As Integer, Optional file As String = Nothing) As String
         Dim d As New XmlDocument()
         d.Load(If(file, Data.Sys("settings.xml")))
@@ -113,13 +113,13 @@ Public Class SettingsTests
                                                            Using answer = Ui.AnswerMessageBoxes("Yes")
                                                                about.btnUpdate.PerformClick()
                                                                Assert.True(Ui.WaitFor(Function() answer.Messages.Count > 0))
-                                                               asked.AddRange(answer.Messages)
+                                                               asked.Add(answer.Messages(0))
                                                            End Using
                                                            Using answer = Ui.AnswerMessageBoxes("No")
                                                                status = Shown(Of Bellanex.frmDownloadStatus)()
                                                                Assert.Contains("New themes", status.txtNew.Text)
                                                                Assert.True(Ui.WaitFor(Function() answer.Messages.Count > 0))
-                                                               asked.AddRange(answer.Messages)
+                                                               asked.Add(answer.Messages(0))
                                                            End Using
                                                        End Sub)
                        Member(Of ToolStripMenuItem)(main, "msSideAcercaDe").PerformClick()
@@ -181,6 +181,7 @@ Public Class SettingsTests
                    main.Dispose()
                End Sub)
     End Sub
+
     <Fact>
     Public Sub ALoggedInUsersChoicesGoToItsOwnFileAndAreReadBack()
         Dim userFile, sharedFile As String
@@ -214,6 +215,7 @@ Public Class SettingsTests
                    End Sub)
         End Using
     End Sub
+
     <Fact>
     Public Sub ChosenLanguageIsStoredAndUsedByThePagesAndFormsOpenedNext()
         Ui.Run(Sub()
@@ -234,6 +236,7 @@ Public Class SettingsTests
                    main.Dispose()
                End Sub)
     End Sub
+
     <Fact>
     Public Sub AboutPageOfTheSettingsSearchesUpdatesAndTellsTheAnswer()
         Using web As New TestServer()
@@ -259,7 +262,6 @@ Public Class SettingsTests
     <Fact>
     Public Sub WeeklyUpdateCheckRunsAtTheFirstStartAWeekOnAndKeepsItsDate()
         Using web As New TestServer()
-            Dim checkedOn As Date
             Ui.Run(Sub()
                        Data.Reset()
                        Publish(web, "99.0.0.0")
@@ -284,6 +286,7 @@ Public Class SettingsTests
                    End Sub)
         End Using
     End Sub
+
     <Fact>
     Public Sub AddedSearchEngineIsListedAndSearchesWithItsAddress()
         Using web As New TestServer()
@@ -310,6 +313,7 @@ Public Class SettingsTests
                    End Sub)
         End Using
     End Sub
+
     <Fact>
     Public Sub ProxyIsSetForTheEngineAndTurnedOffAgain()
         Dim prefs As Gecko.GeckoPreferences = Gecko.GeckoPreferences.Default
@@ -342,6 +346,7 @@ Public Class SettingsTests
                    main.Dispose()
                End Sub)
     End Sub
+
     <Fact>
     Public Sub BackgroundPictureChosenInThemesIsTheOneTheMainWindowShowsAtTheNextStart()
         Dim red As String = Path.Combine(Path.GetTempPath(), "bellanex-red.png")
@@ -373,6 +378,7 @@ Public Class SettingsTests
                    main.Dispose()
                End Sub)
     End Sub
+
     <Fact>
     Public Sub SecurityListsAreAddedToRemovedFromSavedAndListedBack()
         Dim lists As String() = {"1", "2", "3", "4"}
@@ -413,6 +419,7 @@ Public Class SettingsTests
         Bellanex.My.MySettings.Default.Reload()
         Assert.Empty(Bellanex.My.MySettings.Default.BlockedSites)
     End Sub
+
     <Fact>
     Public Sub DownloadFolderChosenInTheSettingsIsStoredAndShownAgain()
         Dim folder As String = Path.GetTempPath()
@@ -436,6 +443,7 @@ Public Class SettingsTests
                    main.Dispose()
                End Sub)
     End Sub
+
     <Fact>
     Public Sub FeedbackThatCannotBeSentTellsTheUserAndStaysOpen()
         Ui.Run(Sub()
@@ -459,6 +467,7 @@ Public Class SettingsTests
                    main.Dispose()
                End Sub)
     End Sub
+
     ''' <summary>Runs a command and returns what it printed.</summary>
     Private Shared Function Run(file As String, args As String) As String
         Using p As Process = Process.Start(New ProcessStartInfo(file, args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
@@ -466,6 +475,15 @@ Public Class SettingsTests
             p.WaitForExit()
             Return text
         End Using
+    End Function
+
+    ''' <summary>The environment a process was started with ("" when it cannot be read).</summary>
+    Private Shared Function Environ(p As Process) As String
+        Try
+            Return File.ReadAllText("/proc/" & p.Id & "/environ")
+        Catch
+            Return ""
+        End Try
     End Function
 
     <Fact>
@@ -495,8 +513,7 @@ Public Class SettingsTests
                        Assert.True(child.WaitForExit(30000), "The program did not end.")
                        Dim restarted As Process = Nothing
                        Assert.True(Ui.WaitFor(Function()
-                                                  restarted = Process.GetProcesses().FirstOrDefault(Function(p) p.Id <> child.Id AndAlso p.ProcessName.StartsWith("mono") AndAlso
-                                                      File.ReadAllText("/proc/" & p.Id & "/environ").Contains(root))
+                                                  restarted = Process.GetProcesses().FirstOrDefault(Function(p) p.Id <> child.Id AndAlso Environ(p).Contains(root))
                                                   Return restarted IsNot Nothing AndAlso File.Exists(settings)
                                               End Function, 60), "The program did not start again.")
                        restarted.Kill()
@@ -505,6 +522,7 @@ Public Class SettingsTests
                    End Try
                End Sub)
     End Sub
+
     <Fact>
     Public Sub MediaPageOpensTheProgramsTools()
         Ui.Run(Sub()
