@@ -373,9 +373,9 @@ Partial Public Class frmInternetOption
             settings.Save(settingsXml)
             If cbBellanexHP.Checked = True Then
                 txtUrlHome.Text = ""
-            Else
-                ' The text box is refilled from node 5 only after the save, so it shows the stored
-                ' home page. While the box is checked the field stays empty.
+            ElseIf txtUrlHome.Text = "" Then
+                ' The empty text box is refilled from node 5 only after the save, so it shows the
+                ' stored home page; an address being typed (which clears the box) is kept.
                 txtUrlHome.Text = settings.DocumentElement.ChildNodes(5).Attributes(0).Value
             End If
         Else
@@ -387,7 +387,7 @@ Partial Public Class frmInternetOption
             settings.Save(path + My.Settings.CurrentUser + "Load.xml")
             If cbBellanexHP.Checked = True Then
                 txtUrlHome.Text = ""
-            Else
+            ElseIf txtUrlHome.Text = "" Then
                 txtUrlHome.Text = settings.DocumentElement.ChildNodes(5).Attributes(0).Value
             End If
 

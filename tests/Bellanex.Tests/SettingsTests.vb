@@ -139,7 +139,6 @@ Public Class SettingsTests
         Ui.Run(Sub()
                    Dim main = Start()
                    Dim page = OpenSettings(main)
-                   Ctl(Of CheckBox)(page, "cbBellanexHP").Checked = False
                    Ctl(Of TextBox)(page, "txtUrlHome").Text = home
                    Ctl(Of Button)(page, "btnCurrentUrl").PerformClick()
                    Ctl(Of RadioButton)(page, "rbS2").Checked = True
