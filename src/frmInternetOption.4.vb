@@ -234,9 +234,9 @@ Partial Public Class frmInternetOption
             If Not System.IO.File.Exists(settingsXml) Then
                 Exit Sub
             End If
-            settings.Load(settingsXml)
+            settings.Load(path + My.Settings.CurrentUser + "Load.xml")
             settings.DocumentElement.ChildNodes(5).Attributes(0).Value = "about:blank"
-            settings.Save(settingsXml)
+            settings.Save(path + My.Settings.CurrentUser + "Load.xml")
             txtUrlHome.Text = "about:blank"
             cbBellanexHP.Checked = False
         End If
@@ -350,12 +350,15 @@ Partial Public Class frmInternetOption
     End Sub
     Private Sub rb1_CheckedChanged(sender As Object, e As EventArgs) Handles rb1.CheckedChanged
         My.Settings.SearchUpdates = "Startup"
+        savedShow()
     End Sub
     Private Sub rb2_CheckedChanged(sender As Object, e As EventArgs) Handles rb2.CheckedChanged
         My.Settings.SearchUpdates = "Week"
+        savedShow()
     End Sub
     Private Sub rb3_CheckedChanged(sender As Object, e As EventArgs) Handles rb3.CheckedChanged
         My.Settings.SearchUpdates = "Never"
+        savedShow()
     End Sub
 
     Private Sub cbBellanexHp_CheckedChanged(sender As Object, e As EventArgs) Handles cbBellanexHP.CheckedChanged
@@ -370,9 +373,9 @@ Partial Public Class frmInternetOption
             settings.Save(settingsXml)
             If cbBellanexHP.Checked = True Then
                 txtUrlHome.Text = ""
-            Else
-                ' The text box is refilled from node 5 only after the save, so it shows the stored
-                ' home page. While the box is checked the field stays empty.
+            ElseIf txtUrlHome.Text = "" Then
+                ' The empty text box is refilled from node 5 only after the save, so it shows the
+                ' stored home page; an address being typed (which clears the box) is kept.
                 txtUrlHome.Text = settings.DocumentElement.ChildNodes(5).Attributes(0).Value
             End If
         Else
@@ -384,7 +387,7 @@ Partial Public Class frmInternetOption
             settings.Save(path + My.Settings.CurrentUser + "Load.xml")
             If cbBellanexHP.Checked = True Then
                 txtUrlHome.Text = ""
-            Else
+            ElseIf txtUrlHome.Text = "" Then
                 txtUrlHome.Text = settings.DocumentElement.ChildNodes(5).Attributes(0).Value
             End If
 
@@ -576,6 +579,12 @@ Partial Public Class frmInternetOption
         savedShow()
     End Sub
 #Region "Temas"
+    ''' <summary>The program's background pictures, beside its colour themes.</summary>
+    Private Sub btnThemes_Click(sender As Object, e As EventArgs) Handles btnThemes.Click
+        Dim frm As New frmThemes
+        frm.ShowDialog()
+    End Sub
+
     Private Sub rbOrange_CheckedChanged(sender As Object, e As EventArgs) Handles rbOrange.CheckedChanged
         ' Only the newly checked theme writes its number: gray is 0, orange 1, green 2 and blue 3.
         ' Save persists it immediately.

@@ -82,8 +82,12 @@ Partial Public Class frmMain
 		Me.BackColor = My.Settings.backgroundColor
 		tsNavigatorCboBar.BackColor = My.Settings.backgroundColor
 	End Sub
-	Private Sub LoadBackGround(ByVal colorNumber As Integer)
+	Friend Sub LoadBackGround(ByVal colorNumber As Integer)
 		Dim c As Integer = colorNumber
+		' The number is also the background picture chosen in frmThemes.
+		Using themes As New frmThemes
+			Me.BackgroundImage = themes.picture(c)
+		End Using
 		' 0 gives the light scheme and 1 the dark one; any other value falls back to light.
 		' Colours go into My.Settings before rePaintControls reads them.
 		Select Case c
@@ -123,9 +127,9 @@ Partial Public Class frmMain
 			Case True
 				s = "file://" & Path.Combine(Environment.CurrentDirectory, "custom/home.html")
 			Case Else
-				settings.Load(settingsXml)
-				' Uses the first attribute of the sixth child (index 5), and reloads settingsXml
-				' on every call.
+				settings.Load(If(getCurrentuser(), settingsXml, pathUser & "\" & My.Settings.CurrentUser & "Load.xml"))
+				' Uses the first attribute of the sixth child (index 5), and reloads the user's
+				' settings file on every call.
 				s = settings.DocumentElement.ChildNodes(5).Attributes(0).Value
 		End Select
 		Return s
@@ -344,11 +348,11 @@ Partial Public Class frmMain
 			trmUpdate.Interval = 1000
 			trmUpdate.Start()
 		ElseIf My.Settings.SearchUpdates = "Week" Then
-			' Runs only when today's short date equals the stored date plus exactly 7 days. A
-			' check stored on day N fires on day N+7, and a first start on day N+8 or later skips
-			' it.
-			If My.Settings.SearchUpdatesDate.AddDays(7).ToShortDateString.Equals(Now.ToShortDateString) Then
+			' Runs when a week or more has passed since the stored date. The date is saved at once,
+			' since the program ends without saving its settings.
+			If Now >= My.Settings.SearchUpdatesDate.AddDays(7) Then
 				My.Settings.SearchUpdatesDate = Date.Now
+				My.Settings.Save()
 				trmUpdate.Interval = 1000
 				trmUpdate.Start()
 			End If
