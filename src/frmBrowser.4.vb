@@ -467,7 +467,7 @@ Partial Public Class frmBrowser
         Dim currentDir As String = Environment.CurrentDirectory
         ' The path is built from the working directory, not the executable's folder, so a
         ' different working directory leads to a different path.
-        System.Diagnostics.Process.Start("file://" & Path.Combine(currentDir, "bellanex.exe"))
+        System.Diagnostics.Process.Start(Path.Combine(currentDir, "bellanex.exe"))
     End Sub
     Private Sub AbrirEnVentanaArribaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirEnVentanaArribaToolStripMenuItem.Click
         frmMain.AbrirVentanaLado()

@@ -191,7 +191,7 @@ Partial Public Class frmMain
     Private Sub openInNewWindowToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles openInNewWindowToolStripMenuItem2.Click
         ' bellanex.exe is looked up in the current working directory, which may differ from the
         ' executable's folder.
-        Process.Start("file://" + Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
+        Process.Start(Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
     End Sub
 
     Private Sub AbrirEnVentanaAbajoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirEnVentanaAbajoToolStripMenuItem1.Click
@@ -555,7 +555,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub duplicateTabToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles duplicateTabToolStripMenuItem1.Click
-        Dim exePath As String = "file://" + Path.Combine(Environment.CurrentDirectory, "bellanex.exe")
+        Dim exePath As String = Path.Combine(Environment.CurrentDirectory, "bellanex.exe")
         Dim url As String = String.Empty
         If getCurrentBrowser() IsNot Nothing Then
             ' The address is wrapped in double quotes so it reaches the new process as one

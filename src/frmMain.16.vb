@@ -148,7 +148,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub newWindowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSideNewWindow.Click
-        Process.Start("file://" & System.IO.Path.Combine(System.Environment.CurrentDirectory, "bellanex.exe"))
+        Process.Start(System.IO.Path.Combine(System.Environment.CurrentDirectory, "bellanex.exe"))
     End Sub
 
     Private Sub closeTabToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSideCloseTab.Click
@@ -555,7 +555,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub tsNewWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsNewWindow.Click
-        Process.Start("file://" & System.IO.Path.Combine(System.Environment.CurrentDirectory, "bellanex.exe"))
+        Process.Start(System.IO.Path.Combine(System.Environment.CurrentDirectory, "bellanex.exe"))
     End Sub
 
     Private Sub tsSideFav_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsSideFav.Click

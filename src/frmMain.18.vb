@@ -575,7 +575,7 @@ Partial Public Class frmMain
   Private Sub tsmOpenWindow_Click(sender As System.Object, e As System.EventArgs) Handles tsmOpenWindow.Click
     ' The executable is resolved against the current working directory, not the folder this
     ' program was loaded from.
-    Process.Start("file://" + System.IO.Path.Combine(System.Environment.CurrentDirectory, "bellanex.exe"))
+    Process.Start(System.IO.Path.Combine(System.Environment.CurrentDirectory, "bellanex.exe"))
   End Sub
 
   ''tsmAddGroup

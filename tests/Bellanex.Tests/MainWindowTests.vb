@@ -176,6 +176,30 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub NewWindowStartsTheProgramAgain()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim home As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+                   Dim started As Func(Of List(Of Process)) = Function() Process.GetProcesses().Where(Function(p)
+                                                                                                       Try
+                                                                                                           Return p.Id <> Process.GetCurrentProcess().Id AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("bellanex.exe") AndAlso
+                                                                                                               File.ReadAllText("/proc/" & p.Id & "/environ").Contains("XDG_CONFIG_HOME=" & home & ControlChars.NullChar)
+                                                                                                       Catch
+                                                                                                           Return False
+                                                                                                       End Try
+                                                                                                   End Function).ToList()
+                   main.tsNewWindow.PerformClick()
+                   Try
+                       Assert.True(WaitFor(Function() started().Count = 1))
+                   Finally
+                       For Each p In started()
+                           p.Kill()
+                       Next
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ReloadTabAndAllTabs()
         Ui.Run(Sub()
                    Dim main = Program.Start()
