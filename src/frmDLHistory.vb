@@ -274,8 +274,8 @@ Public Class frmDLHistory
             End If
         End Try
         If Me IsNot Nothing Then
-            ' Mono's modal loop waits for ever on a dialog disposed while it closes: it is disposed once ShowDialog returned.
-            If Modal Then BeginInvoke(New MethodInvoker(AddressOf Dispose)) Else Me.Dispose()
+            ' Mono's modal loop waits for ever on a dialog disposed while it closes: a dialog is left to the collector.
+            If Not Modal Then Me.Dispose()
             MyGCCollect.collectMe(Me)
         End If
     End Sub

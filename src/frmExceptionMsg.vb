@@ -72,7 +72,8 @@ Public Class frmExceptionMsg
     End Sub
 
     Private Sub frmExceptionMsg_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me IsNot Nothing Then
+        ' Mono's modal loop waits for ever on a dialog disposed while it closes.
+        If Me IsNot Nothing AndAlso Not Modal Then
             MyBase.Dispose()
             MyGCCollect.collectMe(Me)
         End If

@@ -25,11 +25,17 @@ Friend Module Ui
                                       ' The program reports an error in its modal frmExceptionMsg: the watchdog closes it
                                       ' and the test fails with the message instead of hanging.
                                       watchdog = New System.Windows.Forms.Timer() With {.Interval = 200}
+                                      ' Mono runs timers inside GetMessage, so a dialog that a test's timer closed ends its
+                                      ' modal loop only at the next message: the watchdog posts one on every tick.
+                                      Dim pump As New Control()
+                                      pump.CreateControl()
                                       AddHandler watchdog.Tick, Sub()
+                                                                    pump.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                       End Sub))
                                                                     Dim shown = Application.OpenForms.OfType(Of Bellanex.frmExceptionMsg)().ToList()
                                                                     For Each f As Bellanex.frmExceptionMsg In shown
                                                                         errors.Add(Bellanex.My.MySettings.Default.ErrorEvent_Log)
-                                                                        f.Dispose()
+                                                                        f.DialogResult = DialogResult.Cancel
                                                                     Next
                                                                     ' The step that failed may have left a dialog waiting for it.
                                                                     If shown.Count > 0 Then
@@ -39,9 +45,14 @@ Friend Module Ui
                                                                     End If
                                                                 End Sub
                                       watchdog.Start()
-                                      For Each a As Action In work.GetConsumingEnumerable()
-                                          a()
-                                      Next
+                                      Try
+                                          For Each a As Action In work.GetConsumingEnumerable()
+                                              a()
+                                          Next
+                                      Catch ex As Exception
+                                          uiFailure = ex.ToString()
+                                          Throw
+                                      End Try
                                   End Sub)
             AddHandler AppDomain.CurrentDomain.UnhandledException, Sub(o, e) uiFailure = e.ExceptionObject.ToString()
             uiThread.IsBackground = True
@@ -64,7 +75,7 @@ Friend Module Ui
                  End Sub)
         Dim until As Date = Now.AddSeconds(seconds)
         Do Until done.Wait(500)
-            If Not uiThread.IsAlive Then Throw New Exception("The UI thread ended: " & uiFailure)
+            If Not uiThread.IsAlive Then Throw New Exception("The UI thread ended (" & uiThread.ThreadState.ToString() & "): " & uiFailure)
             If Now > until Then Throw New TimeoutException("The UI thread did not end.")
         Loop
         If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
