@@ -321,6 +321,8 @@ Partial Public Class frmMain
 			End If
 			MyGCCollect.smallObject()
 		End If
+		' The address a new window was started with (open in new window, duplicate in a new window).
+		If My.Application.CommandLineArgs.Count > 0 Then addNewTabUrlOnStartup(My.Application.CommandLineArgs(0))
 		'Item 1 Right
 		If My.Settings.dualModeOpen Then
 			AbrirVentanaLadoStart()

@@ -200,6 +200,18 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub TheAddressOfANewWindowOpensInATab()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       server.Add("a", "text/html", Page("Page A", "a"))
+                       Dim main = Program.Start(commandLine:={server.Url("a")})
+                       Assert.Equal(3, main.tcCenter200.TabCount)
+                       Assert.Equal(server.Url("a"), main.getCurrentBrowser().Url.ToString())
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ReloadTabAndAllTabs()
         Ui.Run(Sub()
                    Dim main = Program.Start()

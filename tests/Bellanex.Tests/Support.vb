@@ -185,12 +185,15 @@ Friend Module Program
     ''' Starts the program as its Main does (My.Application's OnStartup, then its main form) and
     ''' waits until the first tab has loaded its start page.
     ''' </summary>
-    Function Start(Optional keepData As Boolean = False) As Bellanex.frmMain
+    Function Start(Optional keepData As Boolean = False, Optional commandLine As String() = Nothing) As Bellanex.frmMain
         If Not keepData Then Data.Reset()
         Closings.Clear()
         Dim app As WindowsFormsApplicationBase = Bellanex.My.MyProject.Application
         Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim args As New StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)(New String() {}))
+        ' The program's command line, as Run hands it on (not the test host's).
+        Dim line As New ObjectModel.ReadOnlyCollection(Of String)(If(commandLine, New String() {}))
+        GetType(ConsoleApplicationBase).GetProperty("InternalCommandLine", flags).SetValue(app, line)
+        Dim args As New StartupEventArgs(line)
         Assert.True(CBool(GetType(WindowsFormsApplicationBase).GetMethod("OnStartup", flags).Invoke(app, {args})))
         GetType(WindowsFormsApplicationBase).GetMethod("OnCreateMainForm", flags).Invoke(app, Nothing)
         Dim main As Bellanex.frmMain = Bellanex.My.MyProject.Forms.frmMain
