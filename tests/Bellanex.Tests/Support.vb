@@ -14,50 +14,56 @@ Friend Module Ui
     Private watchdog As System.Windows.Forms.Timer
     Private uiFailure As String
 
+    ''' <summary>Starts the UI thread that runs the queued test bodies.</summary>
+    Private Function NewUiThread() As Thread
+        Dim t As New Thread(Sub()
+                                  SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                                  ' The program reports an error in its modal frmExceptionMsg: the watchdog closes it
+                                  ' and the test fails with the message instead of hanging.
+                                  watchdog = New System.Windows.Forms.Timer() With {.Interval = 200}
+                                  ' Mono runs timers inside GetMessage, so a dialog that a test's timer closed ends its
+                                  ' modal loop only at the next message: the watchdog posts one on every tick.
+                                  Dim pump As New Control()
+                                  pump.CreateControl()
+                                  AddHandler watchdog.Tick, Sub()
+                                                                pump.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                   End Sub))
+                                                                Dim shown = Application.OpenForms.OfType(Of Bellanex.frmExceptionMsg)().ToList()
+                                                                For Each f As Bellanex.frmExceptionMsg In shown
+                                                                    errors.Add(Bellanex.My.MySettings.Default.ErrorEvent_Log)
+                                                                    f.DialogResult = DialogResult.Cancel
+                                                                Next
+                                                                ' The step that failed may have left a dialog waiting for it.
+                                                                If shown.Count > 0 Then
+                                                                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                                                        f.Close()
+                                                                    Next
+                                                                End If
+                                                            End Sub
+                                  watchdog.Start()
+                                  Try
+                                      For Each a As Action In work.GetConsumingEnumerable()
+                                          a()
+                                      Next
+                                  Catch ex As Exception
+                                      uiFailure = ex.ToString()
+                                      Throw
+                                  End Try
+                              End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Return t
+    End Function
+
     ''' <summary>
     ''' Runs body on the one UI thread of the test run, as the program's code runs on its UI thread
     ''' (Mono posts WinForms callbacks only to the first UI thread of a process).
     ''' </summary>
     Sub Run(body As Action, Optional seconds As Integer = 180)
         If uiThread Is Nothing Then
-            uiThread = New Thread(Sub()
-                                      SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-                                      ' The program reports an error in its modal frmExceptionMsg: the watchdog closes it
-                                      ' and the test fails with the message instead of hanging.
-                                      watchdog = New System.Windows.Forms.Timer() With {.Interval = 200}
-                                      ' Mono runs timers inside GetMessage, so a dialog that a test's timer closed ends its
-                                      ' modal loop only at the next message: the watchdog posts one on every tick.
-                                      Dim pump As New Control()
-                                      pump.CreateControl()
-                                      AddHandler watchdog.Tick, Sub()
-                                                                    pump.BeginInvoke(New MethodInvoker(Sub()
-                                                                                                       End Sub))
-                                                                    Dim shown = Application.OpenForms.OfType(Of Bellanex.frmExceptionMsg)().ToList()
-                                                                    For Each f As Bellanex.frmExceptionMsg In shown
-                                                                        errors.Add(Bellanex.My.MySettings.Default.ErrorEvent_Log)
-                                                                        f.DialogResult = DialogResult.Cancel
-                                                                    Next
-                                                                    ' The step that failed may have left a dialog waiting for it.
-                                                                    If shown.Count > 0 Then
-                                                                        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                                                            f.Close()
-                                                                        Next
-                                                                    End If
-                                                                End Sub
-                                      watchdog.Start()
-                                      Try
-                                          For Each a As Action In work.GetConsumingEnumerable()
-                                              a()
-                                          Next
-                                      Catch ex As Exception
-                                          uiFailure = ex.ToString()
-                                          Throw
-                                      End Try
-                                  End Sub)
             AddHandler AppDomain.CurrentDomain.UnhandledException, Sub(o, e) uiFailure = e.ExceptionObject.ToString()
-            uiThread.IsBackground = True
-            uiThread.SetApartmentState(ApartmentState.STA)
-            uiThread.Start()
+            uiThread = NewUiThread()
         End If
         Dim err As Exception = Nothing
         Dim done As New ManualResetEventSlim()
@@ -75,7 +81,7 @@ Friend Module Ui
                  End Sub)
         Dim until As Date = Now.AddSeconds(seconds)
         Do Until done.Wait(500)
-            If Not uiThread.IsAlive Then Throw New Exception("The UI thread ended (" & uiThread.ThreadState.ToString() & "): " & uiFailure)
+            If Not uiThread.IsAlive Then Throw New Exception("The UI thread ended: " & uiFailure)
             If Now > until Then Throw New TimeoutException("The UI thread did not end.")
         Loop
         If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
@@ -165,7 +171,7 @@ Friend Module Data
     ''' <summary>Points the user's folders at a temp tree, empties the data folder and resets the settings.</summary>
     Sub Reset()
         If root Is Nothing Then
-            root = Path.Combine(Path.GetTempPath(), "bellanex-tests-" & Process.GetCurrentProcess().Id)
+            root = Path.Combine(Path.GetTempPath(), "bellanex-tests-" & Guid.NewGuid().ToString("N"))
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(root, "config"))
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(root, "data"))
         End If
