@@ -17,31 +17,31 @@ Friend Module Ui
     ''' <summary>Starts the UI thread that runs the queued test bodies.</summary>
     Private Function NewUiThread() As Thread
         Dim t As New Thread(Sub()
-                                  SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-                                  ' The program reports an error in its modal frmExceptionMsg: the watchdog closes it
-                                  ' and the test fails with the message instead of hanging.
-                                  watchdog = New System.Windows.Forms.Timer() With {.Interval = 200}
-                                  ' Mono runs timers inside GetMessage, so a dialog that a test's timer closed ends its
-                                  ' modal loop only at the next message: the watchdog posts one on every tick.
-                                  Dim pump As New Control()
-                                  pump.CreateControl()
-                                  AddHandler watchdog.Tick, Sub()
-                                                                pump.BeginInvoke(New MethodInvoker(Sub()
-                                                                                                   End Sub))
-                                                                Dim shown = Application.OpenForms.OfType(Of Bellanex.frmExceptionMsg)().ToList()
-                                                                For Each f As Bellanex.frmExceptionMsg In shown
-                                                                    errors.Add(Bellanex.My.MySettings.Default.ErrorEvent_Log)
-                                                                    f.DialogResult = DialogResult.Cancel
-                                                                Next
-                                                                ' The step that failed may have left a dialog waiting for it.
-                                                                If shown.Count > 0 Then
-                                                                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                                                        f.Close()
-                                                                    Next
-                                                                End If
-                                                            End Sub
-                                  watchdog.Start()
                                   Try
+                                      SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                                      ' The program reports an error in its modal frmExceptionMsg: the watchdog closes it
+                                      ' and the test fails with the message instead of hanging.
+                                      watchdog = New System.Windows.Forms.Timer() With {.Interval = 200}
+                                      ' Mono runs timers inside GetMessage, so a dialog that a test's timer closed ends its
+                                      ' modal loop only at the next message: the watchdog posts one on every tick.
+                                      Dim pump As New Control()
+                                      pump.CreateControl()
+                                      AddHandler watchdog.Tick, Sub()
+                                                                    pump.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                       End Sub))
+                                                                    Dim shown = Application.OpenForms.OfType(Of Bellanex.frmExceptionMsg)().ToList()
+                                                                    For Each f As Bellanex.frmExceptionMsg In shown
+                                                                        errors.Add(Bellanex.My.MySettings.Default.ErrorEvent_Log)
+                                                                        f.DialogResult = DialogResult.Cancel
+                                                                    Next
+                                                                    ' The step that failed may have left a dialog waiting for it.
+                                                                    If shown.Count > 0 Then
+                                                                        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                                                            f.Close()
+                                                                        Next
+                                                                    End If
+                                                                End Sub
+                                      watchdog.Start()
                                       For Each a As Action In work.GetConsumingEnumerable()
                                           a()
                                       Next
