@@ -205,24 +205,7 @@ Public Class DownloadTests
 
     ''' <summary>Acts on each form of type T once it shows (a modal dialog blocks the test's own code).</summary>
     Private Shared Function OnForm(Of T As Form)(act As Action(Of T)) As IDisposable
-        Dim timer As New System.Windows.Forms.Timer() With {.Interval = 50}
-        Dim seen As New HashSet(Of Form), failure As Exception = Nothing
-        AddHandler timer.Tick, Sub()
-                                   For Each f In Application.OpenForms.OfType(Of T)().Where(Function(x) x.Visible).ToList()
-                                       If Not seen.Add(f) Then Continue For
-                                       Try
-                                           act(f)
-                                       Catch ex As Exception
-                                           failure = ex
-                                           f.Close()
-                                       End Try
-                                   Next
-                               End Sub
-        timer.Start()
-        Return New Disposer(Sub()
-                                timer.Dispose()
-                                If failure IsNot Nothing Then Throw New Exception("Acting on " & GetType(T).Name & " failed.", failure)
-                            End Sub)
+        Return New Answer(Function(f) TypeOf f Is T, Sub(f) act(DirectCast(f, T)))
     End Function
 
     ''' <summary>

@@ -89,30 +89,6 @@ Public Class PageToolTests
         Return IO.Path.Combine(IO.Path.GetTempPath(), "bellanex-" & Guid.NewGuid().ToString("N") & extension)
     End Function
 
-    ''' <summary>
-    ''' While it lives, acts once on each visible form that fits (a modal dialog the code under
-    ''' test shows) and keeps them.
-    ''' </summary>
-    Private NotInheritable Class Answer
-        Implements IDisposable
-        Public ReadOnly Seen As New List(Of Form)
-        Private ReadOnly timer As New Timer With {.Interval = 50}
-
-        Sub New(fits As Func(Of Form, Boolean), act As Action(Of Form))
-            AddHandler timer.Tick, Sub()
-                                       For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not Seen.Contains(x) AndAlso fits(x)).ToList()
-                                           Seen.Add(f)
-                                           act(f)
-                                       Next
-                                   End Sub
-            timer.Start()
-        End Sub
-
-        Sub Dispose() Implements IDisposable.Dispose
-            timer.Dispose()
-        End Sub
-    End Class
-
     Private Shared Function Titled(title As String) As Func(Of Form, Boolean)
         Return Function(f) f.Text = title
     End Function

@@ -152,6 +152,37 @@ Friend Class MessageBoxWatch
     End Sub
 End Class
 
+''' <summary>
+''' While it lives, acts once on each visible form that fits (a modal dialog the code under test
+''' shows) and keeps them. A step that throws closes its form, and Dispose throws it again.
+''' </summary>
+Friend NotInheritable Class Answer
+    Implements IDisposable
+    Public ReadOnly Seen As New List(Of Form)
+    Private ReadOnly timer As New System.Windows.Forms.Timer() With {.Interval = 50}
+    Private failure As Exception
+
+    Sub New(fits As Func(Of Form, Boolean), act As Action(Of Form))
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not Seen.Contains(x) AndAlso fits(x)).ToList()
+                                       Seen.Add(f)
+                                       Try
+                                           act(f)
+                                       Catch ex As Exception
+                                           failure = ex
+                                           f.Close()
+                                       End Try
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+        If failure IsNot Nothing Then Throw New Exception("Acting on a dialog failed.", failure)
+    End Sub
+End Class
+
 Friend Module Data
     Private root As String
 
