@@ -14,7 +14,7 @@ Public Class DownloadTests
                    Dim main = Program.Start()
                    Dim body(399999) As Byte
                    Call New Random(7).NextBytes(body)
-                   Using server As New TestServer(), quiet = Stopping(server), file As New SlowFile("report.zip", body)
+                   Using server As New TestServer(), file As New SlowFile("report.zip", body)
                        server.Add("files.html", "text/html", "<html><title>Files</title><body><a href=""" & file.Url & """>Get the report</a></body></html>")
                        main.addNewTab() ' a second tab: its download handler must not answer too
                        Program.Go(main.getCurrentBrowser(), server.Url("files.html"))
@@ -62,7 +62,7 @@ Public Class DownloadTests
     Public Sub TheHistoryFromTheMainWindowListsTheDownloadUnderItsType()
         Ui.Run(Sub()
                    Dim main = Program.Start()
-                   Using server As New TestServer(), quiet = Stopping(server)
+                   Using server As New TestServer()
                        Dim folder = Download(server, "notes.txt")
                        Download(server, "report.zip", folder)
                        Dim rows As New List(Of String)
@@ -85,7 +85,7 @@ Public Class DownloadTests
     Public Sub DeletingAnEntryRemovesItFromTheHistory()
         Ui.Run(Sub()
                    Dim main = Program.Start()
-                   Using server As New TestServer(), quiet = Stopping(server)
+                   Using server As New TestServer()
                        Dim folder = Download(server, "report.zip")
                        Download(server, "song.mp3", folder)
                        Dim left As New List(Of String)
@@ -116,7 +116,7 @@ Public Class DownloadTests
                    Dim path0 = Environment.GetEnvironmentVariable("PATH")
                    Environment.SetEnvironmentVariable("PATH", bin & ":" & path0)
                    Try
-                       Using server As New TestServer(), quiet = Stopping(server)
+                       Using server As New TestServer()
                            Dim folder = Download(server, "report.zip")
                            Using OnForm(Of Bellanex.frmDLHistory)(Sub(f)
                                                                        f.lv1.Items(0).Selected = True
@@ -146,7 +146,7 @@ Public Class DownloadTests
     Public Sub ADownloadThatAnswers404IsReportedAndNotListed()
         Ui.Run(Sub()
                    Dim main = Program.Start()
-                   Using server As New TestServer(), quiet = Stopping(server)
+                   Using server As New TestServer()
                        Dim folder = Download(server, "report.zip")
                        server.Add("report.zip", "text/html", "") ' replaced below by a missing file
                        Dim doc As New XmlDocument()
@@ -207,27 +207,6 @@ Public Class DownloadTests
     Private Shared Function OnForm(Of T As Form)(act As Action(Of T)) As IDisposable
         Return New Answer(Function(f) TypeOf f Is T, Sub(f) act(DirectCast(f, T)))
     End Function
-
-    ''' <summary>
-    ''' Stops the server's listener when disposed (before the server itself): Mono's HttpListener.Close
-    ''' leaves IsListening True, so TestServer.Serve would go on looping after the test and Mono
-    ''' aborts the run when it unloads.
-    ''' </summary>
-    Private Shared Function Stopping(server As TestServer) As IDisposable
-        Dim listener = DirectCast(GetType(TestServer).GetField("listener", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(server), HttpListener)
-        Return New Disposer(AddressOf listener.Stop)
-    End Function
-
-    Private Class Disposer
-        Implements IDisposable
-        Private ReadOnly action As Action
-        Sub New(action As Action)
-            Me.action = action
-        End Sub
-        Sub Dispose() Implements IDisposable.Dispose
-            action()
-        End Sub
-    End Class
 
     ''' <summary>Serves one file slowly (8 KB every 10 ms) and answers "Range: bytes=N-", so a download can be paused and resumed.</summary>
     Private Class SlowFile
