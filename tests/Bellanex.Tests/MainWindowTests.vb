@@ -179,20 +179,12 @@ Public Class MainWindowTests
     Public Sub NewWindowStartsTheProgramAgain()
         Ui.Run(Sub()
                    Dim main = Program.Start()
-                   Dim home As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
-                   Dim started As Func(Of List(Of Process)) = Function() Process.GetProcesses().Where(Function(p)
-                                                                                                       Try
-                                                                                                           Return p.Id <> Process.GetCurrentProcess().Id AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("bellanex.exe") AndAlso
-                                                                                                               File.ReadAllText("/proc/" & p.Id & "/environ").Contains("XDG_CONFIG_HOME=" & home & ControlChars.NullChar)
-                                                                                                       Catch
-                                                                                                           Return False
-                                                                                                       End Try
-                                                                                                   End Function).ToList()
+                   Dim home As String = Path.GetDirectoryName(Environment.GetEnvironmentVariable("XDG_CONFIG_HOME"))
                    main.tsNewWindow.PerformClick()
                    Try
-                       Assert.True(WaitFor(Function() started().Count = 1))
+                       Assert.True(WaitFor(Function() Programs(home).Count = 1))
                    Finally
-                       For Each p In started()
+                       For Each p In Programs(home)
                            p.Kill()
                        Next
                    End Try

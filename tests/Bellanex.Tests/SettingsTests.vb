@@ -476,15 +476,6 @@ Public Class SettingsTests
         End Using
     End Function
 
-    ''' <summary>The environment a process was started with ("" when it cannot be read).</summary>
-    Private Shared Function Environ(p As Process) As String
-        Try
-            Return File.ReadAllText("/proc/" & p.Id & "/environ")
-        Catch
-            Return ""
-        End Try
-    End Function
-
     <Fact>
     Public Sub ErrorMessageShowsAndRestartsTheProgram()
         ' The program runs as a child process: a restart ends the process that asks for it.
@@ -512,7 +503,7 @@ Public Class SettingsTests
                        Assert.True(child.WaitForExit(30000), "The program did not end.")
                        Dim restarted As Process = Nothing
                        Assert.True(Ui.WaitFor(Function()
-                                                  restarted = Process.GetProcesses().FirstOrDefault(Function(p) p.Id <> child.Id AndAlso Environ(p).Contains(root))
+                                                  restarted = Programs(root).FirstOrDefault(Function(p) p.Id <> child.Id)
                                                   Return restarted IsNot Nothing AndAlso File.Exists(settings)
                                               End Function, 60), "The program did not start again.")
                        restarted.Kill()

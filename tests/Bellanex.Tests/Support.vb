@@ -245,6 +245,17 @@ Friend Module Program
         Return main
     End Function
 
+    ''' <summary>The programs running with the given home (their environment names it).</summary>
+    Function Programs(home As String) As List(Of Process)
+        Return Process.GetProcesses().Where(Function(p)
+                                                Try
+                                                    Return IO.File.ReadAllText("/proc/" & p.Id & "/environ").Contains("XDG_CONFIG_HOME=" & home & "/config" & ControlChars.NullChar)
+                                                Catch
+                                                    Return False
+                                                End Try
+                                            End Function).ToList()
+    End Function
+
     Function Loaded(b As Gecko.GeckoWebBrowser) As Boolean
         Return b IsNot Nothing AndAlso Not b.IsBusy AndAlso b.Document IsNot Nothing AndAlso Not b.Url.ToString().Equals("about:blank")
     End Function

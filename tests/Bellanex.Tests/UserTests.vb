@@ -149,17 +149,6 @@ Public Class UserTests
         Return Nothing
     End Function
 
-    ''' <summary>The programs running with the given home (their environment names it).</summary>
-    Private Shared Function Programs(home As String) As List(Of Process)
-        Return Process.GetProcesses().Where(Function(p)
-                                                Try
-                                                    Return IO.File.ReadAllText("/proc/" & p.Id & "/environ").Contains("XDG_CONFIG_HOME=" & home & "/config" & ControlChars.NullChar)
-                                                Catch
-                                                    Return False
-                                                End Try
-                                            End Function).ToList()
-    End Function
-
     ''' <summary>Waits until the program runs in another process than pid and shows its first tab; gives the new pid.</summary>
     Private Shared Function Relaunched(home As String, pid As Integer) As Integer
         Dim until As Date = Now.AddSeconds(60)
