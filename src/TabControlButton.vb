@@ -1,4 +1,4 @@
-﻿Imports System.Runtime.InteropServices
+Imports System.Runtime.InteropServices
 Imports System.Drawing.Drawing2D
 Imports System.ComponentModel
 Imports System.Resources
