@@ -147,7 +147,7 @@ Public Class frmThemes
     Private Sub frmThemes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The culture must be set before translation() so the ResourceManager picks the matching
         ' strings.
-        System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(My.Settings.CurrentCulture)
+        System.Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(My.Settings.CurrentCulture)
         translation()
         ' Pictures saved earlier are shown in slots 7 and 8. Without a file, the slot keeps the
         ' placeholder.
