@@ -131,7 +131,7 @@ Public Class frmLogIn
 
     Private Sub frmLogIn_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
 
-        Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(My.Settings.CurrentCulture)
+        Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(My.Settings.CurrentCulture)
         translation()
     End Sub
 
