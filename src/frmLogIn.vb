@@ -68,8 +68,7 @@ Public Class frmLogIn
     End Function
 
     Private Sub btnLogin_Click(sender As System.Object, e As System.EventArgs) Handles btnLogin.Click
-        If txtUser.Text = "" Then
-            MessageBox.Show(Me.lblDescription.Text, Me.logIn, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If txtUser.Text = "" Xor txtPassword.Text = "" Then
         Else
             Try
                 Dim xmlDoc As New System.Xml.XmlDocument
@@ -93,7 +92,6 @@ Public Class frmLogIn
                                 Catch ex As Exception
                                     MessageBox.Show(ex.Message, ex.Source)
                                 End Try
-                                Exit Sub
                             Else
                                 MessageBox.Show(Me.UserPw, Me.logIn, MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Exit Sub
@@ -101,7 +99,6 @@ Public Class frmLogIn
                         End If
                     Next
                 End If
-                MessageBox.Show(Me.UserRemv, Me.logIn, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message, ex.Source)

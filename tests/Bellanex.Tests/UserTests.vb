@@ -216,14 +216,15 @@ Public Class UserTests
     End Sub
 
     <Fact>
-    Public Sub LogInSaysWhatIsWrong()
+    Public Sub LogInSaysOnlyAWrongPassword()
         Ui.Run(Sub()
                    Dim main = Program.Start()
                    AddUsers("alice")
-                   Assert.Equal({"Enter an user to log in"}, TryLogIn(main, "", ""))
-                   Assert.Equal({"User doesn't exist or it was removed"}, TryLogIn(main, "carol", "pwcarol"))
+                   ' One of user and password empty, or an unknown user: nothing is said.
+                   Assert.Empty(TryLogIn(main, "", "pwalice"))
+                   Assert.Empty(TryLogIn(main, "alice", ""))
+                   Assert.Empty(TryLogIn(main, "carol", "pwcarol"))
                    Assert.Equal({"User or password wrong"}, TryLogIn(main, "alice", "pwbob"))
-                   Assert.Equal({"User or password wrong"}, TryLogIn(main, "alice", ""))
                    Assert.Equal("sys", Bellanex.My.MySettings.Default.CurrentUser)
                    main.Dispose()
                End Sub)
