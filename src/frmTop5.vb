@@ -69,8 +69,10 @@ Public Class frmTop5
                 If Me.dUserNameXml(element.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                     Dim i As Integer
                     Integer.TryParse(element.GetAttribute("times"), i)
-                    selectedt.Add(i.ToString())
-                    selectedu.Add(element.GetAttribute("url"))
+                    If i <= 100 And i >= 5 Then
+                        selectedt.Add(element.GetAttribute("times"))
+                        selectedu.Add(element.GetAttribute("url"))
+                    End If
                 End If
             Next
             ' With fewer than five sites the last bars stay empty.

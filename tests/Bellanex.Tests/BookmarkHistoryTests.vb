@@ -441,12 +441,12 @@ Public Class BookmarkHistoryTests
     End Sub
 
     <Fact>
-    Public Sub TopFiveShowsTheUsersMostVisitedSitesAndOpensOne()
+    Public Sub TopFiveShowsTheUsersSitesOf5To100VisitsAndOpensOne()
         Dim urls As String() = {Page("Alpha5"), Page("Beta5"), Page("Gamma5"), Page("Delta5")}
         Ui.Run(Sub()
                    Dim main = Program.Start()
                    Dim rows As New Text.StringBuilder("<history>")
-                   For Each r In {urls(0) & "|150|sys", urls(1) & "|1|sys", urls(2) & "|20|sys", urls(3) & "|3|sys", urls(1) & "|999|bob"}
+                   For Each r In {urls(0) & "|101|sys", urls(1) & "|5|sys", urls(2) & "|100|sys", urls(3) & "|4|sys", urls(1) & "|50|bob"}
                        Dim f = r.Split("|"c)
                        rows.Append("<item url=""" & f(0) & """ lastVisited=""" & CStr(Now) & """ friendlyName=""x"" UserName=""" & Enc(f(2)) & """ times=""" & f(1) & """ />")
                    Next
@@ -454,9 +454,9 @@ Public Class BookmarkHistoryTests
                    Raise(Member(Of Button)(main.frmBrowsers(), "btnTop5"), "OnClick", EventArgs.Empty)
                    Dim top = Shown(Of Bellanex.frmTop5)()
                    Dim links = {"ll1", "ll2", "ll3", "ll4", "ll5"}.Select(Function(n) Member(Of LinkLabel)(top, n)).ToList()
-                   Assert.Equal({urls(0), urls(2), urls(3), urls(1), ""}, links.Select(Function(l) l.Text))
+                   Assert.Equal({urls(2), urls(1), "", "", ""}, links.Select(Function(l) l.Text))
                    Click(top, "ll2")
-                   Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = urls(2)))
+                   Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = urls(1)))
                End Sub)
     End Sub
 End Class
