@@ -433,7 +433,7 @@ Partial Public Class frmBrowser
                 e.Cancel = True : Return
             End If
             For Each item In My.Settings.popUpSiteCol
-                If g1.Url.AbsoluteUri.Contains(item) Then
+                If item.Contains(hostName) Then
                     If My.Settings.popUpTab Then
                         frmMain.addNewTabMenuCenter(e.Uri)
                         e.Cancel = True : Return

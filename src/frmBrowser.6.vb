@@ -383,7 +383,7 @@ Partial Public Class frmBrowser
             Else
 
                 For Each strP In My.Settings.popUpSiteCol
-                    If g1.Url.AbsoluteUri.Contains(strP) Then
+                    If strP.Contains(tempSi) Then
 
                         If My.Settings.popUpTab Then
                             frmMain.addNewTabMenuSide(e.Uri)

@@ -122,8 +122,8 @@ Partial Public Class frmMain
 
     End Sub
     ''' <summary>
-    ''' Pop-up blocker. A pop-up is allowed if the current page's address contains any saved site
-    ''' string. Otherwise it is cancelled and the pop-up bar is shown.
+    ''' Pop-up blocker. A pop-up is allowed if any saved site string contains the current page's
+    ''' host. Otherwise it is cancelled and the pop-up bar is shown.
     ''' </summary>
     Private Sub WbSide_NewWindow2(sender As Object, e As GeckoCreateWindow2EventArgs)
         Dim host As String = getCurrentBrowserSide.Url.Host
@@ -132,7 +132,7 @@ Partial Public Class frmMain
 
 
             For Each site As String In My.Settings.popUpSiteCol
-                If getCurrentBrowserSide.Url.AbsoluteUri.Contains(site) Then
+                If site.Contains(host) Then
                     e.Cancel = False
                     Return
                 End If

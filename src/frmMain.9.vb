@@ -360,9 +360,9 @@ Partial Public Class frmMain
             Dim it As System.Collections.Specialized.StringEnumerator = My.Settings.popUpSiteCol.GetEnumerator
             While it.MoveNext
                 Dim siteName2 As String = it.Current
-                ' The current page's address (not the popup's) is tested for containing a stored
-                ' entry (a host or a URL). If it holds any allowed entry, the popup opens.
-                If getCurrentBrowser.Url.AbsoluteUri.Contains(siteName2) = True Then
+                ' Each stored entry is tested for containing the current page's host, not the
+                ' popup's host. If the host appears inside any allowed entry, the popup opens.
+                If siteName2.Contains(siteName) = True Then
                     e.Cancel = False
                     Return
                 End If

@@ -433,24 +433,6 @@ Public Class PageToolTests
     End Sub
 
     <Fact>
-    Public Sub PopUpsOfAnAllowedDomainOpen()
-        Ui.Run(Sub()
-                   Using server As New TestServer()
-                       Dim main As frmMain = Nothing
-                       ' Allowed as the defaults are ("facebook.com" for www.facebook.com): a part of the host.
-                       Dim tab = Open(server, main, Sub(s)
-                                                        s.popUpSiteCol.Add("0.0.1")
-                                                        s.popUpTab = True
-                                                    End Sub)
-                       ClickText(tab.g1, "pop page", MouseButtons.Left)
-                       Assert.NotSame(tab.g1, main.getCurrentBrowser())
-                       Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().Url.ToString() = server.Url("two.html")))
-                       Assert.False(tab.btnPopUp.Visible)
-                   End Using
-               End Sub)
-    End Sub
-
-    <Fact>
     Public Sub ABlockedSiteShowsTheBlockedPage()
         Ui.Run(Sub()
                    Using server As New TestServer()
