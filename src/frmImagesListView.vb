@@ -29,7 +29,6 @@ Public Class frmImagesListView
         t3 = rm.GetString("Open folder")
         t4 = rm.GetString("Detected images in this website:")
         Me.DownloadToolStripMenuItem.Text = rm.GetString("Download")
-        t5 = rm.GetString("These images could not be downloaded:")
     End Sub
 
     Private Sub btnPreview_Click(sender As Object, e As EventArgs) Handles btnPreview.Click
@@ -40,18 +39,15 @@ Public Class frmImagesListView
     Private t2 As String = "Do you want to open the donwload folder?"
     Private t3 As String = "Open folder"
     Private t4 As String = "Detected images in this website:"
-    Private t5 As String = "These images could not be downloaded:"
 
     Private Sub btnDownload_Click(sender As Object, e As EventArgs) Handles btnDownload.Click
         Dim fBrowse As New FolderBrowserDialog
         fBrowse.Description = t1
-        Dim failed As New List(Of String)
 
         If fBrowse.ShowDialog = DialogResult.OK Then
             Me.Cursor = Cursors.WaitCursor
 
-            ' Every listed picture is saved when all are checked (or the list was never shown).
-            If cbAll.Checked AndAlso countItem() = lv1.Items.Count Then
+            If cbAll.Checked Then
                 pBar.Visible = True
                 pBar.Maximum = links.Count
 
@@ -69,8 +65,6 @@ Public Class frmImagesListView
                         ' Example: i = 3 of 12 images gives 25, shown as "Downloaded 25%". At i =
                         ' 0 the "##" format prints nothing, so the label reads "Downloaded %".
                         lblCountPic.Text = "Downloaded " & ((i * 100) / links.Count).ToString("##") & "%"
-                    Else
-                        failed.Add(links(i))
                     End If
 
                     ' Value runs from 0 to Count - 1 against a Maximum of Count, so it stays in
@@ -84,7 +78,7 @@ Public Class frmImagesListView
 
                 Me.Cursor = Cursors.Default
 
-                If MessageBox.Show(failedText(failed) & t2, t3, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                If MessageBox.Show(t2, t3, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     If Directory.Exists(fBrowse.SelectedPath) Then
                         Process.Start(fBrowse.SelectedPath)
                     End If
@@ -118,8 +112,6 @@ Public Class frmImagesListView
                                     pBar.Value = cnt
                                     Application.DoEvents()
                                     img = Nothing
-                                Else
-                                    failed.Add(links(i))
                                 End If
                             End If
                         Next
@@ -129,7 +121,7 @@ Public Class frmImagesListView
 
                 Me.Cursor = Cursors.Default
 
-                If MessageBox.Show(failedText(failed) & t2, t3, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                If MessageBox.Show(t2, t3, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     If Directory.Exists(fBrowse.SelectedPath) Then
                         Process.Start(fBrowse.SelectedPath)
                     End If
@@ -142,12 +134,6 @@ Public Class frmImagesListView
         Me.Close()
 
     End Sub
-
-    ''' <summary>The pictures that could not be saved, for the closing message; empty if none.</summary>
-    Private Function failedText(ByVal failed As List(Of String)) As String
-        If failed.Count = 0 Then Return String.Empty
-        Return t5 & vbCrLf & String.Join(vbCrLf, failed) & vbCrLf & vbCrLf
-    End Function
 
     ''' <summary>
     ''' Number of checked thumbnails. It sets the progress maximum and is the divisor for the
@@ -377,7 +363,6 @@ Public Class frmImagesListView
             imgList.Images.Add(GetWebImage(link))
             Dim lvItem As New ListViewItem
             lvItem.ToolTipText = link
-            lvItem.Checked = cbAll.Checked
             ' Points at the image just added. This matches the item's position only while imgList
             ' held nothing before this fill.
             lvItem.ImageIndex = imgList.Images.Count - 1
@@ -432,8 +417,6 @@ Public Class frmImagesListView
                     ' The file name uses the position in the link list, so it can clash with files
                     ' from the main Download button.
                     img.Save(osPath(fBrowse.SelectedPath & "\Image" & index & ".jpg"), Imaging.ImageFormat.Jpeg)
-                Else
-                    MessageBox.Show(failedText(New List(Of String) From {lb1.Items(index).ToString}), Me.Text)
                 End If
             End If
 

@@ -162,29 +162,42 @@ Public Class MediaTests
     End Sub
 
     <Fact>
-    Public Sub PageImagesAreListedFilteredAndOnlyTheCheckedOnesSaved()
+    Public Sub PageImagesAreListedFilteredAndAllOrTheCheckedOnesSaved()
         Using server As New TestServer()
             server.Add("pics", "text/html", "<html><head><title>Pictures</title></head><body><img src=""/img/a.png""><img src=""img/b.jpg""><img src=""/img/gone.gif""><img src=""/img/d.svg""></body></html>")
             server.Add("img/a.png", "image/png", Picture(Imaging.ImageFormat.Png))
             server.Add("img/b.jpg", "image/jpeg", Picture(Imaging.ImageFormat.Jpeg))
-            Dim folder As String = NewFolder()
+            Dim all As String = NewFolder(), chosen As String = NewFolder()
+            Dim files = Function(folder As String) Directory.GetFiles(folder).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray()
             Run(Sub()
                     Dim main = Program.Start()
                     Program.Go(main.getCurrentBrowser(), server.Url("pics"))
                     Dim listed As String() = Nothing
                     Using boxes = AnswerMessageBoxes("No")
+                        ' "Select all" is checked from the start: every listed picture is saved, one
+                        ' that cannot be read is passed over.
                         OnForm(Of frmImagesListView)(Function(f) True,
                                                      Sub(f)
                                                          listed = f.lb1.Items.Cast(Of String)().ToArray()
-                                                         f.btnPreview.PerformClick()
-                                                         f.lv1.Items(0).Checked = False
-                                                         ChooseFolder(folder)
+                                                         ChooseFolder(all)
                                                          f.btnDownload.PerformClick()
                                                      End Sub)
                         main.tsNavigatorImagesTv.PerformClick()
                         Assert.Equal({server.Url("img/a.png"), server.Url("img/b.jpg"), server.Url("img/gone.gif")}, listed)
-                        Assert.Equal({"Image1.jpg"}, Directory.GetFiles(folder).Select(AddressOf Path.GetFileName).ToArray())
-                        Assert.StartsWith("These images could not be downloaded:" & vbCrLf & server.Url("img/gone.gif") & vbCrLf, boxes.Messages.Single())
+                        Assert.Equal({"Image0.jpg", "Image1.jpg"}, files(all))
+                        ' With "Select all" cleared only the checked pictures are saved.
+                        OnForm(Of frmImagesListView)(Function(f) True,
+                                                     Sub(f)
+                                                         f.btnPreview.PerformClick()
+                                                         f.cbAll.Checked = False
+                                                         f.lv1.Items(1).Checked = True
+                                                         f.lv1.Items(2).Checked = True
+                                                         ChooseFolder(chosen)
+                                                         f.btnDownload.PerformClick()
+                                                     End Sub)
+                        main.tsNavigatorImagesTv.PerformClick()
+                        Assert.Equal({"Image1.jpg"}, files(chosen))
+                        Assert.Equal({"Do you want to open the donwload folder?", "Do you want to open the donwload folder?"}, boxes.Messages)
                     End Using
                 End Sub)
         End Using
