@@ -329,9 +329,13 @@ Partial Public Class frmMain
     Private Sub txtSearchTree_TextChanged(sender As Object, e As EventArgs) Handles txtSearchTree.TextChanged
         Try
             If txtSearchTree.Text.Length >= 3 Then
-                FindInTreeView(historyTreeView.Nodes, txtSearchTree.Text.ToLower)
+                For Each tn As TreeNode In historyTreeView.Nodes
+                    FindInTreeView(tn.Nodes, txtSearchTree.Text.ToLower)
+                Next
             ElseIf txtSearchTree.Text.Length = 0 Then
-                PaintInTreeView(historyTreeView.Nodes, txtSearchTree.Text.ToLower)
+                For Each tn As TreeNode In historyTreeView.Nodes
+                    PaintInTreeView(tn.Nodes, txtSearchTree.Text.ToLower)
+                Next
                 historyTreeView.CollapseAll()
             End If
 
@@ -349,7 +353,7 @@ Partial Public Class frmMain
                     tn.BackColor = System.Drawing.Color.Beige
                     tn.TreeView.SelectedNode = tn
                 Else
-                    tn.BackColor = System.Drawing.Color.White
+                    tncoll.Remove(tn)
                 End If
                 FindInTreeView(tn.Nodes, strNode)
             Next

@@ -335,7 +335,7 @@ Public Class BookmarkHistoryTests
     End Sub
 
     <Fact>
-    Public Sub HistoryDockListsByDateVisitsAndSiteAndFindsWithoutRemoving()
+    Public Sub HistoryDockListsByDateVisitsAndSiteAndFindsRemovingTheRest()
         Dim a As String = Page("Nubia"), b As String = Page("Xigma"), c As String = Page("Omicron")
         Ui.Run(Sub()
                    Dim main = Program.Start()
@@ -356,10 +356,18 @@ Public Class BookmarkHistoryTests
                    mode.SelectedIndex = 2
                    Assert.Equal({"127.0.0.1"}, tree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                    Assert.Equal(a & " " & b & " " & c, under(0))
-                   main.txtSearchTree.Text = "xigma"
-                   Assert.Equal(3, tree.Nodes(0).Nodes.Count)
-                   Assert.Equal(Color.Beige, tree.Nodes(0).Nodes(1).BackColor)
-                   Assert.Equal(Color.White, tree.Nodes(0).Nodes(0).BackColor)
+                   ' The search keeps the matching entries of each group and removes the rest.
+                   Using boxes = AnswerMessageBoxes("OK")
+                       main.txtSearchTree.Text = "xigma"
+                       Assert.Equal(b, under(0))
+                       Assert.Equal(Color.Beige, tree.Nodes(0).Nodes(0).BackColor)
+                       main.txtSearchTree.Text = ""
+                       mode.SelectedIndex = 0
+                       main.txtSearchTree.Text = "xigma"
+                       Assert.Equal({"", "", "", b, ""}, Enumerable.Range(0, 5).Select(under))
+                       Pump(0.5)
+                       Assert.Empty(boxes.Messages)
+                   End Using
                End Sub)
     End Sub
 
