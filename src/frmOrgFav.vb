@@ -301,7 +301,7 @@ Public Class frmOrgFav
                         url = Regex.Match(list(i).Trim, "HREF=""[^""]*""").ToString
                         url = Regex.Replace(url, "HREF|""|=", "")
                         For Each folderFav As XmlElement In doc.DocumentElement.ChildNodes
-                            If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso dUserNameXml(folderFav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) AndAlso Not folderFav.ChildNodes.Cast(Of XmlElement).Any(Function(f) f.GetAttribute("url").Equals(url)) Then
+                            If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso dUserNameXml(folderFav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) Then
                                 Dim newFav As XmlElement = doc.CreateElement("item")
                                 newFav.SetAttribute("name", folderName)
                                 newFav.SetAttribute("url", url)
@@ -319,7 +319,7 @@ Public Class frmOrgFav
                             url = Regex.Match(list(i).Trim, "HREF=""[^""]*""").ToString
                             url = Regex.Replace(url, "HREF|""|=", "")
                             For Each folderFav As XmlElement In doc.DocumentElement.ChildNodes
-                                If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso dUserNameXml(folderFav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) AndAlso Not folderFav.ChildNodes.Cast(Of XmlElement).Any(Function(f) f.GetAttribute("url").Equals(url)) Then
+                                If folderFav.GetAttribute("folderName").Equals("HTML") AndAlso dUserNameXml(folderFav.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) AndAlso Not url.Equals(String.Empty) AndAlso IsValidUrl(url) Then
                                     Dim newFav As XmlElement = doc.CreateElement("item")
                                     newFav.SetAttribute("name", folderName)
                                     newFav.SetAttribute("url", url)
@@ -640,18 +640,18 @@ Public Class frmOrgFav
 
 #Region "Restore bookmarks"
     Friend Function dirSearch(ByVal dir As String) As Boolean
+        Dim temporaryFileName As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Data\Sys\favorits.xml"
         Try
             For Each d As String In Directory.GetDirectories(dir)
                 'check if Directory is older than the current version
-                Dim varDirCont As Version = Nothing
-                If Version.TryParse(Path.GetFileName(d), varDirCont) AndAlso varDirCont < GetType(frmOrgFav).Assembly.GetName().Version Then
+                Dim varDirCont As String = Path.GetFileName(d)
+                If CInt(varDirCont.Replace(".", "")) < CInt(Application.ProductVersion.Replace(".", "")) Then
                     For Each f As String In Directory.GetFiles(d, "favorits.xml", SearchOption.AllDirectories)
                         If f.Contains("favorits.xml") Then
                             If File.Exists(temporaryFileName) Then
                                 File.Delete(temporaryFileName)
                             End If
                             File.Copy(f, temporaryFileName)
-                            mergeFav()
                         End If
                     Next
                 End If
@@ -661,31 +661,6 @@ Public Class frmOrgFav
         End Try
         Return True
     End Function
-
-    ' The copy in tempFav.xml joins the live file: its folders are matched by name and user, and
-    ' only the bookmarks the live file lacks are added.
-    Private Sub mergeFav()
-        If Not File.Exists(favXml) Then
-            File.Copy(temporaryFileName, favXml)
-            Return
-        End If
-        Dim oldFav As New XmlDocument, liveFav As New XmlDocument
-        oldFav.Load(temporaryFileName)
-        liveFav.Load(favXml)
-        For Each oldFold As XmlElement In oldFav.DocumentElement.ChildNodes
-            Dim liveFold As XmlElement = Nothing
-            For Each favFold As XmlElement In liveFav.DocumentElement.ChildNodes
-                If favFold.GetAttribute("folderName").Equals(oldFold.GetAttribute("folderName")) AndAlso favFold.GetAttribute("UserName").Equals(oldFold.GetAttribute("UserName")) Then liveFold = favFold
-            Next
-            If liveFold Is Nothing Then liveFold = liveFav.DocumentElement.AppendChild(liveFav.ImportNode(oldFold, False))
-            For Each oldItem As XmlElement In oldFold.ChildNodes
-                If Not liveFold.ChildNodes.Cast(Of XmlElement).Any(Function(fav) fav.GetAttribute("url").Equals(oldItem.GetAttribute("url")) AndAlso fav.GetAttribute("UserName").Equals(oldItem.GetAttribute("UserName"))) Then
-                    liveFold.AppendChild(liveFav.ImportNode(oldItem, True))
-                End If
-            Next
-        Next
-        liveFav.Save(favXml)
-    End Sub
 #End Region
 
     Private Sub btnImportHTML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImportHTML.Click

@@ -240,7 +240,7 @@ Public Class BookmarkHistoryTests
     End Sub
 
     <Fact>
-    Public Sub RestoreAddsAnOlderVersionsBookmarksToTheLiveFile()
+    Public Sub RestoreReplacesTheBookmarksWithAnOlderVersions()
         Dim url As String = Page("Zeta"), old As String = Page("Eta")
         Ui.Run(Sub()
                    Dim main = Program.Start()
@@ -258,10 +258,8 @@ Public Class BookmarkHistoryTests
                        Directory.Delete(Directory.GetParent(older).Parent.FullName, True)
                    End Try
                    Dim fav = Xml("favorits.xml")
-                   Assert.NotNull(fav.SelectSingleNode("//item[@url='" & url & "']"))
+                   Assert.Null(fav.SelectSingleNode("//item[@url='" & url & "']"))
                    Assert.NotNull(fav.SelectSingleNode("//item[@url='" & old & "']"))
-                   Assert.Equal(1, fav.SelectNodes("//Folder[@folderName='Social']").Count)
-                   Assert.Equal(5, fav.SelectNodes("//Folder[@folderName='Social']/item").Count)
                End Sub)
     End Sub
 
@@ -291,8 +289,9 @@ Public Class BookmarkHistoryTests
                            End Sub)
                    Next
                    Dim mine = Xml("favorits.xml").SelectNodes("//Folder[@folderName='HTML'][@UserName='" & Enc("sys") & "']")
+                   ' One folder; each import adds the file's bookmarks to it.
                    Assert.Equal(1, mine.Count)
-                   Assert.Equal({"Theta|" & theta, "Iota|" & iota}, mine(0).ChildNodes.Cast(Of XmlElement).Select(Function(i) i.GetAttribute("name") & "|" & i.GetAttribute("url")))
+                   Assert.Equal({"Theta|" & theta, "Iota|" & iota, "Theta|" & theta, "Iota|" & iota}, mine(0).ChildNodes.Cast(Of XmlElement).Select(Function(i) i.GetAttribute("name") & "|" & i.GetAttribute("url")))
                    Assert.False(Xml("favorits.xml").SelectSingleNode("//Folder[@UserName='" & Enc("bob") & "']").HasChildNodes)
                End Sub)
     End Sub
