@@ -80,7 +80,7 @@ Partial Public Class ShowGalery
 		xmldoc.Load(urlIConXml)
 		For Each id As XmlElement In xmldoc.DocumentElement.ChildNodes
 			If id.GetAttribute("name").Contains(iUri.Host) Then
-				imgList.Images.Add(iUri.Host, Image.FromFile(osPath(id.GetAttribute("path"))))
+				imgList.Images.Add(iUri.Host, Image.FromFile(id.GetAttribute("path")))
 				Return imgList.Images.IndexOfKey(iUri.Host)
 			End If
 		Next

@@ -43,7 +43,7 @@ Partial Public Class ShowGalery
             Next
         End If
 
-        If listFav.Count = 0 Then
+        If listFav.Count = -1 Then
             listFav.Add("https://www.google.com")
             getCurrentBrowser6().Navigate(listFav(0))
 
@@ -155,19 +155,28 @@ Partial Public Class ShowGalery
 #End Region
 #Region "Close horizontal mode"
     ''' <summary>
-    ''' Same teardown as tsbtnCloseV_Click; keep the two in step. The preview browsers (panels 4 to
-    ''' 6; panels 1 to 3 hold only their buttons) are stopped and disposed.
+    ''' Same teardown as tsbtnCloseV_Click; keep the two in step. Each panel's second control is
+    ''' stopped and disposed.
     ''' </summary>
     Private Sub tsbtnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbtnCloseH.Click
         Me.Visible = False
-        getCurrentBrowser4.Stop()
-        getCurrentBrowser4.Dispose()
+        CType(pnInside1.Controls(1), WebBrowser).Stop()
+        CType(pnInside1.Controls(1), WebBrowser).Dispose()
 
-        getCurrentBrowser5.Stop()
-        getCurrentBrowser5.Dispose()
+        CType(pnInside2.Controls(1), WebBrowser).Stop()
+        CType(pnInside2.Controls(1), WebBrowser).Dispose()
 
-        getCurrentBrowser6.Stop()
-        getCurrentBrowser6.Dispose()
+        CType(pnInside3.Controls(1), WebBrowser).Stop()
+        CType(pnInside3.Controls(1), WebBrowser).Dispose()
+
+        CType(pnInside4.Controls(1), WebBrowser).Stop()
+        CType(pnInside4.Controls(1), WebBrowser).Dispose()
+
+        CType(pnInside5.Controls(1), WebBrowser).Stop()
+        CType(pnInside5.Controls(1), WebBrowser).Dispose()
+
+        CType(pnInside6.Controls(1), WebBrowser).Stop()
+        CType(pnInside6.Controls(1), WebBrowser).Dispose()
 
     End Sub
 
@@ -230,14 +239,23 @@ Partial Public Class ShowGalery
 
     Private Sub tsbtnCloseV_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbtnCloseV.Click
         Me.Visible = False
-        getCurrentBrowser4.Stop()
-        getCurrentBrowser4.Dispose()
+        CType(pnInside1.Controls(1), WebBrowser).Stop()
+        CType(pnInside1.Controls(1), WebBrowser).Dispose()
 
-        getCurrentBrowser5.Stop()
-        getCurrentBrowser5.Dispose()
+        CType(pnInside2.Controls(1), WebBrowser).Stop()
+        CType(pnInside2.Controls(1), WebBrowser).Dispose()
 
-        getCurrentBrowser6.Stop()
-        getCurrentBrowser6.Dispose()
+        CType(pnInside3.Controls(1), WebBrowser).Stop()
+        CType(pnInside3.Controls(1), WebBrowser).Dispose()
+
+        CType(pnInside4.Controls(1), WebBrowser).Stop()
+        CType(pnInside4.Controls(1), WebBrowser).Dispose()
+
+        CType(pnInside5.Controls(1), WebBrowser).Stop()
+        CType(pnInside5.Controls(1), WebBrowser).Dispose()
+
+        CType(pnInside6.Controls(1), WebBrowser).Stop()
+        CType(pnInside6.Controls(1), WebBrowser).Dispose()
 
     End Sub
 

@@ -159,30 +159,35 @@ Partial Public Class ShowGalery
     '###########################################################################################
     Private Sub tsbtnHideme_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnHideme.Click
         ' The label text holds the state: t9 means expanded and t10 means collapsed. The height
-        ' moves in 5 pixel steps down to 25, or up to 250, from whatever height it has.
+        ' moves in 5 pixel steps and stops only when it equals 25 exactly, so the starting height
+        ' must differ from it by a multiple of 5. From 250 that is 45 steps.
         If tsbtnHideme.Text = t9 Then
-            For h As Integer = Me.Height - 5 To 25 Step -5
-                Me.Height = h
-            Next
-            tsbtnHideme.Text = t10
+            Do Until Me.Height = 25
+                Me.Height = Me.Height - 5
+                tsbtnHideme.Text = t10
+            Loop
         ElseIf tsbtnHideme.Text = t10 Then
-            For h As Integer = Me.Height + 5 To 250 Step 5
-                Me.Height = h
-            Next
-            tsbtnHideme.Text = t9
+            ' From 25 to 250 is 225 pixels, which is 45 steps of 5. The height has to land on 250
+            ' exactly for the loop to end.
+            Do Until Me.Height = 250
+                Me.Height = Me.Height + 5
+                tsbtnHideme.Text = t9
+            Loop
         End If
     End Sub
     Private Sub tsHidemeV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsHidemeV.Click
         If tsHidemeV.Text = t9 Then
-            ' The width steps by 5 pixels down to 35, and back up to 255, from whatever width it has.
-            For w As Integer = Me.Width - 5 To 35 Step -5
-                Me.Width = w
-            Next
+            ' The width steps by 5 pixels down to exactly 35, and back up to exactly 255. That is
+            ' 220 pixels, or 44 steps each way.
+            Do Until Me.Width = 35
+                Me.Width = Me.Width - 5
+            Loop
+            ' Unlike the height toggle, the label text here changes once, after the loop ends.
             tsHidemeV.Text = t10
         ElseIf tsHidemeV.Text = t10 Then
-            For w As Integer = Me.Width + 5 To 255 Step 5
-                Me.Width = w
-            Next
+            Do Until Me.Width = 255
+                Me.Width = Me.Width + 5
+            Loop
             tsHidemeV.Text = t9
         End If
     End Sub

@@ -46,6 +46,7 @@ Public Class frmShowHistory
         InitializeComponent()
         'add the Translation function to translate the string
         translation()
+        showHistory()
     End Sub
     'geticon Images
     Private Function showIcon_Img(ByVal hostName As String) As Image
@@ -57,7 +58,7 @@ Public Class frmShowHistory
             urlIconNode.Load(urlIConXml)
             For Each childNode As XmlElement In urlIconNode.DocumentElement.ChildNodes
                 If childNode.GetAttribute("name").Contains(root.Host) Then
-                    imgList.Images.Add(root.Host, Image.FromFile(osPath(childNode.GetAttribute("path"))))
+                    imgList.Images.Add(root.Host, Image.FromFile(childNode.GetAttribute("path")))
                     Return imgList.Images(root.Host)
                 End If
             Next
@@ -74,7 +75,7 @@ Public Class frmShowHistory
             urlIconNode.Load(urlIConXml)
             For Each childNode As XmlElement In urlIconNode.DocumentElement.ChildNodes
                 If childNode.GetAttribute("name").Contains(root.Host) Then
-                    imgList.Images.Add(root.Host, Image.FromFile(osPath(childNode.GetAttribute("path"))))
+                    imgList.Images.Add(root.Host, Image.FromFile(childNode.GetAttribute("path")))
                     Return imgList.Images.IndexOfKey(root.Host)
                 End If
             Next
@@ -161,7 +162,7 @@ Public Class frmShowHistory
             End If
             If Not DirSearch(file) Then
                 If Not ico Is Nothing Then
-                    ico.Save(osPath(strCustomPath + "\" + file))
+                    ico.Save(strCustomPath + "\" + file)
                 End If
                 AddUrlIcon(strCustomPath + "\" + file, ICONFromInternet)
                 Return ico
@@ -205,7 +206,7 @@ Public Class frmShowHistory
             End If
             If Not DirSearch(file) Then
                 If Not ico Is Nothing Then 'check if an icon was downloaded successfully, and save it
-                    ico.Save(osPath(strCustomPath + "\" + file))
+                    ico.Save(strCustomPath + "\" + file)
                 End If
                 AddUrlIcon(strCustomPath + "\" + file, ICONFromInternet)
                 Return ico
@@ -281,7 +282,7 @@ Public Class frmShowHistory
             Dim frmYESTERDAY As New frmIntoShowHistory
             frmYESTERDAY.lv1.Items.Clear()
             frmYESTERDAY.lv1.StateImageList = imgList
-            frmYESTERDAY.lblDate.Text = "Yesterday, " & currentDate.AddDays(-1).ToLongDateString
+            frmYESTERDAY.lblDate.Text = "Yesterdary, " & currentDate.AddDays(-1).ToLongDateString
             Dim frmWEEK As New frmIntoShowHistory
             frmWEEK.lv1.Items.Clear()
             frmWEEK.lv1.StateImageList = imgList
@@ -349,19 +350,19 @@ Public Class frmShowHistory
                     Me.Cursor = Cursors.Default
                 Next
                 If frmAllEarlier.lv1.Items.Count > 0 Then
-                    historyTabPage.Controls.Add(frmAllEarlier.pnMajor)
+                    favTabPage.Controls.Add(frmAllEarlier.pnMajor)
                 End If
                 If frMONTH.lv1.Items.Count > 0 Then
-                    historyTabPage.Controls.Add(frMONTH.pnMajor)
+                    favTabPage.Controls.Add(frMONTH.pnMajor)
                 End If
                 If frmWEEK.lv1.Items.Count > 0 Then
-                    historyTabPage.Controls.Add(frmWEEK.pnMajor)
+                    favTabPage.Controls.Add(frmWEEK.pnMajor)
                 End If
                 If frmYESTERDAY.lv1.Items.Count > 0 Then
-                    historyTabPage.Controls.Add(frmYESTERDAY.pnMajor)
+                    favTabPage.Controls.Add(frmYESTERDAY.pnMajor)
                 End If
                 If frmTODAY.lv1.Items.Count > 0 Then
-                    historyTabPage.Controls.Add(frmTODAY.pnMajor)
+                    favTabPage.Controls.Add(frmTODAY.pnMajor)
                 End If
             End If
         Catch ex As Exception
