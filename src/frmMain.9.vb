@@ -203,31 +203,29 @@ Partial Public Class frmMain
             If strURL.Contains("watch?v=") = True Then
                 If My.Settings.CurrentUser = "sys" Then
                     settings.Load(settingsXml)
-                    If My.Settings.youtubeDownloader = True Then
+                    If settings.DocumentElement.ChildNodes(HTTOP).Attributes(0).Value = True Then
                         ' j and gUrl make the timer start for the first video, and then only when
                         ' the URL differs from the last one. Re-completing the same video page
                         ' does not restart it.
                         If j > 0 AndAlso gUrl.Equals(strURL) = True Then Return
                         j += 1
                         gUrl = strURL
-                        ' The video tools button is marked for two seconds, until tmSlideMini fires.
-                        tsNavigatorCoreTv.BackColor = SystemColors.Info
-                        tmSlideMini.Interval = 2000I
-                        tmSlideMini.Start()
+                        ' 2000 ms gives the video page two seconds before tmS fires.
+                        tmS.Interval = 2000I
+                        tmS.Start()
                     Else
-                        tmSlideMini.Stop()
+                        tmS.Stop()
                     End If
                 Else
-                    settings.Load(pathUser & "\" & My.Settings.CurrentUser & "Load.xml")
-                    If My.Settings.youtubeDownloader = True Then
+                    settings.Load(pathUser & My.Settings.CurrentUser & "Load.xml")
+                    If settings.DocumentElement.ChildNodes(HTTOP).Attributes(0).Value = True Then
                         If j > 0 AndAlso gUrl.Equals(strURL) = True Then Return
                         j += 1
                         gUrl = strURL
-                        tsNavigatorCoreTv.BackColor = SystemColors.Info
-                        tmSlideMini.Interval = 2000I
-                        tmSlideMini.Start()
+                        tmS.Interval = 2000I
+                        tmS.Start()
                     Else
-                        tmSlideMini.Stop()
+                        tmS.Stop()
                     End If
                 End If
             End If
@@ -235,9 +233,6 @@ Partial Public Class frmMain
             Dim it As cPic = New cPic(getCurrentBrowser.Url.ToString, getCurrentBrowser.Width, getCurrentBrowser.Height, 256, 256)
             it._DocumentCompleted(getCurrentBrowser)
         End If
-    End Sub
-    Private Sub tmSlideMini_Tick(sender As Object, e As EventArgs) Handles tmSlideMini.Tick
-        tmSlideMini.Stop() : tsNavigatorCoreTv.BackColor = Color.Transparent
     End Sub
     Private Sub urlLength(wb As GeckoWebBrowser, tp As TabPage)
         ' Static, so ir is set once and shared by every tab and call.
