@@ -815,7 +815,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub GetInfoWeb(wID As String)
 
-        Dim info As String = String.Format("{0}/get_video_info?&video_id={1}&el=detailpage&ps=default&eurl=&gl=US&hl=en", Youtube_Downloader.YouTubeDownloaderClass.ServiceHost, wID)
+        Dim info As String = String.Format("http://www.youtube.com/get_video_info?&video_id={0}&el=detailpage&ps=default&eurl=&gl=US&hl=en", wID)
 
         Dim collectionNameValue As NameValueCollection = ParseQueryString((New WebClient).DownloadString(info))
         Dim vTitle As String = collectionNameValue("title")                ' Video title

@@ -13,8 +13,8 @@ Partial Public Class frmMain
 
 	Private Sub GetUrlInTab(ByVal wID As String, ByVal wUrl As String)
 
-		Const format = "{0}/get_video_info?&video_id={1}&el=detailpage&ps=default&eurl=&gl=US&hl=en"
-		Dim url As String = String.Format(format, Youtube_Downloader.YouTubeDownloaderClass.ServiceHost, wID)
+		Const format = "http://www.youtube.com/get_video_info?&video_id={0}&el=detailpage&ps=default&eurl=&gl=US&hl=en"
+		Dim url As String = String.Format(format, wID)
 
 		Dim wc As New WebClient
 

@@ -145,7 +145,7 @@ Public Class frmYoutubeDownloader
         End Try
     End Function
     Private Function getDuration(ByVal id As String) As String
-        Dim url As String = String.Format("{0}/get_video_info?&video_id={1}&el=detailpage&ps=default&eurl=&gl=US&hl=en", Youtube_Downloader.YouTubeDownloaderClass.ServiceHost, id)
+        Dim url As String = String.Format("http://www.youtube.com/get_video_info?&video_id={0}&el=detailpage&ps=default&eurl=&gl=US&hl=en", id)
         Dim info As String = New WebClient().DownloadString(url)
         Dim videoinfo As Specialized.NameValueCollection = HttpUtility.ParseQueryString(info)
         Dim title As String = videoinfo("title")

@@ -1,11 +1,9 @@
 ' Stands in for the outside "Google.API.Search" library, which cannot be had here: a plain
 ' replacement written from the program's calls (cboLv.vb searchItem, frmOnlineSearch.vb
 ' searchItem), with only the members they use. It does the real work: it asks the AJAX web search
-' service, GET <host>/ajax/services/search/web?v=1.0&q=...&rsz=...&start=..., and reads the
+' service, GET http://ajax.googleapis.com/ajax/services/search/web?v=1.0&q=...&rsz=...&start=..., and reads the
 ' results out of its JSON answer, page after page, until it has enough or there are no more.
-' The service's address is GwebSearchClient.ServiceHost: http://ajax.googleapis.com unless the
-' environment variable BELLANEX_SEARCH_HOST (read at first use) names another, e.g.
-' http://127.0.0.1:8080 for a local server.
+' Like any WebClient it goes through the default web proxy.
 Option Strict On
 
 Imports System.Collections.Generic
@@ -27,25 +25,8 @@ Namespace Google.API.Search
 
     Public Class GwebSearchClient
 
-        Public Const DefaultServiceHost As String = "http://ajax.googleapis.com"
-        Public Const HostVariable As String = "BELLANEX_SEARCH_HOST"
         ''' <summary>The most results the service gives in one page.</summary>
         Private Const PageSize As Integer = 8
-        Private Shared _serviceHost As String
-
-        ''' <summary>Scheme and host (and port) that the search is asked at.</summary>
-        Public Shared Property ServiceHost As String
-            Get
-                If _serviceHost Is Nothing Then
-                    Dim fromEnv As String = Environment.GetEnvironmentVariable(HostVariable)
-                    _serviceHost = If(String.IsNullOrEmpty(fromEnv), DefaultServiceHost, fromEnv)
-                End If
-                Return _serviceHost
-            End Get
-            Set(value As String)
-                _serviceHost = value
-            End Set
-        End Property
 
         ''' <summary>
         ''' Up to count results for keyword. Throws when the service cannot be reached or refuses the
@@ -57,7 +38,7 @@ Namespace Google.API.Search
             Do While results.Count < count
                 Dim start As Integer = results.Count
                 Dim rsz As Integer = Math.Min(PageSize, count - start)
-                Dim address As String = ServiceHost.TrimEnd("/"c) & "/ajax/services/search/web?v=1.0&q=" &
+                Dim address As String = "http://ajax.googleapis.com/ajax/services/search/web?v=1.0&q=" &
                     Uri.EscapeDataString(If(keyword, "")) & "&rsz=" & rsz & "&start=" & start
                 Dim answer As Dictionary(Of String, Object)
                 Try

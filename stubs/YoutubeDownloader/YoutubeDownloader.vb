@@ -3,9 +3,7 @@
 ' bw1_RunWorkerCompleted), with only the members it uses. It does the real work: it asks the video
 ' service's get_video_info for the video's id and reads title, length_seconds and
 ' url_encoded_fmt_stream_map from the URL-encoded answer.
-' The service's address is YouTubeDownloaderClass.ServiceHost: http://www.youtube.com unless the
-' environment variable BELLANEX_YOUTUBE_HOST (read at first use) names another, e.g.
-' http://127.0.0.1:8080 for a local server.
+' The service is asked at http://www.youtube.com, through the default web proxy as any WebClient.
 Option Strict On
 
 Imports System.Collections.Generic
@@ -33,24 +31,6 @@ Namespace Youtube_Downloader
 
     Public Class YouTubeDownloaderClass
 
-        Public Const DefaultServiceHost As String = "http://www.youtube.com"
-        Public Const HostVariable As String = "BELLANEX_YOUTUBE_HOST"
-        Private Shared _serviceHost As String
-
-        ''' <summary>Scheme and host (and port) that get_video_info is asked at.</summary>
-        Public Shared Property ServiceHost As String
-            Get
-                If _serviceHost Is Nothing Then
-                    Dim fromEnv As String = Environment.GetEnvironmentVariable(HostVariable)
-                    _serviceHost = If(String.IsNullOrEmpty(fromEnv), DefaultServiceHost, fromEnv)
-                End If
-                Return _serviceHost
-            End Get
-            Set(value As String)
-                _serviceHost = value
-            End Set
-        End Property
-
         ''' <summary>
         ''' The formats of the video that url shows (a watch?v= page, a youtu.be link or a bare id).
         ''' Throws when the service answers with status=fail.
@@ -59,7 +39,7 @@ Namespace Youtube_Downloader
             Dim id As String = VideoId(url)
             If String.IsNullOrEmpty(id) Then Throw New ArgumentException("No video id in """ & url & """.", "url")
 
-            Dim infoUrl As String = ServiceHost.TrimEnd("/"c) & "/get_video_info?&video_id=" &
+            Dim infoUrl As String = "http://www.youtube.com/get_video_info?&video_id=" &
                 Uri.EscapeDataString(id) & "&el=detailpage&ps=default&eurl=&gl=US&hl=en"
             Dim answer As String
             Using wc As New WebClient()

@@ -1,18 +1,18 @@
 Imports System.Net
 Imports Bellanex
-Imports Youtube_Downloader
 
 ' YouTube tools, page images, picture viewer, search suggestions, sharing and the gallery, driven
 ' through the program's own forms. Outside hosts the code names (thumbnails, share sites, the
-' default gallery page) go to the machine's proxy setting, pointed at a closed port of 127.0.0.1.
+' default gallery page) go to the machine's proxy setting, pointed at a closed port of 127.0.0.1,
+' or for the video and search services' hosts at the test's own server.
 
 Public Class MediaTests
     Private ReadOnly timers As New List(Of Timer)
 
     ''' <summary>Runs body on the UI thread behind a local proxy, and stops the dialog drivers after it.</summary>
-    Private Sub Run(body As Action)
+    Private Sub Run(body As Action, Optional proxy As String = "http://127.0.0.1:9")
         Dim saved As IWebProxy = WebRequest.DefaultWebProxy
-        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
+        WebRequest.DefaultWebProxy = New WebProxy(proxy)
         Try
             Ui.Run(body, 90)
         Finally
@@ -70,7 +70,7 @@ Public Class MediaTests
     ''' <summary>A watch page and the video service's answer with a small 3gp and an HD mp4.</summary>
     Private Shared Function VideoServer() As TestServer
         Dim server As New TestServer()
-        server.Add("www.youtube.com/watch", "text/html", "<html><head><title>Clip page</title></head><body>video</body></html>")
+        server.Add("watch", "text/html", "<html><head><title>Clip page</title></head><body>video</body></html>")
         Dim formats As String() = {
             "url=" & Esc(server.Url("v/small.3gp?itag=17")) & "&type=video%2F3gpp&itag=17&clen=3000&fallback_host=a.example",
             "url=" & Esc(server.Url("v/big.mp4?itag=22")) & "&type=video%2Fmp4%3B+codecs%3D%22avc1%22&itag=22&clen=5242880&fallback_host=b.example"}
@@ -79,7 +79,6 @@ Public Class MediaTests
         ' stream the player opens is served as a page.
         server.Add("v/small.3gp", "text/html", "3gp-bytes")
         server.Add("v/big.mp4", "video/mp4", "mp4-bytes")
-        YouTubeDownloaderClass.ServiceHost = server.Base.TrimEnd("/"c)
         Return server
     End Function
 
@@ -88,7 +87,7 @@ Public Class MediaTests
         Using server As TestServer = VideoServer()
             Run(Sub()
                     Dim main = Program.Start()
-                    Program.Go(main.getCurrentBrowser(), server.Url("www.youtube.com/watch?v=abc"))
+                    Program.Go(main.getCurrentBrowser(), "http://www.youtube.com/watch?v=abc")
                     Dim tab = DirectCast(main.tcCenter200.SelectedTab.Tag, frmBrowser)
                     Assert.Equal("!", tab.btnYoutubeDownloader.Text)
 
@@ -109,7 +108,7 @@ Public Class MediaTests
                     Assert.Equal({"3gp, 176x144, 3KB", "mp4, 1280x720 HD, 5MB"}, shown)
                     Assert.Equal("My Clip", title)
                     Assert.Equal(server.Url("v/big.mp4?itag=22") & " | My Clip.mp4", handed)
-                End Sub)
+                End Sub, server.Base)
         End Using
     End Sub
 
@@ -123,7 +122,7 @@ Public Class MediaTests
                     settings.Load(Data.Sys("settings.xml"))
                     settings.DocumentElement.ChildNodes(9).Attributes(0).Value = folder
                     settings.Save(Data.Sys("settings.xml"))
-                    Program.Go(main.getCurrentBrowser(), server.Url("www.youtube.com/watch?v=abc"))
+                    Program.Go(main.getCurrentBrowser(), "http://www.youtube.com/watch?v=abc")
 
                     main.VideoPlaybackToolStripMenuItem.PerformClick()
                     Dim player As frmSourceUrl = Application.OpenForms.OfType(Of frmSourceUrl)().Single()
@@ -134,7 +133,7 @@ Public Class MediaTests
                     Dim file As String = Path.Combine(folder, "My Clip.mp4")
                     Assert.True(Ui.WaitFor(Function() IO.File.Exists(file) AndAlso New FileInfo(file).Length = 9), "The video was not downloaded.")
                     Assert.Equal("3gp-bytes", IO.File.ReadAllText(file))
-                End Sub)
+                End Sub, server.Base)
         End Using
     End Sub
 
@@ -143,10 +142,10 @@ Public Class MediaTests
         Using server As TestServer = VideoServer()
             Run(Sub()
                     Dim main = Program.Start()
-                    Program.Go(main.getCurrentBrowser(), server.Url("www.youtube.com/watch?v=abc&list=xyz"))
+                    Program.Go(main.getCurrentBrowser(), "http://www.youtube.com/watch?v=abc&list=xyz")
                     main.DescargarAudioToolStripMenuItem.PerformClick()
                     Dim mp3 As frmConvertoToMP3 = Application.OpenForms.OfType(Of frmConvertoToMP3)().Single()
-                    Assert.Equal(server.Url("www.youtube.com/watch?v=abc&list=xyz"), mp3.txtConfirmURL.Text)
+                    Assert.Equal("http://www.youtube.com/watch?v=abc&list=xyz", mp3.txtConfirmURL.Text)
                     Assert.Equal("http://i.ytimg.com/vi/abc/mqdefault.jpg", mp3.pbURL.ImageLocation)
                     ' The converter's page never loads here (WebBrowser has no engine under Mono), so
                     ' Convert is enabled as its DocumentCompleted would; the submit then fails.
@@ -157,7 +156,7 @@ Public Class MediaTests
                         Assert.Equal({"Video conversion failure"}, boxes.Messages)
                     End Using
                     Assert.False(mp3.btnConvert.Enabled)
-                End Sub)
+                End Sub, server.Base)
         End Using
     End Sub
 
@@ -237,7 +236,6 @@ Public Class MediaTests
                    "{""titleNoFormatting"":""Cats &amp; more"",""url"":""" & server.Url("cats") & """}],""cursor"":{""pages"":[{""start"":""0""}]}},""responseStatus"":200}")
         server.Add("kittens", "text/html", "<html><head><title>Kittens</title></head><body>kittens</body></html>")
         server.Add("cats", "text/html", "<html><head><title>Cat page</title></head><body>cats</body></html>")
-        Google.API.Search.GwebSearchClient.ServiceHost = server.Base.TrimEnd("/"c)
         Return server
     End Function
 
@@ -261,7 +259,7 @@ Public Class MediaTests
                     suggest.lv1.Items(0).Selected = True
                     Raise(suggest.lv1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                     Assert.True(Ui.WaitFor(Function() Program.Loaded(main.getCurrentBrowser()) AndAlso main.getCurrentBrowser().Url.ToString() = server.Url("kittens")))
-                End Sub)
+                End Sub, server.Base)
         End Using
     End Sub
 
@@ -282,11 +280,11 @@ Public Class MediaTests
                     Assert.True(Ui.WaitFor(Function() Program.Loaded(main.getCurrentBrowser()) AndAlso main.getCurrentBrowser().Url.ToString() = server.Url("cats")))
 
                     ' With the service out of reach the drop-down offers a search with the engine.
-                    Google.API.Search.GwebSearchClient.ServiceHost = "http://127.0.0.1:9"
+                    WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
                     main.tsNavigatorCboBar.Text = "dogs"
                     main.tmSearch.Start()
                     Assert.True(Ui.WaitFor(Function() drop.lv1.Items.Count = 1 AndAlso drop.lv1.Items(0).Text.StartsWith("Search 'dogs' With")))
-                End Sub)
+                End Sub, server.Base)
         End Using
     End Sub
 

@@ -271,7 +271,7 @@ Friend Module Program
     End Sub
 End Module
 
-''' <summary>A web server on 127.0.0.1 that answers the paths it was given.</summary>
+''' <summary>A web server (at Base, on 127.0.0.1) that answers the paths it was given.</summary>
 Friend Class TestServer
     Implements IDisposable
 
@@ -285,7 +285,8 @@ Friend Class TestServer
         Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
         probe.Stop()
         Base = "http://127.0.0.1:" & port & "/"
-        listener.Prefixes.Add(Base)
+        ' Any host name on the port, so that a test can make it the proxy for an outside host.
+        listener.Prefixes.Add("http://*:" & port & "/")
         listener.Start()
         Dim t As New Thread(AddressOf Serve)
         t.IsBackground = True
