@@ -301,9 +301,9 @@ Partial Public Class frmBrowser
     End Sub
     Private Sub InspeccionarElementoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InspeccionarElementoToolStripMenuItem.Click
         Dim j As New frmDocExplorer
-        ' The inspector is handed the markup of the page this tab loaded, whatever its address.
-        If Me.g1 IsNot Nothing Then
-            j.deWB.DocumentText = g1.Document.DocumentElement.OuterHtml
+        ' Only a URL that IsValidUrl accepts is loaded into the inspector.
+        If Me.g1 IsNot Nothing AndAlso IsValidUrl(g1.Url.ToString) Then
+            j.deWB.Navigate(g1.Url.ToString)
             j.sDoc = j.deWB.Document
             With j
                 .deWB.AllowNavigation = False

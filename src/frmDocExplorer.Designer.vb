@@ -25,11 +25,8 @@ Partial Class frmDocExplorer
         Me.pnMajor = New System.Windows.Forms.Panel()
         Me.scDoc = New System.Windows.Forms.SplitContainer()
         Me.rtbSource = New System.Windows.Forms.RichTextBox()
-        Me.scElement = New System.Windows.Forms.SplitContainer()
-        Me.tvDom = New System.Windows.Forms.TreeView()
         Me.pg = New System.Windows.Forms.PropertyGrid()
         Me.pnTop = New System.Windows.Forms.Panel()
-        Me.lblUrl = New System.Windows.Forms.Label()
         Me.btnDockParent = New System.Windows.Forms.Button()
         Me.btnClose = New System.Windows.Forms.Button()
         Me.deWB = New DocExplorerBrowser()
@@ -38,10 +35,6 @@ Partial Class frmDocExplorer
         Me.scDoc.Panel1.SuspendLayout()
         Me.scDoc.Panel2.SuspendLayout()
         Me.scDoc.SuspendLayout()
-        CType(Me.scElement, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.scElement.Panel1.SuspendLayout()
-        Me.scElement.Panel2.SuspendLayout()
-        Me.scElement.SuspendLayout()
         Me.pnTop.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -68,7 +61,7 @@ Partial Class frmDocExplorer
         '
         'scDoc.Panel2
         '
-        Me.scDoc.Panel2.Controls.Add(Me.scElement)
+        Me.scDoc.Panel2.Controls.Add(Me.pg)
         Me.scDoc.Size = New System.Drawing.Size(884, 533)
         Me.scDoc.SplitterDistance = 520
         Me.scDoc.TabIndex = 1
@@ -89,47 +82,18 @@ Partial Class frmDocExplorer
         Me.rtbSource.Text = ""
         Me.rtbSource.WordWrap = False
         '
-        'scElement
-        '
-        Me.scElement.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.scElement.Location = New System.Drawing.Point(0, 0)
-        Me.scElement.Name = "scElement"
-        Me.scElement.Orientation = System.Windows.Forms.Orientation.Horizontal
-        '
-        'scElement.Panel1
-        '
-        Me.scElement.Panel1.Controls.Add(Me.tvDom)
-        '
-        'scElement.Panel2
-        '
-        Me.scElement.Panel2.Controls.Add(Me.pg)
-        Me.scElement.Size = New System.Drawing.Size(360, 533)
-        Me.scElement.SplitterDistance = 260
-        Me.scElement.TabIndex = 0
-        '
-        'tvDom
-        '
-        Me.tvDom.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.tvDom.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.tvDom.HideSelection = False
-        Me.tvDom.Location = New System.Drawing.Point(0, 0)
-        Me.tvDom.Name = "tvDom"
-        Me.tvDom.Size = New System.Drawing.Size(360, 260)
-        Me.tvDom.TabIndex = 0
-        '
         'pg
         '
         Me.pg.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pg.HelpVisible = False
         Me.pg.Location = New System.Drawing.Point(0, 0)
         Me.pg.Name = "pg"
-        Me.pg.Size = New System.Drawing.Size(360, 269)
+        Me.pg.Size = New System.Drawing.Size(360, 533)
         Me.pg.TabIndex = 0
         Me.pg.ToolbarVisible = False
         '
         'pnTop
         '
-        Me.pnTop.Controls.Add(Me.lblUrl)
         Me.pnTop.Controls.Add(Me.btnDockParent)
         Me.pnTop.Controls.Add(Me.btnClose)
         Me.pnTop.Dock = System.Windows.Forms.DockStyle.Top
@@ -138,16 +102,6 @@ Partial Class frmDocExplorer
         Me.pnTop.Padding = New System.Windows.Forms.Padding(2)
         Me.pnTop.Size = New System.Drawing.Size(884, 28)
         Me.pnTop.TabIndex = 0
-        '
-        'lblUrl
-        '
-        Me.lblUrl.AutoEllipsis = True
-        Me.lblUrl.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.lblUrl.Location = New System.Drawing.Point(2, 2)
-        Me.lblUrl.Name = "lblUrl"
-        Me.lblUrl.Size = New System.Drawing.Size(730, 24)
-        Me.lblUrl.TabIndex = 0
-        Me.lblUrl.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'btnDockParent
         '
@@ -187,7 +141,6 @@ Partial Class frmDocExplorer
         Me.ClientSize = New System.Drawing.Size(884, 561)
         Me.Controls.Add(Me.pnMajor)
         Me.Controls.Add(Me.deWB)
-        Me.KeyPreview = True
         Me.MinimizeBox = False
         Me.Name = "frmDocExplorer"
         Me.ShowIcon = False
@@ -199,10 +152,6 @@ Partial Class frmDocExplorer
         Me.scDoc.Panel2.ResumeLayout(False)
         CType(Me.scDoc, System.ComponentModel.ISupportInitialize).EndInit()
         Me.scDoc.ResumeLayout(False)
-        Me.scElement.Panel1.ResumeLayout(False)
-        Me.scElement.Panel2.ResumeLayout(False)
-        CType(Me.scElement, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.scElement.ResumeLayout(False)
         Me.pnTop.ResumeLayout(False)
         Me.ResumeLayout(False)
 
@@ -210,11 +159,8 @@ Partial Class frmDocExplorer
     Friend WithEvents pnMajor As System.Windows.Forms.Panel
     Friend WithEvents scDoc As System.Windows.Forms.SplitContainer
     Friend WithEvents rtbSource As System.Windows.Forms.RichTextBox
-    Friend WithEvents scElement As System.Windows.Forms.SplitContainer
-    Friend WithEvents tvDom As System.Windows.Forms.TreeView
     Friend WithEvents pg As System.Windows.Forms.PropertyGrid
     Friend WithEvents pnTop As System.Windows.Forms.Panel
-    Friend WithEvents lblUrl As System.Windows.Forms.Label
     Friend WithEvents btnDockParent As System.Windows.Forms.Button
     Friend WithEvents btnClose As System.Windows.Forms.Button
     Friend WithEvents deWB As DocExplorerBrowser

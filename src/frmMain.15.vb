@@ -619,8 +619,6 @@ Partial Public Class frmMain
 
     Private Sub printToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSidePrint.Click
         Dim preview As New frmPrintPreview
-        ' Shown first: the page's DocumentCompleted (print dialog, then close) comes after.
-        preview.Show()
         If getSelectedBrowser() Then
             ' The preview loads the page again from its address, so it shows a fresh copy rather
             ' than the current state of the page.
@@ -628,16 +626,17 @@ Partial Public Class frmMain
         Else
             preview.wbPrintPreview.Navigate(getCurrentBrowserSide().Url.ToString())
         End If
+        preview.Show()
     End Sub
 
-    ''' <summary>The print preview is frmPrint: the page in a print window of its own (printFrm).</summary>
     Private Sub printPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSidePrintPreview.Click
+        Dim preview As New frmPrintPreview
         If getSelectedBrowser() Then
-            frmPrint.gPrint.Navigate(getCurrentBrowser().Url.ToString())
+            preview.wbPrintPreview.Navigate(getCurrentBrowser().Url.ToString())
         Else
-            frmPrint.gPrint.Navigate(getCurrentBrowserSide().Url.ToString())
+            preview.wbPrintPreview.Navigate(getCurrentBrowserSide().Url.ToString())
         End If
-        My.Application.printFrm(frmPrint)
+        preview.Show()
     End Sub
 
     Private Sub propertiesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles msSideProperties.Click

@@ -169,11 +169,11 @@ Partial Public Class frmMain
                                    With frmBrowser
                                        If getSelectedBrowser() Then
                                            If getCurrentBrowser() IsNot Nothing Then
-                                               .deWB.DocumentText = getCurrentBrowser.Document.DocumentElement.OuterHtml
+                                               .deWB.Navigate(getCurrentBrowser.Url.ToString)
                                            End If
                                        Else
                                            If getCurrentBrowserSide() IsNot Nothing Then
-                                               .deWB.DocumentText = getCurrentBrowserSide.Document.DocumentElement.OuterHtml
+                                               .deWB.Navigate(getCurrentBrowserSide.Url.ToString)
                                            End If
                                        End If
 

@@ -52,7 +52,11 @@ Partial Public Class frmMain
         Dim t As Task = New Task(Sub()
                                      Dim fe As New frmDocExplorer
                                      If getCurrentBrowser() IsNot Nothing Then
-                                         fe.deWB.DocumentText = getCurrentBrowser.Document.DocumentElement.OuterHtml
+                                         If IsValidUrl(getCurrentBrowser.Url.ToString) Then
+                                             fe.deWB.Navigate(getCurrentBrowser.Url.ToString())
+                                         Else
+                                             fe.deWB.Navigate("about:blank")
+                                         End If
                                      End If
                                      fe.sDoc = fe.deWB.Document
                                      With fe

@@ -190,7 +190,7 @@ Partial Class MyApplication
         AddHandler System.Windows.Forms.Application.ThreadException, AddressOf app_ThreadException
     End Sub
 
-    Friend Sub printFrm(ByVal frm As Form)
+    Private Sub printFrm(ByVal frm As Form)
         Dim webBrowserPrint = Xpcom.QueryInterface(Of nsIWebBrowserPrint)(frmPrint.gPrint.Window.DomWindow)
         Dim printSettingsService = Xpcom.GetService(Of nsIPrintSettingsService)("@mozilla.org/gfx/printsettings-service;1")
         frm.Show()

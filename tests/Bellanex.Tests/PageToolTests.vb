@@ -187,29 +187,30 @@ Public Class PageToolTests
     End Sub
 
     <Fact>
-    Public Sub InspectElementShowsTheTabsPage()
+    Public Sub InspectElementShowsThePageFromItsAddress()
         Ui.Run(Sub()
                    Using server As New TestServer()
                        Dim main As frmMain = Nothing
                        Dim tab = Open(server, main)
-                       ' The page the tab shows changes after loading: the inspector must show that one.
+                       ' The inspector loads the page again from its address, not what the tab now shows.
                        main.getCurrentBrowser().Document.GetElementById("p1").InnerHtml = "Changed"
-                       Dim seen As String = Nothing, element As Object = Nothing
+                       Dim seen As String = Nothing
                        Using New Answer(Function(f) TypeOf f Is frmDocExplorer, Sub(f)
                                                                                    seen = DirectCast(f, frmDocExplorer).rtbSource.Text
-                                                                                   element = DirectCast(f, frmDocExplorer).pg.SelectedObject
                                                                                    f.Close()
                                                                                End Sub)
                            tab.InspeccionarElementoToolStripMenuItem.PerformClick()
                        End Using
-                       Assert.Contains("<p id=""p1"" class=""apple"">Changed</p>", seen)
-                       Assert.Equal("html", DirectCast(element, frmDocExplorer.DocElement).TagName)
+                       Assert.Equal(Page, seen)
 
                        main.msSideWebInspector.PerformClick()
                        Dim docked = main.scBottomDev.Panel2.Controls.OfType(Of Panel)().Single()
                        Assert.False(main.scMainBrowser.Panel2Collapsed)
                        Assert.False(main.scBottomDev.Panel2Collapsed)
-                       Assert.Contains("Changed", docked.Controls.Find("rtbSource", True).Single().Text)
+                       Assert.Equal(Page, docked.Controls.Find("rtbSource", True).Single().Text)
+                       DirectCast(docked.Controls.Find("btnClose", True).Single(), Button).PerformClick()
+                       Assert.Empty(main.scBottomDev.Panel2.Controls)
+                       Assert.True(main.scMainBrowser.Panel2Collapsed)
                    End Using
                End Sub)
     End Sub
@@ -220,17 +221,12 @@ Public Class PageToolTests
                    Using server As New TestServer()
                        Dim main As frmMain = Nothing
                        Open(server, main)
-                       Using print As New Answer(Titled("Print"), Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick())
-                           Click(main, "msSidePrint")
-                           Assert.Single(print.Seen)
-                       End Using
-                       Assert.Empty(Application.OpenForms.OfType(Of frmPrintPreview)())
-
-                       Click(main, "msSidePrintPreview")
-                       Dim preview = Bellanex.My.MyProject.Forms.frmPrint
-                       Assert.True(preview.Visible)
-                       Assert.True(Ui.WaitFor(Function() Program.Loaded(preview.gPrint)))
-                       Assert.Equal("Tools", preview.gPrint.DocumentTitle)
+                       For Each item As String In {"msSidePrint", "msSidePrintPreview"}
+                           Using print As New Answer(Titled("Print"), Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick())
+                               Click(main, item)
+                               Assert.True(Ui.WaitFor(Function() print.Seen.Count = 1 AndAlso Not Application.OpenForms.OfType(Of frmPrintPreview)().Any()), item)
+                           End Using
+                       Next
                    End Using
                End Sub)
     End Sub
