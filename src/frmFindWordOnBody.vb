@@ -4,7 +4,6 @@ Imports System.Globalization
 Imports System.Threading
 Imports System.Text
 Imports System.Collections.Generic
-Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' Finds a typed word in the current page body, shows a count and highlights every match in yellow.

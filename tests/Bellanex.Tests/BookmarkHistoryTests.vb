@@ -1,6 +1,4 @@
 Imports System.Reflection
-Imports System.Xml
-Imports Xunit
 
 ' Bookmarks and history, tried from the main window as a user would.
 Public Class BookmarkHistoryTests

@@ -1,5 +1,3 @@
-Imports System.Xml
-Imports Xunit
 Imports Bellanex.Tests.BookmarkHistoryTests
 
 ' Site groups, the tab manager, the close-all-tabs dialog and the home page, tried from the main window.

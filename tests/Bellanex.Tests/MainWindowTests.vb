@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports Xunit
 
 ' The main window's jobs, each tried from the program's start as a user would.
 Public Class MainWindowTests

@@ -1,6 +1,5 @@
 Imports System.Reflection
 Imports Gecko
-Imports Xunit
 Imports Bellanex
 
 ' The page tools of a browser tab, each tried from the program's start against pages on 127.0.0.1.

@@ -1,6 +1,4 @@
 Imports System.Reflection
-Imports System.Xml
-Imports Xunit
 
 ' Settings, search engines, themes, security lists, update check, about and feedback, tried from
 ' the main window as a user would.
