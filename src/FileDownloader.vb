@@ -24,62 +24,74 @@ Public Class FileDownloader
     ''' <summary>Raised once when a download ends: finished, failed or stopped. Read Result and LastError.</summary>
     Public Event Completed As EventHandler
 
-    Private ReadOnly _lock As New Object
-    Private _context As SynchronizationContext
-    Private _marshal As Control
-    Private _thread As Thread
-    Private _request As HttpWebRequest
-    Private _url As String, _path As String
-    Private _total As Long = -1, _done As Long
-    Private _busy As Boolean, _paused As Boolean, _stopAsked As Boolean, _workerActive As Boolean
-    Private _disposed As Boolean, _deleteAfterCancel As Boolean
-    Private _result As DownloadResult = DownloadResult.None
-    Private _error As Exception
+    Private lockDownload As New Object
+    Private context As SynchronizationContext
+    Private marshal As Control
+    Private worker As Thread
+    Private request As HttpWebRequest
+    Private fileUrl As String
+    Private localFile As String
+    Private sizeTotal As Long = -1
+    Private sizeDone As Long
+    Private progress As Boolean
+    Private busy As Boolean
+    Private paused As Boolean
+    Private stopAsked As Boolean
+    Private workerActive As Boolean
+    Private resuming As Boolean
+    Private disposed As Boolean
+    Private deleteAfterCancel As Boolean
+    Private lastResult As DownloadResult = DownloadResult.None
+    Private failure As Exception
 
     ''' <summary>
     ''' supportsProgress: True raises ProgressChanged while downloading; False raises only Completed
     ''' (the idle instances of frmBrowser, frmMain and frmNdownload only poll IsBusy/IsPaused).
     ''' </summary>
     Public Sub New(ByVal supportsProgress As Boolean)
-        Me.SupportsProgress = supportsProgress
-        _context = SynchronizationContext.Current
+        progress = supportsProgress
+        context = SynchronizationContext.Current
     End Sub
 
     Public ReadOnly Property SupportsProgress As Boolean
+        Get
+            Return progress
+        End Get
+    End Property
     Public ReadOnly Property Url As String
         Get
-            Return _url
+            Return fileUrl
         End Get
     End Property
     Public ReadOnly Property FilePath As String
         Get
-            Return _path
+            Return localFile
         End Get
     End Property
     ''' <summary>True while a download runs (False while paused).</summary>
     Public ReadOnly Property IsBusy As Boolean
         Get
-            SyncLock _lock
-                Return _busy AndAlso Not _paused
+            SyncLock lockDownload
+                Return busy AndAlso Not paused
             End SyncLock
         End Get
     End Property
     Public ReadOnly Property IsPaused As Boolean
         Get
-            SyncLock _lock
-                Return _busy AndAlso _paused
+            SyncLock lockDownload
+                Return busy AndAlso paused
             End SyncLock
         End Get
     End Property
     ''' <summary>Total size in bytes, or -1 while unknown.</summary>
     Public ReadOnly Property TotalBytes As Long
         Get
-            Return Interlocked.Read(_total)
+            Return Interlocked.Read(sizeTotal)
         End Get
     End Property
     Public ReadOnly Property BytesDownloaded As Long
         Get
-            Return Interlocked.Read(_done)
+            Return Interlocked.Read(sizeDone)
         End Get
     End Property
     ''' <summary>0 to 100, or 0 while the total size is unknown.</summary>
@@ -92,13 +104,13 @@ Public Class FileDownloader
     End Property
     Public ReadOnly Property Result As DownloadResult
         Get
-            Return _result
+            Return lastResult
         End Get
     End Property
     ''' <summary>The error of a failed download (Result = Failed), else Nothing.</summary>
     Public ReadOnly Property LastError As Exception
         Get
-            Return _error
+            Return failure
         End Get
     End Property
 
@@ -107,56 +119,56 @@ Public Class FileDownloader
     ''' </summary>
     Public Property DeleteCompletedFilesAfterCancel As Boolean
         Get
-            Return _deleteAfterCancel
+            Return deleteAfterCancel
         End Get
         Set(ByVal value As Boolean)
-            SyncLock _lock
-                _deleteAfterCancel = value
-                If value AndAlso _result = DownloadResult.Stopped AndAlso Not _workerActive Then DeletePartial()
+            SyncLock lockDownload
+                deleteAfterCancel = value
+                If value AndAlso lastResult = DownloadResult.Stopped AndAlso Not workerActive Then DeletePartial()
             End SyncLock
         End Set
     End Property
 
     ''' <summary>Starts downloading url (http, https, file:// or a path) into the file path, replacing it.</summary>
     Public Sub Start(ByVal url As String, ByVal path As String)
-        If _disposed Then Throw New ObjectDisposedException(NameOf(FileDownloader))
-        If String.IsNullOrEmpty(url) Then Throw New ArgumentException("No URL to download.", NameOf(url))
-        If String.IsNullOrEmpty(path) Then Throw New ArgumentException("No file to save to.", NameOf(path))
-        SyncLock _lock
-            If _busy Then Throw New InvalidOperationException("A download is already running.")
+        SyncLock lockDownload
+            If busy Then Throw New InvalidOperationException("A download is already running.")
         End SyncLock
         WaitForWorker()
-        If SynchronizationContext.Current IsNot Nothing Then _context = SynchronizationContext.Current
+        If SynchronizationContext.Current IsNot Nothing Then context = SynchronizationContext.Current
         ' Mono's WindowsFormsSynchronizationContext posts to the first UI thread of the process only.
-        If _marshal Is Nothing AndAlso TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
-            _marshal = New Control()
-            _marshal.CreateControl()
-            If _marshal.Handle = IntPtr.Zero Then _marshal = Nothing
+        If marshal Is Nothing AndAlso TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
+            marshal = New Control()
+            marshal.CreateControl()
+            If marshal.Handle = IntPtr.Zero Then marshal = Nothing
         End If
-        _url = url : _path = path
-        Interlocked.Exchange(_total, -1L) : Interlocked.Exchange(_done, 0L)
-        _result = DownloadResult.None : _error = Nothing
+        fileUrl = url
+        localFile = path
+        Interlocked.Exchange(sizeTotal, -1L)
+        Interlocked.Exchange(sizeDone, 0L)
+        lastResult = DownloadResult.None
+        failure = Nothing
         StartWorker(False)
     End Sub
 
     ''' <summary>Pauses a running download; the connection is closed and Resume continues from the bytes kept.</summary>
     Public Sub Pause()
-        SyncLock _lock
-            If Not _busy OrElse _paused Then Return
-            _paused = True
+        SyncLock lockDownload
+            If Not busy OrElse paused Then Return
+            paused = True
         End SyncLock
         AbortRequest()
     End Sub
 
     ''' <summary>Continues a paused download with a Range request, or from the start if the server ignores it.</summary>
     Public Sub [Resume]()
-        SyncLock _lock
-            If Not _busy OrElse Not _paused Then Return
+        SyncLock lockDownload
+            If Not busy OrElse Not paused Then Return
         End SyncLock
         WaitForWorker()
-        SyncLock _lock
-            If Not _busy OrElse Not _paused Then Return
-            _paused = False
+        SyncLock lockDownload
+            If Not busy OrElse Not paused Then Return
+            paused = False
         End SyncLock
         StartWorker(True)
     End Sub
@@ -164,141 +176,159 @@ Public Class FileDownloader
     ''' <summary>Stops a running or paused download; Completed follows with Result = Stopped.</summary>
     Public Sub [Stop]()
         Dim wasPausedIdle As Boolean
-        SyncLock _lock
-            If Not _busy Then Return
-            _stopAsked = True
-            wasPausedIdle = _paused AndAlso Not _workerActive
+        SyncLock lockDownload
+            If Not busy Then Return
+            stopAsked = True
+            wasPausedIdle = paused AndAlso Not workerActive
             If wasPausedIdle Then Finish(DownloadResult.Stopped, Nothing)
         End SyncLock
-        If wasPausedIdle Then RaiseCompleted() Else AbortRequest()
+        If wasPausedIdle Then
+            RaiseCompleted()
+        Else
+            AbortRequest()
+        End If
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If _disposed Then Return
+        If disposed Then Return
         [Stop]()
-        _disposed = True
+        disposed = True
         Try
-            If _marshal IsNot Nothing Then _marshal.Dispose()
-        Catch
+            If marshal IsNot Nothing Then marshal.Dispose()
+        Catch ex As Exception
         End Try
-        GC.SuppressFinalize(Me)
     End Sub
 
-    Private Sub StartWorker(ByVal resuming As Boolean)
-        SyncLock _lock
-            _busy = True : _paused = False : _stopAsked = False : _workerActive = True
+    Private Sub StartWorker(ByVal fromKept As Boolean)
+        SyncLock lockDownload
+            busy = True
+            paused = False
+            stopAsked = False
+            workerActive = True
+            resuming = fromKept
         End SyncLock
-        _thread = New Thread(Sub() Work(resuming)) With {.IsBackground = True, .Name = "FileDownloader"}
-        _thread.Start()
+        worker = New Thread(AddressOf Work)
+        worker.IsBackground = True
+        worker.Name = "FileDownloader"
+        worker.Start()
     End Sub
 
     Private Sub WaitForWorker()
-        Dim t As Thread = _thread
+        Dim t As Thread = worker
         If t IsNot Nothing AndAlso t IsNot Thread.CurrentThread Then t.Join()
     End Sub
 
     Private Sub AbortRequest()
-        Dim r As HttpWebRequest = _request
+        Dim r As HttpWebRequest = request
         If r IsNot Nothing Then
             Try
                 r.Abort()
-            Catch
+            Catch ex As Exception
             End Try
         End If
     End Sub
 
-    ''' <summary>Must run inside SyncLock _lock.</summary>
-    Private Sub Finish(ByVal result As DownloadResult, ByVal err As Exception)
-        _result = result : _error = err
-        _busy = False : _paused = False : _workerActive = False
-        If result = DownloadResult.Stopped AndAlso _deleteAfterCancel Then DeletePartial()
+    ''' <summary>Must run inside SyncLock lockDownload.</summary>
+    Private Sub Finish(ByVal endResult As DownloadResult, ByVal err As Exception)
+        lastResult = endResult
+        failure = err
+        busy = False
+        paused = False
+        workerActive = False
+        If endResult = DownloadResult.Stopped AndAlso deleteAfterCancel Then DeletePartial()
     End Sub
 
     Private Sub DeletePartial()
         Try
-            If File.Exists(_path) Then File.Delete(_path)
-        Catch
+            If File.Exists(localFile) Then File.Delete(localFile)
+        Catch ex As Exception
         End Try
     End Sub
 
     Private Function Interrupted() As Boolean
-        SyncLock _lock
-            Return _stopAsked OrElse _paused
+        SyncLock lockDownload
+            Return stopAsked OrElse paused
         End SyncLock
     End Function
 
-    Private Sub Work(ByVal resuming As Boolean)
+    Private Sub Work()
         Dim reachedEnd As Boolean = False
         Dim err As Exception = Nothing
         Try
             Dim offset As Long = 0
-            If resuming AndAlso File.Exists(_path) Then offset = New FileInfo(_path).Length
-            Dim dir As String = Path.GetDirectoryName(Path.GetFullPath(_path))
+            If resuming AndAlso File.Exists(localFile) Then offset = New FileInfo(localFile).Length
+            Dim dir As String = Path.GetDirectoryName(Path.GetFullPath(localFile))
             If Not Directory.Exists(dir) Then Directory.CreateDirectory(dir)
-            Dim source As Stream = Nothing, response As WebResponse = Nothing
+            Dim source As Stream = Nothing
+            Dim response As WebResponse = Nothing
             Try
                 source = OpenSource(offset, response)
-                Interlocked.Exchange(_done, offset)
-                Using fs As New FileStream(_path, If(offset > 0, FileMode.Append, FileMode.Create), FileAccess.Write, FileShare.Read)
+                Interlocked.Exchange(sizeDone, offset)
+                Using fs As New FileStream(localFile, If(offset > 0, FileMode.Append, FileMode.Create), FileAccess.Write, FileShare.Read)
                     Dim buffer(65535) As Byte
                     Dim lastReport As DateTime = DateTime.MinValue
                     Do While Not Interrupted()
                         Dim n As Integer = source.Read(buffer, 0, buffer.Length)
-                        If n <= 0 Then reachedEnd = True : Exit Do
+                        If n <= 0 Then
+                            reachedEnd = True
+                            Exit Do
+                        End If
                         fs.Write(buffer, 0, n)
-                        Interlocked.Add(_done, n)
-                        If SupportsProgress AndAlso (DateTime.UtcNow - lastReport).TotalMilliseconds >= 250 Then
+                        Interlocked.Add(sizeDone, n)
+                        If progress AndAlso (DateTime.UtcNow - lastReport).TotalMilliseconds >= 250 Then
                             lastReport = DateTime.UtcNow
-                            Post(Sub() RaiseEvent ProgressChanged(Me, EventArgs.Empty))
+                            Post(AddressOf RaiseProgressChanged)
                         End If
                     Loop
                 End Using
             Finally
                 If source IsNot Nothing Then source.Dispose()
                 If response IsNot Nothing Then response.Close()
-                _request = Nothing
+                request = Nothing
             End Try
             If reachedEnd AndAlso TotalBytes >= 0 AndAlso BytesDownloaded < TotalBytes Then
                 reachedEnd = False
                 Throw New IOException("The connection closed before the whole file arrived.")
             End If
-            If reachedEnd AndAlso TotalBytes < 0 Then Interlocked.Exchange(_total, BytesDownloaded)
+            If reachedEnd AndAlso TotalBytes < 0 Then Interlocked.Exchange(sizeTotal, BytesDownloaded)
         Catch ex As Exception
             err = ex
         End Try
 
-        SyncLock _lock
-            If _stopAsked Then
+        SyncLock lockDownload
+            If stopAsked Then
                 Finish(DownloadResult.Stopped, Nothing)
             ElseIf reachedEnd Then
                 Finish(DownloadResult.Succeeded, Nothing)
-            ElseIf _paused Then
-                _workerActive = False
+            ElseIf paused Then
+                workerActive = False
                 Return
             Else
-                Finish(DownloadResult.Failed, If(err, New IOException("The download ended unexpectedly.")))
+                If err Is Nothing Then err = New IOException("The download ended unexpectedly.")
+                Finish(DownloadResult.Failed, err)
             End If
         End SyncLock
-        If SupportsProgress Then Post(Sub() RaiseEvent ProgressChanged(Me, EventArgs.Empty))
+        If progress Then Post(AddressOf RaiseProgressChanged)
         RaiseCompleted()
     End Sub
 
-    ''' <summary>Opens the source at offset; sets offset to 0 when it must start over and sets _total.</summary>
+    ''' <summary>Opens the source at offset; sets offset to 0 when it must start over and sets sizeTotal.</summary>
     Private Function OpenSource(ByRef offset As Long, ByRef response As WebResponse) As Stream
         Dim u As Uri = Nothing
-        Dim isUri As Boolean = Uri.TryCreate(_url, UriKind.Absolute, u)
+        Dim isUri As Boolean = Uri.TryCreate(fileUrl, UriKind.Absolute, u)
         If isUri AndAlso (u.Scheme = Uri.UriSchemeHttp OrElse u.Scheme = Uri.UriSchemeHttps) Then
             Return OpenHttp(u, offset, response, True)
         End If
-        Dim local As String = If(isUri AndAlso u.IsFile, u.LocalPath, _url)
         If Not isUri OrElse u.IsFile Then
+            Dim local As String = fileUrl
+            If isUri Then local = u.LocalPath
             Dim fs As New FileStream(local, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            Interlocked.Exchange(_total, fs.Length)
+            Interlocked.Exchange(sizeTotal, fs.Length)
             If offset > fs.Length Then offset = 0
             fs.Seek(offset, SeekOrigin.Begin)
             Return fs
         End If
-        Throw New NotSupportedException("Unsupported address: " & _url)
+        Throw New NotSupportedException("Unsupported address: " & fileUrl)
     End Function
 
     Private Function OpenHttp(ByVal u As Uri, ByRef offset As Long, ByRef response As WebResponse, ByVal allowRetry As Boolean) As Stream
@@ -308,55 +338,70 @@ Public Class FileDownloader
         req.Timeout = 30000
         req.ReadWriteTimeout = 30000
         If offset > 0 Then req.AddRange(offset)
-        _request = req
+        request = req
         If Interrupted() Then Throw New OperationCanceledException()
-        Dim resp As HttpWebResponse
+        Dim resp As HttpWebResponse = Nothing
         Try
             resp = CType(req.GetResponse(), HttpWebResponse)
-        Catch ex As WebException When offset > 0 AndAlso allowRetry AndAlso ex.Response IsNot Nothing AndAlso
-                CType(ex.Response, HttpWebResponse).StatusCode = HttpStatusCode.RequestedRangeNotSatisfiable
-            ex.Response.Close()
-            offset = 0
-            Return OpenHttp(u, offset, response, False)
+        Catch ex As WebException
+            ' A range the server cannot give (the kept part is not shorter than its file): the file
+            ' is asked for once more from the start.
+            If offset > 0 AndAlso allowRetry AndAlso ex.Response IsNot Nothing AndAlso
+                CType(ex.Response, HttpWebResponse).StatusCode = HttpStatusCode.RequestedRangeNotSatisfiable Then
+                ex.Response.Close()
+                offset = 0
+                Return OpenHttp(u, offset, response, False)
+            End If
+            Throw
         End Try
         response = resp
         If offset > 0 AndAlso resp.StatusCode = HttpStatusCode.PartialContent Then
             Dim range As String = resp.Headers("Content-Range")
-            Dim slash As Integer = If(range, "").LastIndexOf("/"c)
+            If range Is Nothing Then range = ""
+            Dim slash As Integer = range.LastIndexOf("/"c)
             Dim full As Long
             If slash >= 0 AndAlso Long.TryParse(range.Substring(slash + 1), full) Then
-                Interlocked.Exchange(_total, full)
+                Interlocked.Exchange(sizeTotal, full)
+            ElseIf resp.ContentLength >= 0 Then
+                Interlocked.Exchange(sizeTotal, offset + resp.ContentLength)
             Else
-                Interlocked.Exchange(_total, If(resp.ContentLength >= 0, offset + resp.ContentLength, -1L))
+                Interlocked.Exchange(sizeTotal, -1L)
             End If
         Else
             offset = 0
-            Interlocked.Exchange(_total, resp.ContentLength)
+            Interlocked.Exchange(sizeTotal, resp.ContentLength)
         End If
         Return resp.GetResponseStream()
     End Function
 
-    Private Sub RaiseCompleted()
-        Post(Sub() RaiseEvent Completed(Me, EventArgs.Empty))
+    Private Sub RaiseProgressChanged()
+        RaiseEvent ProgressChanged(Me, EventArgs.Empty)
     End Sub
 
-    Private Sub Post(ByVal action As Action)
-        If _disposed Then Return
-        Dim ctx As SynchronizationContext = _context
-        Dim m As Control = _marshal
-        If m IsNot Nothing Then
+    Private Sub RaiseCompletedNow()
+        RaiseEvent Completed(Me, EventArgs.Empty)
+    End Sub
+
+    Private Sub RaiseCompleted()
+        Post(AddressOf RaiseCompletedNow)
+    End Sub
+
+    ''' <summary>Runs action on the thread that called Start (at once when there is none).</summary>
+    Private Sub Post(ByVal action As MethodInvoker)
+        If disposed Then Return
+        If marshal IsNot Nothing Then
             Try
-                m.BeginInvoke(New MethodInvoker(Sub()
-                                                    If Not _disposed Then action()
-                                                End Sub))
-            Catch
+                marshal.BeginInvoke(New SendOrPostCallback(AddressOf RunPosted), action)
+            Catch ex As Exception
             End Try
-        ElseIf ctx Is Nothing Then
+        ElseIf context Is Nothing Then
             action()
         Else
-            ctx.Post(Sub(state)
-                         If Not _disposed Then action()
-                     End Sub, Nothing)
+            context.Post(AddressOf RunPosted, action)
         End If
+    End Sub
+
+    Private Sub RunPosted(ByVal action As Object)
+        If Not disposed Then CType(action, MethodInvoker)()
     End Sub
 End Class
