@@ -32,15 +32,22 @@ Public Class ProgramUpdate
         t4 = rm.GetString("Conection failure")
     End Sub
 
+    Private WithEvents bwUpdate As New System.ComponentModel.BackgroundWorker
+
     ''' <summary>Call on the UI thread: it returns at once, and the answer is shown there later.</summary>
-    Friend Async Sub Main()
-        Dim address As String = My.Settings.UpdateUrl
-        Try
-            Await Task.Run(Sub() read(address))
-        Catch ex As Exception
-            If Not Silent Then MessageBox.Show(ex.Message, t4, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+    Friend Sub Main()
+        bwUpdate.RunWorkerAsync(My.Settings.UpdateUrl)
+    End Sub
+
+    Private Sub bwUpdate_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bwUpdate.DoWork
+        read(e.Argument)
+    End Sub
+
+    Private Sub bwUpdate_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwUpdate.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            If Not Silent Then MessageBox.Show(e.Error.Message, t4, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return
-        End Try
+        End If
         If LatestVersion > My.Application.Info.Version Then
             If MessageBox.Show(t1 & " " & LatestVersion.ToString() & vbCrLf & t2, t3, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 Dim f As New frmDownloadStatus
@@ -54,7 +61,7 @@ Public Class ProgramUpdate
         End If
     End Sub
 
-    ''' <summary>Reads the update file; throws when it cannot be read or has no version or url.</summary>
+    ''' <summary>Reads the update file; throws when it cannot be read or has no version.</summary>
     Friend Sub read(address As String)
         Dim doc As New XmlDocument
         doc.XmlResolver = Nothing
@@ -62,11 +69,15 @@ Public Class ProgramUpdate
             doc.Load(New MemoryStream(wc.DownloadData(address)))
         End Using
         Dim root As XmlElement = doc.DocumentElement
-        If root.GetAttribute("url").Trim() = "" Then Throw New InvalidDataException("No url in " & address)
         LatestVersion = New Version(root.GetAttribute("version"))
         Link = New Uri(New Uri(address), root.GetAttribute("url").Trim()).AbsoluteUri
-        Description = String.Join("|", root.InnerText.Split({vbCr, vbLf, "|"}, StringSplitOptions.RemoveEmptyEntries).
-                                  Select(Function(s) s.Trim()).Where(Function(s) s <> ""))
+        Description = ""
+        For Each line As String In root.InnerText.Split({vbCr, vbLf, "|"}, StringSplitOptions.RemoveEmptyEntries)
+            If line.Trim() <> "" Then
+                If Description <> "" Then Description &= "|"
+                Description &= line.Trim()
+            End If
+        Next
     End Sub
 End Class
 
