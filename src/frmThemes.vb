@@ -300,8 +300,18 @@ Public Class frmThemes
     Friend Function picture(ByVal imgNumber As Integer) As Image
         Dim userPic As String = If(imgNumber = 7, tempAdd1, tempAdd2)
         Select Case imgNumber
-            Case 1 To 6
-                Return {pb1, pb2, pb3, pb4, pb5, pb6}(imgNumber - 1).Image
+            Case 1
+                Return pb1.Image
+            Case 2
+                Return pb2.Image
+            Case 3
+                Return pb3.Image
+            Case 4
+                Return pb4.Image
+            Case 5
+                Return pb5.Image
+            Case 6
+                Return pb6.Image
             Case 7, 8
                 If Not IO.File.Exists(userPic) Then Return Nothing
                 Return Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(userPic)))
