@@ -103,7 +103,7 @@ Partial Public Class frmBrowser
         AddHandler _nWb.Navigated, AddressOf GeckoWb_Navigated
         AddHandler _nWb.DomContextMenu, AddressOf GeckoWb_ContextMenu
         AddHandler _nWb.NSSError, AddressOf gwBrowser_NSSError
-        AddHandler LauncherDialog.Download, Sub(s, ev) If s Is _nWb Then geckoDetect_download(s, ev)
+        AddHandler LauncherDialog.Download, AddressOf geckoDetect_download
         AddHandler _nWb.DomClick, AddressOf GeckoWb_MouseDown
         AddHandler _nWb.DomMouseOver, AddressOf GekoWB_MouseOver
         AddHandler _nWb.DomMouseScroll, AddressOf gwBrowser_MouseScroll
@@ -195,6 +195,8 @@ Partial Public Class frmBrowser
         End If
     End Sub
     Private Sub geckoDetect_download(ByVal sender As Object, ByVal e As LauncherDialogEvent)
+        ' LauncherDialog.Download is shared by every tab: each tab takes only its own browser's.
+        If sender IsNot g1 Then Return
         frmNdownload.titleVideo = String.Empty
         frmNdownload.SourceURL = String.Empty
         Dim aliveVd As Boolean = False

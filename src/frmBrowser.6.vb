@@ -213,7 +213,7 @@ Partial Public Class frmBrowser
         AddHandler _webBrowser.NSSError, AddressOf gwBrowserSide_NSSError
         AddHandler _webBrowser.DomMouseScroll, AddressOf gwBrowserSide_MouseScroll
         AddHandler _webBrowser.DomKeyDown, AddressOf gwBrowserSide_KeyDown
-        AddHandler LauncherDialog.Download, Sub(s, ev) If s Is _webBrowser Then geckoDetect_download(s, ev)
+        AddHandler LauncherDialog.Download, AddressOf geckoDetect_download
         ' DomClick goes to this Side handler, not to GeckoWb_MouseDown.
         AddHandler _webBrowser.DomClick, AddressOf GeckoWbSide_MouseDown
         AddHandler _webBrowser.DomMouseOver, AddressOf GekoWB_MouseOver
