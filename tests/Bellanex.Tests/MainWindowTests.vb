@@ -85,13 +85,6 @@ Public Class MainWindowTests
 
                    Part(Of ToolStripItem)(main, "closeTabToolStripMenuItem1").PerformClick()
                    Assert.Equal(4, tc.TabCount)
-
-                   main.NuevaVentanaAbajoToolStripMenuItem.PerformClick()
-                   Dim side = main.tcSide200
-                   Assert.Equal(2, side.TabCount)
-                   ClickStrip(side, side.GetTabRect(side.TabCount - 1).Location + New Size(5, 5))
-                   Assert.Equal(3, side.TabCount)
-                   Assert.True(WaitFor(Function() Program.Loaded(Browser(side, 1))))
                End Sub)
     End Sub
 
@@ -124,30 +117,12 @@ Public Class MainWindowTests
                    main.CerrarPestañaToolStripMenuItem1.PerformClick()
                    Assert.Equal(1, main.tcSide200.TabCount)
                    Assert.True(main.scSecondaryBrowser.Panel2Collapsed)
-               End Sub)
-    End Sub
-
-
-    <Fact>
-    Public Sub ClosingTheLastTabClosesTheWindow()
-        Ui.Run(Sub()
-                   Dim main = Program.Start()
-                   ' The program ends in FormClosing (Process.Kill): that handler gives way to one that records.
-                   Dim kill As FormClosingEventHandler = CType([Delegate].CreateDelegate(GetType(FormClosingEventHandler), main, "frmMain_FormClosing"), FormClosingEventHandler)
-                   RemoveHandler main.FormClosing, kill
-                   Dim closing As Integer = 0
-                   AddHandler main.FormClosing, Sub(o, e)
-                                                    closing += 1
-                                                    e.Cancel = True
-                                                End Sub
-                   Dim tc = main.tcCenter200
-                   main.addNewTab()
-                   ClickStrip(tc, GlyphOf(tc, 1))
-                   Assert.Equal(0, closing)
+                   ' Closing the last page, by its glyph or the menu, closes the window.
+                   Assert.Empty(Program.Closings)
                    ClickStrip(tc, GlyphOf(tc, 0))
-                   Assert.Equal(1, closing)
+                   Assert.Single(Program.Closings)
                    Part(Of ToolStripItem)(main, "CerrarPestañaToolStripMenuItem").PerformClick()
-                   Assert.Equal(2, closing)
+                   Assert.Equal(2, Program.Closings.Count)
                    Assert.Equal(1, tc.TabCount)
                End Sub)
     End Sub
@@ -231,9 +206,14 @@ Public Class MainWindowTests
                    main.NuevaVentanaAbajoToolStripMenuItem.PerformClick()
                    Assert.False(main.scAllBrowser.Panel2Collapsed)
                    Assert.False(main.scSecondaryBrowser.Panel1Collapsed)
-                   Assert.Equal(2, main.tcSide200.TabCount)
+                   Dim side = main.tcSide200
+                   Assert.Equal(2, side.TabCount)
                    Assert.True(WaitFor(Function() Program.Loaded(main.getCurrentBrowserSide())))
                    Assert.NotNull(main.getCurrentBrowserSide().Document.GetElementById("fav47"))
+                   ' The side pane's plus tab opens a new tab there.
+                   ClickStrip(side, side.GetTabRect(side.TabCount - 1).Location + New Size(5, 5))
+                   Assert.Equal(3, side.TabCount)
+                   Assert.True(WaitFor(Function() Program.Loaded(Browser(side, 1))))
                    Part(Of ToolStripItem)(main, "tsClose").PerformClick()
                    Assert.True(main.scAllBrowser.Panel2Collapsed)
                End Sub)
@@ -262,30 +242,6 @@ Public Class MainWindowTests
                    bing.PerformClick()
                    Enter(f, "blue fish")
                    Assert.Equal(bing.ToolTipText & "blue%20fish", f.g1.Url.AbsoluteUri)
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub BackForwardStopAndHome()
-        Ui.Run(Sub()
-                   Dim main = Program.Start()
-                   Dim f = Tab(main.tcCenter200, 0)
-                   Using server As New TestServer()
-                       server.Add("a", "text/html", Page("Page A", "a"))
-                       server.Add("b", "text/html", Page("Page B", "b"))
-                       Program.Go(f.g1, server.Url("a"))
-                       Program.Go(f.g1, server.Url("b"))
-                       Await(f.g1, Sub() f.btnBack.PerformClick())
-                       Assert.Equal(server.Url("a"), f.g1.Url.ToString())
-                       Await(f.g1, Sub() f.btnFoward.PerformClick())
-                       Assert.Equal(server.Url("b"), f.g1.Url.ToString())
-                       f.g1.Navigate(server.Url("a"))
-                       Part(Of ToolStripItem)(main, "msSideStop").PerformClick()
-                       Ui.Pump(0.5)
-                       Assert.Equal(server.Url("b"), f.g1.Url.ToString())
-                   End Using
-                   Await(f.g1, Sub() Part(Of ToolStripItem)(main, "msSideGoHomePage").PerformClick())
-                   Assert.Equal("https://www.google.com/", f.g1.Url.ToString())
                End Sub)
     End Sub
 

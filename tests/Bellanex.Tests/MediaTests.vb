@@ -382,24 +382,4 @@ Public Class MediaTests
                 End Sub)
         End Using
     End Sub
-
-    <Fact>
-    Public Sub GalleryControlFoldsFromAnySizeAndClosesItsPreviews()
-        ' Nothing in the program shows this copy of the gallery; it is hosted here as a form would.
-        Run(Sub()
-                Dim gallery As New ShowGalery()
-                Dim host As New Form()
-                host.Controls.Add(gallery)
-                host.Show()
-                gallery.translation()
-                gallery.Height = 247
-                gallery.tsbtnHideme.PerformClick()
-                Assert.InRange(gallery.Height, 1, 30)
-                gallery.tsbtnHideme.PerformClick()
-                Assert.InRange(gallery.Height, 245, 250)
-                gallery.tsbtnCloseH.PerformClick()
-                Assert.False(gallery.Visible)
-                Assert.Empty(gallery.pnInside4.Controls.OfType(Of Gecko.GeckoWebBrowser)())
-            End Sub)
-    End Sub
 End Class

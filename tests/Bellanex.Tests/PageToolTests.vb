@@ -462,7 +462,7 @@ Public Class PageToolTests
     End Sub
 
     <Fact>
-    Public Sub BackForwardAndTheAddressBar()
+    Public Sub BackForwardStopHomeAndTheAddressBar()
         Ui.Run(Sub()
                    Using server As New TestServer()
                        Dim main As frmMain = Nothing
@@ -486,6 +486,13 @@ Public Class PageToolTests
                        tab.txtUrl.Text = server.Url("two.html")
                        Handler(tab, "txtUrl_KeyDown", New KeyEventArgs(Keys.Enter))
                        Assert.True(Ui.WaitFor(Function() Program.Loaded(tab.g1) AndAlso tab.g1.DocumentTitle = "Two"))
+                       ' Stop ends a load that has begun: the tab keeps its page.
+                       tab.g1.Navigate(server.Url("tools.html"))
+                       Click(main, "msSideStop")
+                       Ui.Pump(0.5)
+                       Assert.Equal(server.Url("two.html"), tab.g1.Url.ToString())
+                       Click(main, "msSideGoHomePage")
+                       Assert.True(Ui.WaitFor(Function() Not tab.g1.IsBusy AndAlso tab.g1.Url.ToString() = "https://www.google.com/"))
                    End Using
                End Sub)
     End Sub
