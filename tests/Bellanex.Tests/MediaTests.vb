@@ -4,7 +4,8 @@ Imports Bellanex
 ' YouTube tools, page images, picture viewer, search suggestions, sharing and the gallery, driven
 ' through the program's own forms. Outside hosts the code names (thumbnails, share sites, the
 ' default gallery page) go to the machine's proxy setting, pointed at a closed port of 127.0.0.1,
-' or for the video and search services' hosts at the test's own server.
+' or at the test's own server, which then answers for the video and search services' hosts. The
+' engine's pages go direct (no proxy of the program's own is set), so they lie on 127.0.0.1.
 
 Public Class MediaTests
     Private ReadOnly timers As New List(Of Timer)
@@ -70,7 +71,7 @@ Public Class MediaTests
     ''' <summary>A watch page and the video service's answer with a small 3gp and an HD mp4.</summary>
     Private Shared Function VideoServer() As TestServer
         Dim server As New TestServer()
-        server.Add("watch", "text/html", "<html><head><title>Clip page</title></head><body>video</body></html>")
+        server.Add("www.youtube.com/watch", "text/html", "<html><head><title>Clip page</title></head><body>video</body></html>")
         Dim formats As String() = {
             "url=" & Esc(server.Url("v/small.3gp?itag=17")) & "&type=video%2F3gpp&itag=17&clen=3000&fallback_host=a.example",
             "url=" & Esc(server.Url("v/big.mp4?itag=22")) & "&type=video%2Fmp4%3B+codecs%3D%22avc1%22&itag=22&clen=5242880&fallback_host=b.example"}
@@ -87,7 +88,7 @@ Public Class MediaTests
         Using server As TestServer = VideoServer()
             Run(Sub()
                     Dim main = Program.Start()
-                    Program.Go(main.getCurrentBrowser(), "http://www.youtube.com/watch?v=abc")
+                    Program.Go(main.getCurrentBrowser(), server.Url("www.youtube.com/watch?v=abc"))
                     Dim tab = DirectCast(main.tcCenter200.SelectedTab.Tag, frmBrowser)
                     Assert.Equal("!", tab.btnYoutubeDownloader.Text)
 
@@ -122,7 +123,7 @@ Public Class MediaTests
                     settings.Load(Data.Sys("settings.xml"))
                     settings.DocumentElement.ChildNodes(9).Attributes(0).Value = folder
                     settings.Save(Data.Sys("settings.xml"))
-                    Program.Go(main.getCurrentBrowser(), "http://www.youtube.com/watch?v=abc")
+                    Program.Go(main.getCurrentBrowser(), server.Url("www.youtube.com/watch?v=abc"))
 
                     main.VideoPlaybackToolStripMenuItem.PerformClick()
                     Dim player As frmSourceUrl = Application.OpenForms.OfType(Of frmSourceUrl)().Single()
@@ -142,10 +143,10 @@ Public Class MediaTests
         Using server As TestServer = VideoServer()
             Run(Sub()
                     Dim main = Program.Start()
-                    Program.Go(main.getCurrentBrowser(), "http://www.youtube.com/watch?v=abc&list=xyz")
+                    Program.Go(main.getCurrentBrowser(), server.Url("www.youtube.com/watch?v=abc&list=xyz"))
                     main.DescargarAudioToolStripMenuItem.PerformClick()
                     Dim mp3 As frmConvertoToMP3 = Application.OpenForms.OfType(Of frmConvertoToMP3)().Single()
-                    Assert.Equal("http://www.youtube.com/watch?v=abc&list=xyz", mp3.txtConfirmURL.Text)
+                    Assert.Equal(server.Url("www.youtube.com/watch?v=abc&list=xyz"), mp3.txtConfirmURL.Text)
                     Assert.Equal("http://i.ytimg.com/vi/abc/mqdefault.jpg", mp3.pbURL.ImageLocation)
                     ' The converter's page never loads here (WebBrowser has no engine under Mono), so
                     ' Convert is enabled as its DocumentCompleted would; the submit then fails.
