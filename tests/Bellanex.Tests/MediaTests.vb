@@ -1,18 +1,19 @@
 Imports System.Net
 Imports Bellanex
-Imports Youtube_Downloader
 
 ' YouTube tools, page images, picture viewer, search suggestions, sharing and the gallery, driven
 ' through the program's own forms. Outside hosts the code names (thumbnails, share sites, the
-' default gallery page) go to the machine's proxy setting, pointed at a closed port of 127.0.0.1.
+' default gallery page) go to the machine's proxy setting, pointed at a closed port of 127.0.0.1,
+' or at the test's own server, which then answers for the video and search services' hosts. The
+' engine's pages go direct (no proxy of the program's own is set), so they lie on 127.0.0.1.
 
 Public Class MediaTests
     Private ReadOnly timers As New List(Of Timer)
 
     ''' <summary>Runs body on the UI thread behind a local proxy, and stops the dialog drivers after it.</summary>
-    Private Sub Run(body As Action)
+    Private Sub Run(body As Action, Optional proxy As String = "http://127.0.0.1:9")
         Dim saved As IWebProxy = WebRequest.DefaultWebProxy
-        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
+        WebRequest.DefaultWebProxy = New WebProxy(proxy)
         Try
             Ui.Run(body, 90)
         Finally
@@ -79,7 +80,6 @@ Public Class MediaTests
         ' stream the player opens is served as a page.
         server.Add("v/small.3gp", "text/html", "3gp-bytes")
         server.Add("v/big.mp4", "video/mp4", "mp4-bytes")
-        YouTubeDownloaderClass.ServiceHost = server.Base.TrimEnd("/"c)
         Return server
     End Function
 
@@ -109,7 +109,7 @@ Public Class MediaTests
                     Assert.Equal({"3gp, 176x144, 3KB", "mp4, 1280x720 HD, 5MB"}, shown)
                     Assert.Equal("My Clip", title)
                     Assert.Equal(server.Url("v/big.mp4?itag=22") & " | My Clip.mp4", handed)
-                End Sub)
+                End Sub, server.Base)
         End Using
     End Sub
 
@@ -134,7 +134,7 @@ Public Class MediaTests
                     Dim file As String = Path.Combine(folder, "My Clip.mp4")
                     Assert.True(Ui.WaitFor(Function() IO.File.Exists(file) AndAlso New FileInfo(file).Length = 9), "The video was not downloaded.")
                     Assert.Equal("3gp-bytes", IO.File.ReadAllText(file))
-                End Sub)
+                End Sub, server.Base)
         End Using
     End Sub
 
@@ -157,7 +157,7 @@ Public Class MediaTests
                         Assert.Equal({"Video conversion failure"}, boxes.Messages)
                     End Using
                     Assert.False(mp3.btnConvert.Enabled)
-                End Sub)
+                End Sub, server.Base)
         End Using
     End Sub
 
@@ -250,7 +250,6 @@ Public Class MediaTests
                    "{""titleNoFormatting"":""Cats &amp; more"",""url"":""" & server.Url("cats") & """}],""cursor"":{""pages"":[{""start"":""0""}]}},""responseStatus"":200}")
         server.Add("kittens", "text/html", "<html><head><title>Kittens</title></head><body>kittens</body></html>")
         server.Add("cats", "text/html", "<html><head><title>Cat page</title></head><body>cats</body></html>")
-        Google.API.Search.GwebSearchClient.ServiceHost = server.Base.TrimEnd("/"c)
         Return server
     End Function
 
@@ -274,7 +273,7 @@ Public Class MediaTests
                     suggest.lv1.Items(0).Selected = True
                     Raise(suggest.lv1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                     Assert.True(Ui.WaitFor(Function() Program.Loaded(main.getCurrentBrowser()) AndAlso main.getCurrentBrowser().Url.ToString() = server.Url("kittens")))
-                End Sub)
+                End Sub, server.Base)
         End Using
     End Sub
 
@@ -295,11 +294,11 @@ Public Class MediaTests
                     Assert.True(Ui.WaitFor(Function() Program.Loaded(main.getCurrentBrowser()) AndAlso main.getCurrentBrowser().Url.ToString() = server.Url("cats")))
 
                     ' With the service out of reach the drop-down offers a search with the engine.
-                    Google.API.Search.GwebSearchClient.ServiceHost = "http://127.0.0.1:9"
+                    WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
                     main.tsNavigatorCboBar.Text = "dogs"
                     main.tmSearch.Start()
                     Assert.True(Ui.WaitFor(Function() drop.lv1.Items.Count = 1 AndAlso drop.lv1.Items(0).Text.StartsWith("Search 'dogs' With")))
-                End Sub)
+                End Sub, server.Base)
         End Using
     End Sub
 
