@@ -720,18 +720,17 @@ Partial Public Class frmMain
     Private Sub tsbtnDownload_Click(sender As Object, e As EventArgs) Handles tsNavigatorDownloadHistory.Click
         My.Settings.CurrentGecko = getCurrentBrowser()
         Me.tsNavigatorDownloadHistory.Image = frmDownload.imgDownload.Images(2)
-        ' While a download is busy or paused, the button toggles the window of the running
-        ' downloads (frmDownloadContainer, where frmNdownload docks each one) between normal
-        ' and minimized and shows its title as the tooltip. Otherwise it opens the download
-        ' history dialog.
-        If frmDownloadContainer.downloader IsNot Nothing AndAlso (frmDownloadContainer.downloader.IsBusy = True Or frmDownloadContainer.downloader.IsPaused = True) Then
-            Me.tsNavigatorDownloadHistory.ToolTipText = frmDownloadContainer.Text
-            If frmDownloadContainer.Visible AndAlso frmDownloadContainer.WindowState = FormWindowState.Normal Then
-                frmDownloadContainer.WindowState = FormWindowState.Minimized
+        ' While a download is busy or paused, the button toggles frmDownload between normal
+        ' and minimized and shows its progress text as the tooltip. Otherwise it opens the
+        ' download history dialog.
+        If frmDownload.downloader.IsBusy = True Or frmDownload.downloader.IsPaused = True Then
+            Me.tsNavigatorDownloadHistory.ToolTipText = frmDownload.lblFileProgressDetails.Text
+            If frmDownload.WindowState = FormWindowState.Normal Then
+                frmDownload.WindowState = FormWindowState.Minimized
 
             Else
-                frmDownloadContainer.Show()
-                frmDownloadContainer.WindowState = FormWindowState.Normal
+
+                frmDownload.WindowState = FormWindowState.Normal
             End If
 
         Else
@@ -810,8 +809,8 @@ Partial Public Class frmMain
     End Sub
     ''' <summary>
     ''' Downloads the video info synchronously and tries each comma-separated entry of
-    ''' url_encoded_fmt_stream_map in order. The first entry that parses fills a new frmDownload and
-    ''' ends the loop.
+    ''' url_encoded_fmt_stream_map in order. The first entry that parses fills frmDownload and ends the
+    ''' loop.
     ''' </summary>
     Private Sub GetInfoWeb(wID As String)
 
@@ -835,8 +834,6 @@ Partial Public Class frmMain
                 Dim iSig As String = collectionNameValue_vLink("signature")
                 Dim sourceURL As String = Uri.UnescapeDataString(collectionNameValue_vLink("url")) & "&fallback_host=" & host
 
-                ' A window of its own per download: the default instance would take only the first.
-                Dim frmDownload As New frmDownload
                 ' The host name comes from the center browser even when the video was found in
                 ' the side pane.
                 frmDownload.HostName = getCurrentBrowser.Url.Host

@@ -33,12 +33,12 @@ Public Class DownloadTests
                        End Using
                        Assert.Equal(1, dialogs)
                        Assert.True(main.Enabled)
-                       ' The main window's Downloads button shows the running download.
+                       ' The tab's downloads button shows the running download in a tab.
                        Dim running = tabForm.downloader
-                       Assert.True(WaitFor(Function() running.BytesDownloaded > 0))
-                       main.tsNavigatorDownloadHistory.PerformClick()
-                       Dim downloads = Bellanex.My.MyProject.Forms.frmDownloadContainer
-                       Assert.True(downloads.Visible)
+                       Assert.True(WaitFor(Function() running.BytesDownloaded > 0 AndAlso tabForm.btnDownload.Visible))
+                       tabForm.btnDownload.PerformClick()
+                       Dim downloads = main.tcCenter200.SelectedTab
+                       Assert.Equal("bellanex:downloads", downloads.Text)
                        Dim pause = DirectCast(downloads.Controls.Find("btnPause", True).Single(), Button)
                        Dim progress = downloads.Controls.Find("lblFileProgressDetails", True).Single()
                        pause.PerformClick()

@@ -139,6 +139,29 @@ Public Class MediaTests
     End Sub
 
     <Fact>
+    Public Sub TheDownloadsButtonFollowsTheRunningVideoDownload()
+        Dim silent As New Net.Sockets.TcpListener(IPAddress.Loopback, 0) ' takes the connection and never answers
+        silent.Start()
+        Using server As TestServer = VideoServer()
+            server.Add("get_video_info", "text/plain", "status=ok&title=Long+Clip&url_encoded_fmt_stream_map=" & Esc("url=" & Esc("http://" & silent.LocalEndpoint.ToString() & "/long.mp4") & "&itag=22&fallback_host=c.example"))
+            Run(Sub()
+                    Dim main = Program.Start()
+                    Program.Go(main.getCurrentBrowser(), server.Url("www.youtube.com/watch?v=abc"))
+                    main.tsNavigatorDownloadTv.PerformClick()
+                    Dim video As frmDownload = Bellanex.My.MyProject.Forms.frmDownload
+                    Assert.True(Ui.WaitFor(Function() video.Visible AndAlso video.downloader.IsBusy))
+                    ' It toggles the video's window (no window manager under Xvfb minimizes it) instead of
+                    ' opening the history, and shows the download's progress as its tooltip.
+                    main.tsNavigatorDownloadHistory.PerformClick()
+                    main.tsNavigatorDownloadHistory.PerformClick()
+                    Assert.Equal(video.lblFileProgressDetails.Text, main.tsNavigatorDownloadHistory.ToolTipText)
+                    Assert.Empty(Application.OpenForms.OfType(Of frmDLHistory)())
+                End Sub)
+        End Using
+        silent.Stop()
+    End Sub
+
+    <Fact>
     Public Sub Mp3ConverterTakesTheVideoAndReportsAFailedConversion()
         Using server As TestServer = VideoServer()
             Run(Sub()
