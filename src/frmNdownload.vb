@@ -85,10 +85,9 @@ Public Class frmNdownload
         ' anyone else reads "<user>Load.xml" under pathUser. The folder is attribute 0 of child
         ' node 9, the same slot btnBrowseFolder writes.
         If My.Settings.CurrentUser = "sys" Then
-            If Not File.Exists(settingsXml) Then Return
             settings.Load(settingsXml)
             txtDefaultFolder.Text = settings.DocumentElement.ChildNodes.Item(9).Attributes(0).Value
-        ElseIf File.Exists(pathUser & "\" & My.Settings.CurrentUser & "Load.xml") Then
+        Else
             settings.Load(pathUser & "\" & My.Settings.CurrentUser & "Load.xml")
             txtDefaultFolder.Text = settings.DocumentElement.ChildNodes.Item(9).Attributes(0).Value
         End If
