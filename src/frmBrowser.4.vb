@@ -289,7 +289,7 @@ Partial Public Class frmBrowser
     End Sub
     Private Sub btnFoward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFoward.Click
         If g1.CanGoForward = True Then
-            btnFoward.Enabled = g1.CanGoForward
+            btnBack.Enabled = g1.CanGoForward
             g1.GoForward()
             refreshControls()
         End If

@@ -5,7 +5,7 @@ Imports System.Resources
 Imports System.Threading
 
 Public Class frmDownloadStatus
-    Friend targetFile As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "BellanexUpdate.exe")
+    Friend targetFile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\BellanexUpdate.exe"
     Friend urlLink As String
     Friend updateDes As String
     Dim webClient As New System.Net.WebClient()
