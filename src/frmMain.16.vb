@@ -683,6 +683,8 @@ Partial Public Class frmMain
             My.Settings.Save()
             deleteCookies() ' clear cookies firefox
             deleteHistoryGecko()
+            ' Not Application.Restart: under Mono it closes the forms before it starts the new
+            ' process, and frmMain's FormClosing ends this one first, so nothing comes back.
             Process.Start(Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
             Process.GetCurrentProcess().Kill()
             Me.Cursor = Cursors.Default

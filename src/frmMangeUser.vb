@@ -516,6 +516,7 @@ Public Class frmMangeUser
                                 My.Settings.Save()
                                 Me.deleteProcess()
                                 MessageBox.Show("User was removed successfully", msg0b, MessageBoxButtons.OK, MessageBoxIcon.None)
+                                ' Not Application.Restart: see frmMain.tsTopCloseSession_Click.
                                 Process.Start(Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
                                 Process.GetCurrentProcess().Kill()
                                 Me.Cursor = Cursors.Default
