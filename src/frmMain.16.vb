@@ -295,6 +295,13 @@ Partial Public Class frmMain
         End If
     End Sub
 
+    Private Sub msSideFavoritesMenu_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles msSideFavoritesMenu.DropDownOpening
+        Do While msSideFavoritesMenu.DropDownItems.Count > msSideFavoritesMenu.DropDownItems.IndexOf(ToolStripSeparator22) + 1
+            msSideFavoritesMenu.DropDownItems.RemoveAt(msSideFavoritesMenu.DropDownItems.Count - 1)
+        Loop
+        menuFavorites()
+    End Sub
+
     ''' <summary>
     ''' Unlike menuNavigatorFavorites, this does not clear the dropdown first, so each call appends
     ''' to it.
@@ -333,6 +340,7 @@ Partial Public Class frmMain
                                             New EventHandler(AddressOf items_Click_Menu), childNode.GetAttribute("url"))
                                     itemToolStripMenuItem.ToolTipText = childNode.GetAttribute("url")
                                     itemToolStripMenuItem.Font = New System.Drawing.Font("Segoe UI", 9)
+                                    msSideFavoritesMenu.DropDownItems.Add(itemToolStripMenuItem)
                                 End If
                             Next
                         End If

@@ -142,6 +142,28 @@ Public Class BookmarkHistoryTests
     End Sub
 
     <Fact>
+    Public Sub MenuBarBookmarksMenuListsTheBookmarksOnceAndOpensOne()
+        Dim url As String = Page("Kappa")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Program.Go(main.getCurrentBrowser(), url)
+                   WhenShown(Of Bellanex.frmAddFavorites)(Sub(add) Click(add, "btnAdd"))
+                   Click(main, "msSideAddToFav")
+                   Assert.True(WaitFor(Function() Xml("favorits.xml").SelectSingleNode("//Folder[@folderName='']/item[@url='" & url & "']") IsNot Nothing))
+                   Program.Go(main.getCurrentBrowser(), Page("Lambda"))
+                   Click(main, "menuBarToolStripMenuItem")
+                   Dim menu = Member(Of ToolStripMenuItem)(main, "msSideFavoritesMenu")
+                   menu.ShowDropDown()
+                   menu.HideDropDown()
+                   menu.ShowDropDown()
+                   Dim items = menu.DropDownItems.Cast(Of ToolStripItem).ToList()
+                   Assert.Single(items, Function(i) i.Text = "Google") ' from the Social folder
+                   Assert.Single(items, Function(i) i.ToolTipText = url).PerformClick()
+                   Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = url), "The bookmark did not open.")
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub QuickAddFromBarThenOpenFromDockByUrl()
         Dim url As String = Page("Beta"), other As String = Page("Gamma")
         Ui.Run(Sub()
