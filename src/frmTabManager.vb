@@ -123,9 +123,9 @@ Public Class frmTabManager
 
                 For Each itemLv1 As ListViewItem In lv1.Items
                     Dim index As Integer = frmMain.tcCenter200.TabPages.IndexOf(frmMain.tcCenter200.SelectedTab)
-                    If index = itemLv1.Index Then
+                    If index = frmMain.tcCenter200.TabPages.IndexOf(itemLv1.Tag) Then
                         Me.Text = itemLv1.Text
-                        lv1.Items(index).Selected = True
+                        itemLv1.Selected = True
                         lv1.Invalidate()
                     End If
                 Next
@@ -295,6 +295,7 @@ Public Class frmTabManager
                             Dim item_li1 As New ListViewItem
                             item_li1.Text = newE.GetAttribute("host")
                             item_li1.ToolTipText = newE.GetAttribute("url")
+                            item_li1.Tag = tc.TabPages(i)
                             If newE.GetAttribute("host").Equals("BELLANEX 4") Then
                                 item_li1.ImageIndex = Me.showImg_Int_Homepage("BELLANEX 4")
                             Else
@@ -414,9 +415,8 @@ Public Class frmTabManager
                     ' with no link elements, the tab is not switched.
                     For Each newE As XmlElement In doc.DocumentElement.ChildNodes
                         Me.Text = itm.Text
-                        ' The list index is used as the tab index, which holds because populateRdm
-                        ' adds items in tab order.
-                        frmMain.tcCenter200.SelectedIndex = itm.Index
+                        ' Each item holds its own tab page (populateRdm).
+                        frmMain.tcCenter200.SelectedTab = itm.Tag
                         lv1.EnsureVisible(itm.Index)
                         ' The close button sits 45 px right of and 10 px below the item's top-left
                         ' corner.
@@ -764,9 +764,11 @@ Public Class frmTabManager
                 doc = New XmlDocument
                 doc.Load(tabUrlXml)
                 Dim i As Integer = frmMain.tcCenter200.SelectedIndex
-                For Each newE As XmlElement In doc.DocumentElement.ChildNodes
+                For Each newE As XmlElement In doc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                     If CType(newE.GetAttribute("tabNumber"), Integer) = i AndAlso newE.GetAttribute("side").Equals("Center") Then
                         doc.DocumentElement.RemoveChild(newE)
+                    ElseIf CType(newE.GetAttribute("tabNumber"), Integer) > i AndAlso newE.GetAttribute("side").Equals("Center") Then
+                        newE.SetAttribute("tabNumber", CType(newE.GetAttribute("tabNumber"), Integer) - 1)
                     End If
                 Next
                 doc.Save(tabUrlXml)

@@ -118,6 +118,37 @@ Public Class GroupTabTests
     End Sub
 
     <Fact>
+    Public Sub TabManagerItemsSelectAndCloseTheirOwnTabsBesideSettingsAndAfterARemoval()
+        Dim b As String = Page("Tabthree"), c As String = Page("Tabfour")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim settings = SettingsTests.OpenSettings(main)
+                   For Each url In {b, c}
+                       main.addNewTab()
+                       Program.Go(main.getCurrentBrowser(), url)
+                   Next
+                   For Each url In {b, c}
+                       main.tcCenter200.SelectedTab = settings
+                       Using boxes = AnswerMessageBoxes("OK")
+                           Modal(Of Bellanex.frmTabManager)(Sub() Click(main, "TabManagerToolStripMenuItem"),
+                               Sub(m)
+                                   Assert.Same(settings, main.tcCenter200.SelectedTab)
+                                   Dim list = Member(Of ListView)(m, "lv1")
+                                   Pick(list, list.Items.Cast(Of ListViewItem).Single(Function(i) i.ToolTipText = url).Index)
+                                   Assert.Equal(url, main.getCurrentBrowser().Url.ToString())
+                                   Click(m, "btnDelete")
+                               End Sub)
+                           Assert.Empty(boxes.Messages)
+                       End Using
+                       Application.RaiseIdle(EventArgs.Empty)
+                       Dim pages = main.tcCenter200.TabPages.Cast(Of TabPage)
+                       Assert.DoesNotContain(url, pages.SelectMany(Function(p) p.Controls.OfType(Of Gecko.GeckoWebBrowser)).Select(Function(g) g.Url.ToString()))
+                       Assert.Contains(settings, pages)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CloseAllTabsDialogClosesTheCurrentTabOrAllAndRemembers()
         Dim a As String = Page("Closeone"), b As String = Page("Closetwo")
         Ui.Run(Sub()

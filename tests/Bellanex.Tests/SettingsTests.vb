@@ -41,7 +41,7 @@ Public Class SettingsTests
     End Function
 
     ''' <summary>Opens the settings from the start page; returns the tab page that shows them.</summary>
-    Private Shared Function OpenSettings(main As Bellanex.frmMain, Optional element As String = "Show settings") As TabPage
+    Friend Shared Function OpenSettings(main As Bellanex.frmMain, Optional element As String = "Show settings") As TabPage
         ClickText(main.getCurrentBrowser(), element)
         Dim page As TabPage = main.tcCenter200.SelectedTab
         Assert.StartsWith("bellanex:", page.Text)
