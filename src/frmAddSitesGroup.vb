@@ -701,7 +701,7 @@ Public Class frmAddSitesGroup
         Try
 
             If cb1.Checked AndAlso (Not cbDualMode.Checked) Then
-                For Each tb As System.Windows.Forms.TabPage In frmMain.tcCenter200.TabPages
+                For Each tb As System.Windows.Forms.TabPage In frmMain.tcCenter200.TabPages.Cast(Of System.Windows.Forms.TabPage)().ToList()
                     If tb IsNot Nothing AndAlso Not (frmMain.tcCenter200.TabCount - 2) = -1 Then
                         frmMain.tcCenter200.TabPages.Remove(tb)
                     End If

@@ -43,6 +43,9 @@ Public Class GroupTabTests
                    Assert.Equal({"127.0.0.1|" & a, "Second|" & b}, items.Cast(Of XmlElement).Select(Function(i) i.GetAttribute("name") & "|" & i.GetAttribute("url")))
                    Dim tv = Member(Of TreeView)(g, "tv1")
                    tv.SelectedNode = tv.Nodes(0).Nodes("Work")
+                   main.addNewTab()
+                   main.addNewTab()
+                   Member(Of CheckBox)(g, "cb1").Checked = True ' close all tabs first
                    Click(g, "btnOpenGroup")
                    Assert.True(WaitFor(Function() CentreUrls(main).SequenceEqual({a, b})), String.Join(" ", CentreUrls(main)))
                    Click(main, "MyGroupsToolStripMenuItem")
