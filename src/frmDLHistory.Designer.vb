@@ -109,7 +109,7 @@ Partial Class frmDLHistory
         Me.lv1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lv1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lv1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lv1.ForeColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.lv1.ForeColor = System.Drawing.Color.Black
         Me.lv1.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
         Me.lv1.Location = New System.Drawing.Point(0, 0)
         Me.lv1.Name = "lv1"

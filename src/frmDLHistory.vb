@@ -305,8 +305,8 @@ Public Class frmDLHistory
             If File.Exists(historyXmlDL) Then
                 xmlDoc.Load(historyXmlDL)
                 Dim elm As XmlElement = xmlDoc.DocumentElement
-                For Each i As ListViewItem In lv1.Items
-                    For Each elmSubNode As XmlElement In elm.ChildNodes
+                For Each i As ListViewItem In lv1.Items.Cast(Of ListViewItem)().ToList()
+                    For Each elmSubNode As XmlElement In elm.ChildNodes.Cast(Of XmlElement)().ToList()
                         If dUserNameXml(elmSubNode.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) AndAlso elmSubNode.GetAttribute("Name").Equals(i.Text) Then
                             elm.RemoveChild(elmSubNode)
                             i.Remove()
@@ -500,6 +500,10 @@ Public Class frmDLHistory
     ''' catch-all group at index 9.
     ''' </summary>
     Private Sub rbType_CheckedChanged(sender As Object, e As EventArgs) Handles rbType.CheckedChanged
+        ' Mono's ListView keeps laying out items by the groups Clear removed.
+        For Each i As ListViewItem In lv1.Items
+            i.Group = Nothing
+        Next
         lv1.Groups.Clear()
         lv1.Groups.Add(New ListViewGroup("MP4"))
         lv1.Groups.Add(New ListViewGroup("MP3"))
@@ -543,6 +547,10 @@ Public Class frmDLHistory
     ''' group.
     ''' </summary>
     Private Sub rbDate_CheckedChanged(sender As Object, e As EventArgs) Handles rbDate.CheckedChanged
+        ' Mono's ListView keeps laying out items by the groups Clear removed.
+        For Each i As ListViewItem In lv1.Items
+            i.Group = Nothing
+        Next
         lv1.Groups.Clear()
         lv1.Groups.Add(New ListViewGroup(t11))
         lv1.Groups.Add(New ListViewGroup(t12))

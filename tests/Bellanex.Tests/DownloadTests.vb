@@ -61,22 +61,34 @@ Public Class DownloadTests
     <Fact>
     Public Sub TheHistoryFromTheMainWindowListsTheDownloadUnderItsType()
         Ui.Run(Sub()
+                   Application.EnableVisualStyles() ' as the program's Main does: the list then shows its groups
                    Dim main = Program.Start()
                    Using server As New TestServer()
                        Dim folder = Download(server, "notes.txt")
                        Download(server, "report.zip", folder)
-                       Dim rows As New List(Of String)
+                       Download(server, "data.zip", folder)
+                       Dim rows As New List(Of String), byDate As New List(Of String), byType As New List(Of String)
+                       Dim readable As Boolean
                        Using OnForm(Of Bellanex.frmDLHistory)(Sub(f)
                                                                    For Each i As ListViewItem In f.lv1.Items
                                                                        rows.Add(String.Join("|", i.Group.Header, i.Text, i.SubItems(1).Text, i.SubItems(2).Text.Substring(0, 10), i.SubItems(3).Text, i.SubItems(4).Text))
                                                                    Next
+                                                                   readable = f.lv1.Items.Cast(Of ListViewItem).All(Function(i) Math.Abs(i.ForeColor.GetBrightness() - i.BackColor.GetBrightness()) > 0.5)
+                                                                   f.rbDate.Checked = True
+                                                                   byDate.AddRange(f.lv1.Items.Cast(Of ListViewItem).Select(Function(i) i.Group.Header & "|" & i.Text))
+                                                                   f.rbType.Checked = True
+                                                                   byType.AddRange(f.lv1.Items.Cast(Of ListViewItem).Select(Function(i) i.Group.Header & "|" & i.Text))
                                                                    f.Close()
                                                                End Sub)
                            main.tsNavigatorDownloadHistory.PerformClick()
                        End Using
                        Dim today = Date.Now.ToString("yyyy-MM-dd")
-                       Assert.Equal({"ZIP|report.zip|4.9 KB|" & today & "|" & folder & "|127.0.0.1",
+                       Assert.Equal({"ZIP|data.zip|4.9 KB|" & today & "|" & folder & "|127.0.0.1",
+                                     "ZIP|report.zip|4.9 KB|" & today & "|" & folder & "|127.0.0.1",
                                      "OTHER|notes.txt|4.9 KB|" & today & "|" & folder & "|127.0.0.1"}, rows)
+                       Assert.Equal({"TODAY|data.zip", "TODAY|report.zip", "TODAY|notes.txt"}, byDate)
+                       Assert.Equal({"ZIP|data.zip", "ZIP|report.zip", "OTHER|notes.txt"}, byType)
+                       Assert.True(readable, "The rows' text does not stand out from their background.")
                    End Using
                End Sub)
     End Sub
@@ -102,6 +114,36 @@ Public Class DownloadTests
                        doc.Load(Data.Sys("DLhistory.xml"))
                        Assert.Equal({"report.zip"}, doc.DocumentElement.ChildNodes.Cast(Of XmlElement).Select(Function(x) x.GetAttribute("Name")))
                        Assert.True(File.Exists(Path.Combine(folder, "song.mp3")))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClearListRemovesEveryRowOfTheUserAndOnlyThose()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Using server As New TestServer()
+                       Dim folder = Download(server, "report.zip")
+                       For Each name In {"song.mp3", "notes.txt", "data.zip"}
+                           Download(server, name, folder)
+                       Next
+                       Dim doc As New XmlDocument()
+                       doc.Load(Data.Sys("DLhistory.xml"))
+                       Dim other = DirectCast(doc.DocumentElement.FirstChild.CloneNode(True), XmlElement)
+                       other.SetAttribute("UserName", BookmarkHistoryTests.Enc("bob"))
+                       doc.DocumentElement.InsertAfter(other, doc.DocumentElement.FirstChild)
+                       doc.Save(Data.Sys("DLhistory.xml"))
+                       Dim left As Integer = -1
+                       Using OnForm(Of Bellanex.frmDLHistory)(Sub(f)
+                                                                   f.btnClearList.PerformClick()
+                                                                   left = f.lv1.Items.Count
+                                                                   f.Close()
+                                                               End Sub)
+                           main.tsNavigatorDownloadHistory.PerformClick()
+                       End Using
+                       Assert.Equal(0, left)
+                       doc.Load(Data.Sys("DLhistory.xml"))
+                       Assert.Equal({BookmarkHistoryTests.Enc("bob")}, doc.DocumentElement.ChildNodes.Cast(Of XmlElement).Select(Function(x) x.GetAttribute("UserName")))
                    End Using
                End Sub)
     End Sub
