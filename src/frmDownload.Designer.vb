@@ -58,7 +58,7 @@ Partial Class frmDownload
         '
         'lblFileName
         '
-        Me.lblFileName.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblFileName.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.lblFileName.AutoEllipsis = True
         Me.lblFileName.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblFileName.ForeColor = System.Drawing.Color.Black
@@ -69,7 +69,7 @@ Partial Class frmDownload
         '
         'lblHost
         '
-        Me.lblHost.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblHost.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.lblHost.AutoEllipsis = True
         Me.lblHost.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.lblHost.ForeColor = System.Drawing.Color.DimGray

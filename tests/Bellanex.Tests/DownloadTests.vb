@@ -54,6 +54,12 @@ Public Class DownloadTests
                        Dim saved = Directory.GetFiles(folder).Single()
                        Assert.EndsWith("_report.zip", saved)
                        Assert.Equal(body, IO.File.ReadAllBytes(saved))
+                       ' The downloads tab shows it with its buttons free to click.
+                       BookmarkHistoryTests.Raise(tabForm.btnDownload, "OnClick", EventArgs.Empty)
+                       Assert.Equal("bellanex:downloads", main.tcCenter200.SelectedTab.Text)
+                       For Each b In {pause, main.tcCenter200.SelectedTab.Controls.Find("btnOpen", True).Single()}
+                           Assert.Same(b, b.Parent.GetChildAtPoint(New Point(b.Left + b.Width \ 2, b.Top + b.Height \ 2)))
+                       Next
                    End Using
                End Sub)
     End Sub
