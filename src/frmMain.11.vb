@@ -222,6 +222,7 @@ Partial Public Class frmMain
 	End Sub
 	Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 		Try
+			My.Settings.Save()
 			' Closing work runs on a background STA thread that the UI thread joins. Any exception
 			' while starting or joining it kills the process.
 			Dim xThread As New Thread(AddressOf closeProgram)
@@ -350,8 +351,7 @@ Partial Public Class frmMain
 			trmUpdate.Interval = 1000
 			trmUpdate.Start()
 		ElseIf My.Settings.SearchUpdates = "Week" Then
-			' Runs when a week or more has passed since the stored date. The date is saved at once,
-			' since the program ends without saving its settings.
+			' Runs when a week or more has passed since the stored date. The date is saved at once.
 			If Now >= My.Settings.SearchUpdatesDate.AddDays(7) Then
 				My.Settings.SearchUpdatesDate = Date.Now
 				My.Settings.Save()

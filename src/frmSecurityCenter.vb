@@ -88,7 +88,7 @@ Public Class frmSecurityCenter
 
 	Private Sub loadPhishing()
 		Me.lb3.Items.Clear()
-		' Runs after every change too: the lists are saved here, as the program ends without saving.
+		' Runs after every change too: the lists are saved here.
 		My.Settings.Save()
 		' Errors while reading the stored list are ignored, and the items added so far stay in the
 		' list box.

@@ -514,6 +514,35 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub SettingsChangedByTheProgramAreKeptWhenItsWindowClosesIt()
+        ' The program as a child process (its close ends the process) on a French desktop: it takes
+        ' the desktop's language into its settings at start, and closing its last tab closes it.
+        Dim root As String = Path.Combine(Path.GetTempPath(), "bellanex-close-" & Guid.NewGuid().ToString("N"))
+        Dim start As New ProcessStartInfo("mono", "bellanex.exe") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        start.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(root, "config")
+        start.EnvironmentVariables("XDG_DATA_HOME") = Path.Combine(root, "data")
+        start.EnvironmentVariables("MONO_IOMAP") = "all"
+        start.EnvironmentVariables("LANG") = "fr_FR.UTF-8"
+        start.EnvironmentVariables("LC_ALL") = "fr_FR.UTF-8"
+        Dim child As Process = Process.Start(start)
+        Try
+            Dim page As String = Nothing
+            Assert.True(Ui.WaitFor(Function()
+                                       page = Run("xdotool", "search --onlyvisible --pid " & child.Id & " --name ""^BELLANEX 4$""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
+                                       Return page IsNot Nothing
+                                   End Function, 60), "No first tab.")
+            Threading.Thread.Sleep(1500)
+            Run("xdotool", "mousemove --window " & page & " 400 300 click 1 key ctrl+w")
+            Assert.True(child.WaitForExit(30000), "The program did not end.")
+            Dim config As String = Directory.GetFiles(root, "user.config", SearchOption.AllDirectories).Single()
+            Assert.Contains("<value>fr-FR</value>", File.ReadAllText(config))
+        Finally
+            If Not child.HasExited Then child.Kill()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MediaPageOpensTheProgramsTools()
         Ui.Run(Sub()
                    Dim main = Start()
