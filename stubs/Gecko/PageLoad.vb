@@ -144,23 +144,34 @@ Namespace Gecko
         End Function
     End Class
 
-    ''' <summary>Hosts whose bad certificate the user accepted: later https loads to them skip validation.</summary>
+    ''' <summary>
+    ''' Hosts whose bad certificate the user accepted: later https loads to them skip validation.
+    ''' As the engine does, they are kept in the profile directory (cert_override.txt), so they
+    ''' last beyond the session.
+    ''' </summary>
     Public NotInheritable Class CertOverrideService
         Private Shared ReadOnly Hosts As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
         Private Sub New()
         End Sub
 
+        Private Shared ReadOnly Property Stored As String
+            Get
+                Return If(Xpcom.ProfileDirectory Is Nothing, Nothing, Path.Combine(Xpcom.ProfileDirectory, "cert_override.txt"))
+            End Get
+        End Property
+
         Public Shared Function RememberRecentBadCert(uri As Uri) As Boolean
             SyncLock Hosts
-                Hosts.Add(uri.Host)
+                If Hosts.Add(uri.Host) AndAlso Stored IsNot Nothing Then File.AppendAllText(Stored, uri.Host & vbLf)
             End SyncLock
             Return True
         End Function
 
         Friend Shared Function IsRemembered(host As String) As Boolean
             SyncLock Hosts
-                Return Hosts.Contains(host)
+                If Hosts.Contains(host) Then Return True
+                Return Stored IsNot Nothing AndAlso File.Exists(Stored) AndAlso File.ReadAllLines(Stored).Contains(host, StringComparer.OrdinalIgnoreCase)
             End SyncLock
         End Function
     End Class

@@ -543,6 +543,52 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub AnAcceptedCertificateStillHoldsAtTheNextStart()
+        ' An https server on this machine with a self-signed certificate.
+        Dim cert As New Security.Cryptography.X509Certificates.X509Certificate2(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "selfsigned.pfx"), "")
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim url As String = "https://127.0.0.1:" & CType(listener.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        Dim serve As New Threading.Thread(Sub()
+                                              Do
+                                                  Try
+                                                      Using client = listener.AcceptTcpClient(), ssl As New Net.Security.SslStream(client.GetStream())
+                                                          ssl.AuthenticateAsServer(cert)
+                                                          Dim request As New StreamReader(ssl)
+                                                          Do While request.ReadLine() <> ""
+                                                          Loop
+                                                          Dim page = Text.Encoding.UTF8.GetBytes("<html><head><title>Secure page</title></head><body>Secure text</body></html>")
+                                                          Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Type: text/html" & vbCrLf & "Content-Length: " & page.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                                                          ssl.Write(head)
+                                                          ssl.Write(page)
+                                                      End Using
+                                                  Catch ex As Net.Sockets.SocketException
+                                                      Return ' stopped
+                                                  Catch
+                                                  End Try
+                                              Loop
+                                          End Sub) With {.IsBackground = True}
+        serve.Start()
+        Dim child As Process = Nothing
+        Try
+            ' "Continue anyway?" Yes: the page loads.
+            Ui.Run(Sub()
+                       Dim main = Start()
+                       Using AnswerMessageBoxes("Yes")
+                           Program.Go(main.getCurrentBrowser(), url)
+                           Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().DocumentTitle = "Secure page"), "The page did not load.")
+                       End Using
+                   End Sub)
+            ' The next start (a process of its own, same data) opens the page without asking again.
+            child = Process.Start(New ProcessStartInfo("mono", "bellanex.exe " & url) With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
+            Ui.Run(Sub() Assert.True(Ui.WaitFor(Function() Run("xdotool", "search --onlyvisible --pid " & child.Id & " --name ""^Secure page""").Trim() <> "", 60), "The page did not load at the next start."))
+        Finally
+            If child IsNot Nothing AndAlso Not child.HasExited Then child.Kill()
+            listener.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MediaPageOpensTheProgramsTools()
         Ui.Run(Sub()
                    Dim main = Start()
