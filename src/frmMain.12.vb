@@ -428,6 +428,13 @@ Partial Public Class frmMain
             user.SetAttribute("UserName", eUserNameXml("sys"))
             mainNode.AppendChild(user)
 
+            'YANDEX
+            user = doc.CreateElement("engine")
+            user.SetAttribute("url", "https://yandex.com/search/?text=")
+            user.SetAttribute("name", "Yandex")
+            user.SetAttribute("UserName", eUserNameXml("sys"))
+            mainNode.AppendChild(user)
+
             doc.Save(EngineXml)
         End If
 

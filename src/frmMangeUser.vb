@@ -421,6 +421,13 @@ Public Class frmMangeUser
 
             newelem4.AppendChild(newelem5)
 
+            newelem5 = x2.CreateElement("engine")
+            newelem5.SetAttribute("url", "https://yandex.com/search/?text=")
+            newelem5.SetAttribute("name", "Yandex")
+            newelem5.SetAttribute("UserName", eUserNameXml(txtUser.Text))
+
+            newelem4.AppendChild(newelem5)
+
             x2.Save(EngineXml)
         Else
             'the files exists already, now will be checked of the selected user has already this engine
@@ -451,6 +458,13 @@ Public Class frmMangeUser
             newelem5 = x2.CreateElement("engine")
             newelem5.SetAttribute("url", "https://www.youtube.com/results?search_query=")
             newelem5.SetAttribute("name", "Youtube")
+            newelem5.SetAttribute("UserName", eUserNameXml(txtUser.Text))
+
+            x2.DocumentElement.InsertAfter(newelem5, x2.DocumentElement.LastChild)
+
+            newelem5 = x2.CreateElement("engine")
+            newelem5.SetAttribute("url", "https://yandex.com/search/?text=")
+            newelem5.SetAttribute("name", "Yandex")
             newelem5.SetAttribute("UserName", eUserNameXml(txtUser.Text))
 
             x2.DocumentElement.InsertAfter(newelem5, x2.DocumentElement.LastChild)

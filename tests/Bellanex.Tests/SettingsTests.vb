@@ -141,7 +141,7 @@ Public Class SettingsTests
                    Dim page = OpenSettings(main)
                    Ctl(Of TextBox)(page, "txtUrlHome").Text = home
                    Ctl(Of Button)(page, "btnCurrentUrl").PerformClick()
-                   Ctl(Of RadioButton)(page, "rbS2").Checked = True
+                   Ctl(Of RadioButton)(page, "rbS3").Checked = True
                    Ctl(Of CheckBox)(page, "cbTabAlignment").Checked = True
                    Ctl(Of CheckBox)(page, "cbMultiTab").Checked = True
                    Ctl(Of CheckBox)(page, "cbDualMode").Checked = True
@@ -151,21 +151,21 @@ Public Class SettingsTests
                    Ctl(Of CheckBox)(page, "cbDeleteHistory").Checked = True
                    Ctl(Of NumericUpDown)(page, "nud1").Value = 20
                    Ctl(Of RadioButton)(page, "rb2").Checked = True
-                   Assert.Equal({"True", "True", home, "Bing", "20", "False"}, {Node(4), Node(13), Node(5), Node(6), Node(8), Node(12)})
+                   Assert.Equal({"True", "True", home, "Yandex", "20", "False"}, {Node(4), Node(13), Node(5), Node(6), Node(8), Node(12)})
                    main.Dispose()
                End Sub)
         Bellanex.My.MySettings.Default.Reload()
         Ui.Run(Sub()
                    Dim main = Program.Start(keepData:=True)
                    Assert.Equal(home, main.tsNavigatorHomePage.Text)
-                   Assert.Equal("http://www.bing.com/search?q=", main.tsNavigatorSearchButton.ToolTipText)
+                   Assert.Equal("https://yandex.com/search/?text=", main.tsNavigatorSearchButton.ToolTipText)
                    Assert.Equal(TabAlignment.Bottom, main.tcCenter200.Alignment)
                    Assert.True(main.tcCenter200.Multiline)
                    Assert.False(main.scAllBrowser.Panel2Collapsed)
                    Program.Go(main.getCurrentBrowser(), StartPage)
                    Dim page = OpenSettings(main)
-                   Assert.Equal("Bing", Node(6))
-                   Assert.True(Ctl(Of RadioButton)(page, "rbS2").Checked)
+                   Assert.Equal("Yandex", Node(6))
+                   Assert.True(Ctl(Of RadioButton)(page, "rbS3").Checked)
                    Assert.Equal(home, Ctl(Of TextBox)(page, "txtUrlHome").Text)
                    For Each name As String In {"cbTabAlignment", "cbMultiTab", "cbDualMode", "cbScroll", "cbReadMode", "cbDeleteHistory"}
                        Assert.True(Ctl(Of CheckBox)(page, name).Checked, name)

@@ -209,6 +209,10 @@ Public Class UserTests
                    Dim fav As New XmlDocument()
                    fav.Load(Data.Sys("favorits.xml"))
                    Assert.Equal(3, fav.SelectNodes("/ListOfBookmarks/Folder[@folderName='']").Count)
+                   ' the search engines the settings offer, for each user
+                   Dim engines As New XmlDocument()
+                   engines.Load(Data.Sys("SearchEngine.xml"))
+                   Assert.Equal({"sys", "alice", "bob"}.Select(AddressOf BookmarkHistoryTests.Enc), engines.SelectNodes("//engine[@name='Yandex' and @url='https://yandex.com/search/?text=']").Cast(Of XmlElement).Select(Function(x) x.GetAttribute("UserName")))
                    ' a name taken already is refused
                    Assert.Equal({"bob", "alice"}, AddUsers("alice"))
                    main.Dispose()
