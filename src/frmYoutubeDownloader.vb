@@ -229,11 +229,13 @@ Public Class frmYoutubeDownloader
                 lblTitle.Text = ""
             End If
             txtUrlToDownload.Enabled = True
+            btnPaste.Enabled = True
             pbLoading.Visible = False
         Catch ex As Exception
             ex = If(ex.InnerException, ex)
             MessageBox.Show(Me, ex.Message, ex.Source, MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtUrlToDownload.Enabled = True
+            btnPaste.Enabled = True
         End Try
     End Sub
     ''' <summary>

@@ -92,11 +92,16 @@ Public Class MediaTests
                     Dim tab = DirectCast(main.tcCenter200.SelectedTab.Tag, frmBrowser)
                     Assert.Equal("!", tab.btnYoutubeDownloader.Text)
 
-                    Dim shown As String() = Nothing, title As String = Nothing, handed As String = Nothing
+                    Dim shown As String() = Nothing, title As String = Nothing, handed As String = Nothing, pasted As String = Nothing
                     OnForm(Of frmYoutubeDownloader)(Function(f) f.cboQuality.Items.Count > 0,
                                                     Sub(f)
                                                         shown = f.cboQuality.Items.Cast(Of String)().ToArray()
                                                         title = f.lblTitle.Text
+                                                        ' Paste takes the next link after a look-up too.
+                                                        Clipboard.SetText(server.Url("www.youtube.com/watch?v=def"))
+                                                        f.btnPaste.PerformClick()
+                                                        pasted = f.txtUrlToDownload.Text
+                                                        Ui.WaitFor(Function() f.txtUrlToDownload.Enabled)
                                                         f.cboQuality.SelectedIndex = 1
                                                         f.btnDownload.PerformClick()
                                                     End Sub)
@@ -108,6 +113,7 @@ Public Class MediaTests
                     tab.btnYoutubeDownloader.PerformClick()
                     Assert.Equal({"3gp, 176x144, 3KB", "mp4, 1280x720 HD, 5MB"}, shown)
                     Assert.Equal("My Clip", title)
+                    Assert.Equal(server.Url("www.youtube.com/watch?v=def"), pasted)
                     Assert.Equal(server.Url("v/big.mp4?itag=22") & " | My Clip.mp4", handed)
                 End Sub)
         End Using
