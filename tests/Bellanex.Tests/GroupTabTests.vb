@@ -41,6 +41,9 @@ Public Class GroupTabTests
                    Assert.Equal({"127.0.0.1|" & a, "Second|" & b}, items.Cast(Of XmlElement).Select(Function(i) i.GetAttribute("name") & "|" & i.GetAttribute("url")))
                    Dim tv = Member(Of TreeView)(g, "tv1")
                    tv.SelectedNode = tv.Nodes(0).Nodes("Work")
+                   main.addNewTab()
+                   main.addNewTab()
+                   Member(Of CheckBox)(g, "cb1").Checked = True ' close all tabs first
                    Click(g, "btnOpenGroup")
                    Assert.True(WaitFor(Function() CentreUrls(main).SequenceEqual({a, b})), String.Join(" ", CentreUrls(main)))
                    Click(main, "MyGroupsToolStripMenuItem")
@@ -112,6 +115,37 @@ Public Class GroupTabTests
                    Application.RaiseIdle(EventArgs.Empty)
                    Assert.Equal({a, a}, CentreUrls(main))
                    Assert.Null(Xml("tabUrl.xml").SelectSingleNode("//link[@url='" & b & "']"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TabManagerItemsSelectAndCloseTheirOwnTabsBesideSettingsAndAfterARemoval()
+        Dim b As String = Page("Tabthree"), c As String = Page("Tabfour")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim settings = SettingsTests.OpenSettings(main)
+                   For Each url In {b, c}
+                       main.addNewTab()
+                       Program.Go(main.getCurrentBrowser(), url)
+                   Next
+                   For Each url In {b, c}
+                       main.tcCenter200.SelectedTab = settings
+                       Using boxes = AnswerMessageBoxes("OK")
+                           Modal(Of Bellanex.frmTabManager)(Sub() Click(main, "TabManagerToolStripMenuItem"),
+                               Sub(m)
+                                   Assert.Same(settings, main.tcCenter200.SelectedTab)
+                                   Dim list = Member(Of ListView)(m, "lv1")
+                                   Pick(list, list.Items.Cast(Of ListViewItem).Single(Function(i) i.ToolTipText = url).Index)
+                                   Assert.Equal(url, main.getCurrentBrowser().Url.ToString())
+                                   Click(m, "btnDelete")
+                               End Sub)
+                           Assert.Empty(boxes.Messages)
+                       End Using
+                       Application.RaiseIdle(EventArgs.Empty)
+                       Dim pages = main.tcCenter200.TabPages.Cast(Of TabPage)
+                       Assert.DoesNotContain(url, pages.SelectMany(Function(p) p.Controls.OfType(Of Gecko.GeckoWebBrowser)).Select(Function(g) g.Url.ToString()))
+                       Assert.Contains(settings, pages)
+                   Next
                End Sub)
     End Sub
 

@@ -39,7 +39,7 @@ Public Class SettingsTests
     End Function
 
     ''' <summary>Opens the settings from the start page; returns the tab page that shows them.</summary>
-    Private Shared Function OpenSettings(main As Bellanex.frmMain, Optional element As String = "Show settings") As TabPage
+    Friend Shared Function OpenSettings(main As Bellanex.frmMain, Optional element As String = "Show settings") As TabPage
         ClickText(main.getCurrentBrowser(), element)
         Dim page As TabPage = main.tcCenter200.SelectedTab
         Assert.StartsWith("bellanex:", page.Text)
@@ -139,7 +139,7 @@ Public Class SettingsTests
                    Dim page = OpenSettings(main)
                    Ctl(Of TextBox)(page, "txtUrlHome").Text = home
                    Ctl(Of Button)(page, "btnCurrentUrl").PerformClick()
-                   Ctl(Of RadioButton)(page, "rbS2").Checked = True
+                   Ctl(Of RadioButton)(page, "rbS3").Checked = True
                    Ctl(Of CheckBox)(page, "cbTabAlignment").Checked = True
                    Ctl(Of CheckBox)(page, "cbMultiTab").Checked = True
                    Ctl(Of CheckBox)(page, "cbDualMode").Checked = True
@@ -149,21 +149,21 @@ Public Class SettingsTests
                    Ctl(Of CheckBox)(page, "cbDeleteHistory").Checked = True
                    Ctl(Of NumericUpDown)(page, "nud1").Value = 20
                    Ctl(Of RadioButton)(page, "rb2").Checked = True
-                   Assert.Equal({"True", "True", home, "Bing", "20", "False"}, {Node(4), Node(13), Node(5), Node(6), Node(8), Node(12)})
+                   Assert.Equal({"True", "True", home, "Yandex", "20", "False"}, {Node(4), Node(13), Node(5), Node(6), Node(8), Node(12)})
                    main.Dispose()
                End Sub)
         Bellanex.My.MySettings.Default.Reload()
         Ui.Run(Sub()
                    Dim main = Program.Start(keepData:=True)
                    Assert.Equal(home, main.tsNavigatorHomePage.Text)
-                   Assert.Equal("http://www.bing.com/search?q=", main.tsNavigatorSearchButton.ToolTipText)
+                   Assert.Equal("https://yandex.com/search/?text=", main.tsNavigatorSearchButton.ToolTipText)
                    Assert.Equal(TabAlignment.Bottom, main.tcCenter200.Alignment)
                    Assert.True(main.tcCenter200.Multiline)
                    Assert.False(main.scAllBrowser.Panel2Collapsed)
                    Program.Go(main.getCurrentBrowser(), StartPage)
                    Dim page = OpenSettings(main)
-                   Assert.Equal("Bing", Node(6))
-                   Assert.True(Ctl(Of RadioButton)(page, "rbS2").Checked)
+                   Assert.Equal("Yandex", Node(6))
+                   Assert.True(Ctl(Of RadioButton)(page, "rbS3").Checked)
                    Assert.Equal(home, Ctl(Of TextBox)(page, "txtUrlHome").Text)
                    For Each name As String In {"cbTabAlignment", "cbMultiTab", "cbDualMode", "cbScroll", "cbReadMode", "cbDeleteHistory"}
                        Assert.True(Ctl(Of CheckBox)(page, name).Checked, name)
@@ -509,6 +509,81 @@ Public Class SettingsTests
                        If Not child.HasExited Then child.Kill()
                    End Try
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsChangedByTheProgramAreKeptWhenItsWindowClosesIt()
+        ' The program as a child process (its close ends the process) on a French desktop: it takes
+        ' the desktop's language into its settings at start, and closing its last tab closes it.
+        Dim root As String = Path.Combine(Path.GetTempPath(), "bellanex-close-" & Guid.NewGuid().ToString("N"))
+        Dim start As New ProcessStartInfo("mono", "bellanex.exe") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        start.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(root, "config")
+        start.EnvironmentVariables("XDG_DATA_HOME") = Path.Combine(root, "data")
+        start.EnvironmentVariables("MONO_IOMAP") = "all"
+        start.EnvironmentVariables("LANG") = "fr_FR.UTF-8"
+        start.EnvironmentVariables("LC_ALL") = "fr_FR.UTF-8"
+        Dim child As Process = Process.Start(start)
+        Try
+            Dim page As String = Nothing
+            Assert.True(Ui.WaitFor(Function()
+                                       page = Run("xdotool", "search --onlyvisible --pid " & child.Id & " --name ""^BELLANEX 4$""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
+                                       Return page IsNot Nothing
+                                   End Function, 60), "No first tab.")
+            Threading.Thread.Sleep(1500)
+            Run("xdotool", "mousemove --window " & page & " 400 300 click 1 key ctrl+w")
+            Assert.True(child.WaitForExit(30000), "The program did not end.")
+            Dim config As String = Directory.GetFiles(root, "user.config", SearchOption.AllDirectories).Single()
+            Assert.Contains("<value>fr-FR</value>", File.ReadAllText(config))
+        Finally
+            If Not child.HasExited Then child.Kill()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnAcceptedCertificateStillHoldsAtTheNextStart()
+        ' An https server on this machine with a self-signed certificate.
+        Dim cert As New Security.Cryptography.X509Certificates.X509Certificate2(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "selfsigned.pfx"), "")
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim url As String = "https://127.0.0.1:" & CType(listener.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        Dim serve As New Threading.Thread(Sub()
+                                              Do
+                                                  Try
+                                                      Using client = listener.AcceptTcpClient(), ssl As New Net.Security.SslStream(client.GetStream())
+                                                          ssl.AuthenticateAsServer(cert)
+                                                          Dim request As New StreamReader(ssl)
+                                                          Do While request.ReadLine() <> ""
+                                                          Loop
+                                                          Dim page = Text.Encoding.UTF8.GetBytes("<html><head><title>Secure page</title></head><body>Secure text</body></html>")
+                                                          Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Type: text/html" & vbCrLf & "Content-Length: " & page.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                                                          ssl.Write(head)
+                                                          ssl.Write(page)
+                                                      End Using
+                                                  Catch ex As Net.Sockets.SocketException
+                                                      Return ' stopped
+                                                  Catch
+                                                  End Try
+                                              Loop
+                                          End Sub) With {.IsBackground = True}
+        serve.Start()
+        Dim child As Process = Nothing
+        Try
+            ' "Continue anyway?" Yes: the page loads.
+            Ui.Run(Sub()
+                       Dim main = Start()
+                       Using AnswerMessageBoxes("Yes")
+                           Program.Go(main.getCurrentBrowser(), url)
+                           Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().DocumentTitle = "Secure page"), "The page did not load.")
+                       End Using
+                   End Sub)
+            ' The next start (a process of its own, same data) opens the page without asking again.
+            child = Process.Start(New ProcessStartInfo("mono", "bellanex.exe " & url) With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
+            Ui.Run(Sub() Assert.True(Ui.WaitFor(Function() Run("xdotool", "search --onlyvisible --pid " & child.Id & " --name ""^Secure page""").Trim() <> "", 60), "The page did not load at the next start."))
+        Finally
+            If child IsNot Nothing AndAlso Not child.HasExited Then child.Kill()
+            listener.Stop()
+        End Try
     End Sub
 
     <Fact>
