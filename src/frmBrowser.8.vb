@@ -375,7 +375,7 @@ Partial Public Class frmBrowser
     Private Sub tsmOpenWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmOpenWindow.Click
         ' Starts a separate process of bellanex.exe from the current working directory, which can
         ' differ from the folder of the running executable.
-        Process.Start(Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
+        Process.Start(New ProcessStartInfo With {.FileName = Path.Combine(Environment.CurrentDirectory, "bellanex.exe"), .Arguments = """" & getLink & """"})
 
     End Sub
     Private Sub tsmAddGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAddGroup.Click

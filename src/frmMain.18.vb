@@ -575,7 +575,7 @@ Partial Public Class frmMain
   Private Sub tsmOpenWindow_Click(sender As System.Object, e As System.EventArgs) Handles tsmOpenWindow.Click
     ' The executable is resolved against the current working directory, not the folder this
     ' program was loaded from.
-    Process.Start(System.IO.Path.Combine(System.Environment.CurrentDirectory, "bellanex.exe"))
+    Process.Start(New ProcessStartInfo With {.FileName = System.IO.Path.Combine(System.Environment.CurrentDirectory, "bellanex.exe"), .Arguments = """" & getCurrentBrowser().StatusText & """"})
   End Sub
 
   ''tsmAddGroup

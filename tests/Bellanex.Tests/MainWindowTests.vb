@@ -405,6 +405,17 @@ Public Class MainWindowTests
                        Clipboard.Clear()
                        f.CopyLinkToolStripMenuItem1.PerformClick()
                        Assert.Equal(server.Url("b"), Clipboard.GetText())
+                       ' Open in new window: a new program is started with the link.
+                       Dim home As String = Path.GetDirectoryName(Environment.GetEnvironmentVariable("XDG_CONFIG_HOME"))
+                       f.tsmOpenWindow.PerformClick()
+                       Try
+                           Assert.True(WaitFor(Function() Programs(home).Count = 1))
+                           Assert.Contains(ControlChars.NullChar & server.Url("b") & ControlChars.NullChar, IO.File.ReadAllText("/proc/" & Programs(home)(0).Id & "/cmdline"))
+                       Finally
+                           For Each p In Programs(home)
+                               p.Kill()
+                           Next
+                       End Try
                    End Using
                End Sub)
     End Sub
