@@ -527,7 +527,7 @@ Partial Public Class frmMain
     Private Sub ReloadAllTabsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReloadAllTabsToolStripMenuItem.Click
         ' As with closing other tabs, the last tab page is left out.
         For index As Integer = 0 To tcCenter200.TabCount - 2
-            Dim browser As GeckoWebBrowser = CType(tcCenter200.TabPages(index).Controls(0), GeckoWebBrowser)
+            Dim browser As GeckoWebBrowser = TryCast(tcCenter200.TabPages(index).Controls(0), GeckoWebBrowser)
             If browser IsNot Nothing Then
                 browser.Reload()
             End If

@@ -219,6 +219,13 @@ Public Class MainWindowTests
                    Assert.True(WaitFor(Function() loads(1) = 1))
                    Ui.Pump(0.3)
                    Assert.Equal(0, loads(0))
+                   ' A settings tab (the start page's "Show settings") holds no browser: it is passed over.
+                   Dim view = CType(Browser(tc, 1).Controls(0), RichTextBox)
+                   Dim at As Point = view.GetPositionFromCharIndex(view.Text.IndexOf("Show settings") + 1) + New Size(1, 2)
+                   For Each name As String In {"OnMouseDown", "OnMouseUp"}
+                       GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, {New MouseEventArgs(MouseButtons.Left, 1, at.X, at.Y, 0)})
+                   Next
+                   Assert.StartsWith("bellanex:", tc.SelectedTab.Text)
                    main.ReloadAllTabsToolStripMenuItem.PerformClick()
                    Assert.True(WaitFor(Function() loads(0) = 1 AndAlso loads(1) = 2))
                End Sub)
