@@ -386,6 +386,7 @@ Partial Public Class frmMain
     Private Sub tsClose_Click(sender As Object, e As EventArgs) Handles tsClose.Click
         Me.scAllBrowser.Panel2Collapsed = True
         Me.rtb1.Clear()
+        My.Settings.SelectedTabControl = "Center"
     End Sub
     Private Sub RecargarToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles RecargarToolStripMenuItem1.Click
         If getCurrentBrowserSide() IsNot Nothing Then

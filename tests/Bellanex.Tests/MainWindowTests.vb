@@ -235,6 +235,7 @@ Public Class MainWindowTests
     Public Sub OpenAndCloseTheSidePane()
         Ui.Run(Sub()
                    Dim main = Program.Start()
+                   main.addNewTab()
                    Assert.True(main.scAllBrowser.Panel2Collapsed)
                    main.NuevaVentanaAbajoToolStripMenuItem.PerformClick()
                    Assert.False(main.scAllBrowser.Panel2Collapsed)
@@ -244,6 +245,12 @@ Public Class MainWindowTests
                    Assert.NotNull(main.getCurrentBrowserSide().Document.GetElementById("fav47"))
                    Part(Of ToolStripItem)(main, "tsClose").PerformClick()
                    Assert.True(main.scAllBrowser.Panel2Collapsed)
+                   ' The close button's "Close current" then closes the centre tab, not the hidden side one.
+                   Using New Answer(Function(f) TypeOf f Is Bellanex.frmCloseAllTab, Sub(f) CType(f, Bellanex.frmCloseAllTab).btnCloseCurrent.PerformClick())
+                       main.btnTclose.PerformClick()
+                   End Using
+                   Assert.Equal(2, main.tcCenter200.TabCount)
+                   Assert.Equal(2, main.tcSide200.TabCount)
                End Sub)
     End Sub
 
