@@ -402,14 +402,14 @@ Partial Public Class frmMain
 
     ''Add a new tab by the History
     Public Sub addNewSilentTab(url As String)
-        ' The page is added without being selected or wired to handlers, so the tab already in
-        ' front stays in front.
+        ' The page is added without being selected, so the tab already in front stays in front.
         Dim tl As New Task(Sub()
                                Dim frmBrw As New frmBrowser()
                                frmBrw.NewTab.BorderStyle = BorderStyle.None
                                frmBrw.g1.Name = "gwb"
                                tcCenter200.TabPages.Insert(tcCenter200.TabCount - 1, frmBrw.NewTab)
                                frmBrw.g1.Navigate(url)
+                               frmBrw.all_handler(frmBrw.g1)
                            End Sub)
         tl.RunSynchronously()
         tl.Wait(100)

@@ -166,6 +166,10 @@ Public Class MainWindowTests
                        Assert.Equal(0, tc.SelectedIndex)
                        Assert.True(WaitFor(Function() Program.Loaded(Browser(tc, 1))))
                        Assert.Equal(server.Url("a"), Browser(tc, 1).Url.ToString())
+                       ' The copy's caption and address bar follow its page.
+                       Application.DoEvents()
+                       Assert.Equal("Page A", tc.TabPages(1).Text.Trim())
+                       Assert.Equal("Page A", Tab(tc, 1).txtUrl.Text)
                        Part(Of ToolStripItem)(main, "msSideDuplicateTab").PerformClick()
                        Assert.Equal(4, tc.TabCount)
                        Assert.Equal(2, tc.SelectedIndex)
