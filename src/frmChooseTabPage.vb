@@ -223,6 +223,7 @@ Public Class frmChooseTabPage
         btnCapture.Visible = False
         btnSource.Visible = True
         btnCopy.Visible = False
+        btnSetHomePage.Visible = False
         Me.ShowDialog()
     End Sub
 

@@ -531,7 +531,19 @@ Public Class SettingsTests
                    Ctl(Of Button)(page, "btnBookmarks").PerformClick()
                    WhenShown(Of Bellanex.frmAddSitesGroup)(Sub(f) shown.Add("groups"))
                    Ctl(Of Button)(page, "btnGroups").PerformClick()
-                   Assert.True(Ui.WaitFor(Function() shown.Count = 3), String.Join(", ", shown))
+                   ' Source code: the button the user finds at the dialog's button spot shows the chosen tab's source.
+                   WhenShown(Of Bellanex.frmChooseTabPage)(Sub(f)
+                                                               Dim at As Point = f.btnSource.Location + New Size(5, 5)
+                                                               Assert.Same(f.btnSource, f.GetChildAtPoint(at, GetChildAtPointSkip.Invisible))
+                                                               DirectCast(f.pnTabPages.Controls(0), RadioButton).Checked = True
+                                                               f.btnSource.PerformClick()
+                                                               shown.Add("source")
+                                                           End Sub)
+                   Ctl(Of Button)(page, "btnSource").PerformClick()
+                   Assert.True(Ui.WaitFor(Function() shown.Count = 4), String.Join(", ", shown))
+                   Dim source = Bellanex.My.MyProject.Forms.frmSourceUrl
+                   Assert.True(source.Visible)
+                   Assert.Equal(DirectCast(main.tcCenter200.TabPages(0).Controls(0), Gecko.GeckoWebBrowser).Url, source.GeckoSource.Url)
                    main.Dispose()
                End Sub)
     End Sub
