@@ -763,6 +763,7 @@ Partial Public Class frmMain
         End If
 
         Dim cook As New frmCookieViewer
+        cook.getSecurityInfo(My.Settings.CurrentGecko)
         cook.ShowDialog()
     End Sub
 

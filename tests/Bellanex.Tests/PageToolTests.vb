@@ -386,6 +386,16 @@ Public Class PageToolTests
                            Click(main, "msSideSecurityInfo")
                        End Using
                        Assert.Equal({"two.html", "two.html", "big.html"}, listed)
+
+                       ' Tools, Cookies Explorer: a viewer of its own, about the same page.
+                       Dim texts As String() = Nothing
+                       Using New Answer(Function(f) TypeOf f Is frmCookieViewer AndAlso f IsNot viewer, Sub(f)
+                                                                                                        texts = {DirectCast(f, frmCookieViewer).lblHostName.Text, DirectCast(f, frmCookieViewer).lblEncrypt.Text}
+                                                                                                        f.Close()
+                                                                                                    End Sub)
+                           Click(main, "msSideCookiesExplorer")
+                       End Using
+                       Assert.Equal({"127.0.0.1", "Your connection to the server is unencrypted"}, texts)
                    End Using
                End Sub)
     End Sub
