@@ -49,16 +49,16 @@ Public Class frmFindWordOnBody
                 lblFoundCount.Text = t1 & " " & count & " " & t2
 
                 If My.Settings.SelectedTabControl = "Center" Then
-                    ' Replace is case-sensitive and runs on the text between the tags of the body
+                    ' Replace follows "Match case" and runs on the text between the tags of the body
                     ' content, and the result is written back as the body content, so earlier
                     ' highlights stay in the page.
                     Dim sbHaystack As New StringBuilder(frmMain.getCurrentBrowser.Document.Body.InnerHtml)
-                    Dim sNeedle As String = "<span style='background-color: rgb(255, 255, 0);'>" & txtSearchWord.Text & "</span>"
-                    frmMain.getCurrentBrowser.Document.Body.InnerHtml = Regex.Replace(sbHaystack.ToString, "(?<=^|>)[^<]+", Function(m) m.Value.Replace(txtSearchWord.Text, sNeedle))
+                    Dim sNeedle As String = "<span style='background-color: rgb(255, 255, 0);'>$0</span>"
+                    frmMain.getCurrentBrowser.Document.Body.InnerHtml = Regex.Replace(sbHaystack.ToString, "(?<=^|>)[^<]+", Function(m) Regex.Replace(m.Value, Regex.Escape(txtSearchWord.Text), sNeedle, If(cb1.Checked, RegexOptions.None, RegexOptions.IgnoreCase)))
                 Else
                     Dim sbHaystack As New StringBuilder(frmMain.getCurrentBrowserSide.Document.Body.InnerHtml)
-                    Dim sNeedle As String = "<span style='background-color: rgb(255, 255, 0);'>" & txtSearchWord.Text & "</span>"
-                    frmMain.getCurrentBrowserSide.Document.Body.InnerHtml = Regex.Replace(sbHaystack.ToString, "(?<=^|>)[^<]+", Function(m) m.Value.Replace(txtSearchWord.Text, sNeedle))
+                    Dim sNeedle As String = "<span style='background-color: rgb(255, 255, 0);'>$0</span>"
+                    frmMain.getCurrentBrowserSide.Document.Body.InnerHtml = Regex.Replace(sbHaystack.ToString, "(?<=^|>)[^<]+", Function(m) Regex.Replace(m.Value, Regex.Escape(txtSearchWord.Text), sNeedle, If(cb1.Checked, RegexOptions.None, RegexOptions.IgnoreCase)))
                 End If
 
                 ' Clearing the box readies it for the next search.
@@ -81,7 +81,7 @@ Public Class frmFindWordOnBody
         Dim result As New List(Of Integer)
 
         While index >= 0
-            index = haystack.IndexOf(needle, If(result.Count = 0, 0, index + needle.Length))
+            index = haystack.IndexOf(needle, If(result.Count = 0, 0, index + needle.Length), If(cb1.Checked, StringComparison.CurrentCulture, StringComparison.CurrentCultureIgnoreCase))
 
             If index >= 0 Then
                 result.Add(index)

@@ -117,7 +117,13 @@ Public Class PageToolTests
                        Open(server, main)
                        main.SearchWordToolStripMenuItem.PerformClick()
                        Dim find = Shown(Of frmFindWordOnBody)()
-                       find.txtSearchWord.Text = "apple"
+                       find.cb1.Checked = True
+                       find.txtSearchWord.Text = "Apple"
+                       find.btnSearch.PerformClick()
+                       Assert.Equal("Found word: 0 times", find.lblFoundCount.Text)
+                       ' Without "Match case" the word is found whatever its case.
+                       find.cb1.Checked = False
+                       find.txtSearchWord.Text = "Apple"
                        find.btnSearch.PerformClick()
                        Assert.Equal("Found word: 2 times", find.lblFoundCount.Text)
                        Dim body = main.getCurrentBrowser().Document.Body
