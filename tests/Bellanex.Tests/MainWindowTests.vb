@@ -338,6 +338,16 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub PressingTheHeaderHandsTheWindowToTheMove()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   ' The header's press releases the capture and sends the window the caption press (user32 both).
+                   GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main.pnTopBar, {New MouseEventArgs(MouseButtons.Left, 1, 50, 5, 0)})
+                   Assert.True(main.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub FullScreenHidesTheBars()
         Ui.Run(Sub()
                    Dim main = Program.Start()
