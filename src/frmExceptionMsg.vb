@@ -68,7 +68,7 @@ Public Class frmExceptionMsg
     End Sub
 
     Private Sub btnClose_Click_1(sender As Object, e As EventArgs) Handles btnClose.Click
-        System.Windows.Forms.Application.ExitThread()
+        System.Windows.Forms.Application.Exit()
     End Sub
 
     Private Sub frmExceptionMsg_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

@@ -187,7 +187,6 @@ Partial Class MyApplication
         ' Runs for exceptions on any thread, but the process still ends after this handler
         ' returns.
         AddHandler AppDomain.CurrentDomain.UnhandledException, AddressOf AppDomain_UnhandledException
-        AddHandler System.Windows.Forms.Application.ThreadException, AddressOf app_ThreadException
     End Sub
 
     Friend Sub printFrm(ByVal frm As Form)

@@ -514,6 +514,26 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub AnErrorShowsOneMessageWhoseCloseSafelyEndsTheProgram()
+        Ui.Run(Sub()
+                   Start()
+                   Ui.AnswersErrors = True
+                   Dim ended As Integer = 0
+                   Using shown As New Answer(Function(f) TypeOf f Is Bellanex.frmExceptionMsg, Sub(f)
+                                                                                            DirectCast(f, Bellanex.frmExceptionMsg).btnClose.PerformClick()
+                                                                                            ended = Program.Closings.Count
+                                                                                            f.Close()
+                                                                                        End Sub)
+                       ' An error that reaches the UI thread's message loop.
+                       Application.OnThreadException(New InvalidOperationException("Broken step"))
+                       Ui.Pump(1)
+                       Assert.Single(shown.Seen)
+                   End Using
+                   Assert.Equal(1, ended)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MediaPageOpensTheProgramsTools()
         Ui.Run(Sub()
                    Dim main = Start()

@@ -13,6 +13,8 @@ Friend Module Ui
     Private ReadOnly errors As New List(Of String)
     Private watchdog As System.Windows.Forms.Timer
     Private uiFailure As String
+    ''' <summary>Set by a test that answers the program's error message itself (the watchdog leaves it); each Run clears it.</summary>
+    Public AnswersErrors As Boolean
 
     ''' <summary>Starts the UI thread that runs the queued test bodies.</summary>
     Private Function NewUiThread() As Thread
@@ -29,7 +31,7 @@ Friend Module Ui
                                       AddHandler watchdog.Tick, Sub()
                                                                     pump.BeginInvoke(New MethodInvoker(Sub()
                                                                                                        End Sub))
-                                                                    Dim shown = Application.OpenForms.OfType(Of Bellanex.frmExceptionMsg)().ToList()
+                                                                    Dim shown = Application.OpenForms.OfType(Of Bellanex.frmExceptionMsg)().Where(Function(x) Not AnswersErrors).ToList()
                                                                     For Each f As Bellanex.frmExceptionMsg In shown
                                                                         errors.Add(Bellanex.My.MySettings.Default.ErrorEvent_Log)
                                                                         f.DialogResult = DialogResult.Cancel
@@ -69,6 +71,7 @@ Friend Module Ui
         Dim done As New ManualResetEventSlim()
         work.Add(Sub()
                      errors.Clear()
+                     AnswersErrors = False
                      Try
                          body()
                      Catch ex As Exception
