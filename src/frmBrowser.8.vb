@@ -16,8 +16,8 @@ Partial Public Class frmBrowser
 
             Select Case e.KeyCode
 
-                ' Navigation and deletion keys never start a search.
-                Case Keys.Back, Keys.Left, Keys.Up, Keys.Delete, Keys.Right, Keys.Down
+                ' Navigation and deletion keys, Enter and Escape never start a search.
+                Case Keys.Back, Keys.Left, Keys.Up, Keys.Delete, Keys.Right, Keys.Down, Keys.Enter, Keys.Escape
 
                     Exit Sub
 
@@ -49,7 +49,13 @@ Partial Public Class frmBrowser
             End If
 
             frmOnlineSearch.Width = pnBar.Width
+            ' Showing the popup gives its list the focus: the bar takes it back at once, its caret
+            ' where it was (a refocused bar whose text was set in code selects it all), so the
+            ' next keys go on in the bar.
+            Dim caret As Integer = txtUrl.SelectionStart
             frmOnlineSearch.Show()
+            txtUrl.Focus()
+            txtUrl.SelectionStart = caret
             bw1.RunWorkerAsync()
         Catch ex As Exception
 

@@ -44,10 +44,21 @@ Public Class MainWindowTests
         RemoveHandler b.DocumentCompleted, h
     End Sub
 
-    ''' <summary>Types text in a tab's URL bar and presses Enter there.</summary>
+    ''' <summary>Types text in a tab's URL bar and presses Enter there; the key comes up once the page is there.</summary>
     Private Shared Sub Enter(f As Bellanex.frmBrowser, text As String)
         f.txtUrl.Text = text
         Await(f.g1, Sub() f.txtUrl.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.txtUrl, {New KeyEventArgs(Keys.Enter)}))
+        f.txtUrl.GetType().GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.txtUrl, {New KeyEventArgs(Keys.Enter)})
+        ' The suggestions do not open again for the loaded page's title.
+        Assert.False(Bellanex.My.MyProject.Forms.frmOnlineSearch.Visible)
+    End Sub
+
+    ''' <summary>Runs xdotool (the user's keys and clicks on the display) while the program goes on.</summary>
+    Private Shared Sub Xdotool(args As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False})
+            Assert.True(WaitFor(Function() p.HasExited, 30))
+        End Using
+        Ui.Pump(0.5)
     End Sub
 
     ''' <summary>Answers the next file dialog with the given path.</summary>
@@ -281,6 +292,25 @@ Public Class MainWindowTests
                    bing.PerformClick()
                    Enter(f, "blue fish")
                    Assert.Equal(bing.ToolTipText & "blue%20fish", f.g1.Url.AbsoluteUri)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TypingInTheUrlBarKeepsEveryKeyWhileTheSuggestionsShow()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim f = Tab(main.tcCenter200, 0)
+                   Using server As New TestServer()
+                       server.Add("a", "text/html", Page("Page A", "a"))
+                       Program.Go(f.g1, server.Url("a"))
+                   End Using
+                   ' The user clicks into the bar, clears it and types at about ten keys a second.
+                   Dim at As Point = f.txtUrl.PointToScreen(New Point(f.txtUrl.Width \ 2, f.txtUrl.Height \ 2))
+                   Xdotool("mousemove " & at.X & " " & at.Y & " click 1")
+                   Xdotool("key ctrl+a BackSpace")
+                   Xdotool("type --delay 100 ""blue fish""")
+                   Assert.True(Bellanex.My.MyProject.Forms.frmOnlineSearch.Visible)
+                   Assert.Equal("blue fish", f.txtUrl.Text)
                End Sub)
     End Sub
 
