@@ -215,18 +215,19 @@ Public Class frmOnlineSearch
         End If
     End Function
 
+    ' Mono's ListView goes on with its items after the key or mouse event: the popup is hidden
+    ' first (so that the page's navigation does not close it) and closed once that has returned.
     Private Sub lv1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lv1.KeyDown
         If e.KeyCode = Keys.Enter Then
             For Each lvItem As ListViewItem In lv1.SelectedItems
                 If Not IsValidUrl(lvItem.SubItems(1).Text) Then Exit Sub
+                Hide()
                 If My.Settings.SelectedTabControl = "Center" Then
                     frmBrowser.getCurrentBrowser(frmMain.tcCenter200).Navigate(lvItem.SubItems(1).Text)
-                    Me.Close()
-                    Me.Dispose()
+                    BeginInvoke(New MethodInvoker(AddressOf Close))
                 Else
                     frmBrowser.getCurrentBrowser(frmMain.tcSide200).Navigate(lvItem.SubItems(1).Text)
-                    Me.Close()
-                    Me.Dispose()
+                    BeginInvoke(New MethodInvoker(AddressOf Close))
                 End If
             Next
         ElseIf e.KeyCode = Keys.Escape Then
@@ -238,14 +239,13 @@ Public Class frmOnlineSearch
         If e.Clicks = 2 Then
             For Each item As ListViewItem In lv1.SelectedItems
                 If Not IsValidUrl(item.SubItems(1).Text) Then Exit Sub
+                Hide()
                 If My.Settings.SelectedTabControl = "Center" Then
                     frmBrowser.getCurrentBrowser(frmMain.tcCenter200).Navigate(item.SubItems(1).Text)
-                    Me.Close()
-                    Me.Dispose()
+                    BeginInvoke(New MethodInvoker(AddressOf Close))
                 Else
                     frmBrowser.getCurrentBrowser(frmMain.tcSide200).Navigate(item.SubItems(1).Text)
-                    Me.Close()
-                    Me.Dispose()
+                    BeginInvoke(New MethodInvoker(AddressOf Close))
                 End If
             Next
         End If

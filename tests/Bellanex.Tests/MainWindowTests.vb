@@ -315,6 +315,32 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub DoubleClickingASuggestionOpensIt()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim f = Tab(main.tcCenter200, 0)
+                   Using server As New TestServer()
+                       server.Add("a", "text/html", Page("Page A", "a"))
+                       server.Add("b", "text/html", Page("Page B", "b"))
+                       Program.Go(f.g1, server.Url("a"))
+                       Program.Go(f.g1, server.Url("b"))
+                       ' Typing shows the suggestions, the visited page A among them.
+                       Dim at As Point = f.txtUrl.PointToScreen(New Point(f.txtUrl.Width \ 2, f.txtUrl.Height \ 2))
+                       Xdotool("mousemove " & at.X & " " & at.Y & " click 1")
+                       Xdotool("key ctrl+a BackSpace")
+                       Xdotool("type --delay 100 page")
+                       Dim list As ListView = Bellanex.My.MyProject.Forms.frmOnlineSearch.lv1
+                       Dim item As ListViewItem = list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "Page A")
+                       at = list.PointToScreen(item.Bounds.Location + New Size(5, 5))
+                       Await(f.g1, Sub() Xdotool("mousemove " & at.X & " " & at.Y & " click --repeat 2 --delay 80 1"))
+                       Assert.Equal(server.Url("a"), f.g1.Url.ToString())
+                       Ui.Pump(1)
+                       Assert.False(Bellanex.My.MyProject.Forms.frmOnlineSearch.Visible)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BackForwardStopAndHome()
         Ui.Run(Sub()
                    Dim main = Program.Start()
