@@ -25,7 +25,7 @@ Namespace Gecko
             "h1", "h2", "h3", "h4", "h5", "h6", "header", "hr", "li", "main", "nav", "ol", "p", "pre", "section", "table", "tr", "ul"}
         Private Shared ReadOnly Hidden As New HashSet(Of String) From {"head", "script", "style", "noscript", "template", "iframe", "object"}
 
-        Private ReadOnly _view As New RichTextBox With {
+        Private ReadOnly _view As New PageView With {
             .ReadOnly = True, .Dock = DockStyle.Fill, .BorderStyle = BorderStyle.None,
             .BackColor = SystemColors.Window, .DetectUrls = False, .HideSelection = False}
         Private ReadOnly _baseFont As Font
@@ -559,6 +559,19 @@ Namespace Gecko
             End If
             MyBase.Dispose(disposing)
         End Sub
+
+        ''' <summary>
+        ''' The text view. A right click is the page's (DomContextMenu, then the control's menu unless a
+        ''' handler took it): the view does not pass it on to the control's ContextMenuStrip as well.
+        ''' </summary>
+        Private Class PageView
+            Inherits RichTextBox
+
+            Protected Overrides Sub WndProc(ByRef m As Message)
+                If m.Msg = &H7B Then Return ' WM_CONTEXTMENU
+                MyBase.WndProc(m)
+            End Sub
+        End Class
 
         ''' <summary>The browser's docshell, content viewer and markup viewer in one.</summary>
         Private Class DocShell
