@@ -13,6 +13,7 @@ Namespace Gecko
         Friend Shared Cookies As New CookieContainer()
 
         Private Shared ReadOnly PageExtensions As String() = {".html", ".htm", ".txt", ".xml"}
+        Private Shared ReadOnly ImageExtensions As String() = {".png", ".jpg", ".jpeg", ".gif", ".bmp", ".ico", ".svg", ".webp"}
 
         Public Uri As Uri               ' the address asked for; after redirects, the final one
         Public Html As String           ' the loaded text (preset for LoadHtml)
@@ -42,6 +43,8 @@ Namespace Gecko
                         Dim path = Uri.LocalPath
                         If Not File.Exists(path) Then
                             ErrorText = "The file " & path & " cannot be found."
+                        ElseIf ImageExtensions.Contains(IO.Path.GetExtension(path).ToLowerInvariant()) Then
+                            Html = ImagePage()
                         ElseIf Not PageExtensions.Contains(IO.Path.GetExtension(path).ToLowerInvariant()) Then
                             DownloadName = IO.Path.GetFileName(path)
                         Else
@@ -81,6 +84,10 @@ Namespace Gecko
                 Uri = response.ResponseUri
                 Dim type = If(response.ContentType, "").ToLowerInvariant()
                 Dim disposition = If(response.Headers("Content-Disposition"), "")
+                If type.StartsWith("image/") AndAlso Not disposition.ToLowerInvariant().Contains("attachment") Then
+                    Html = ImagePage()
+                    Return
+                End If
                 If disposition.ToLowerInvariant().Contains("attachment") OrElse
                    Not (type = "" OrElse {"html", "xml", "text", "json", "javascript"}.Any(Function(t) type.Contains(t))) Then
                     DownloadName = FileName(disposition, Uri)
@@ -98,6 +105,13 @@ Namespace Gecko
                 End Using
             End Using
         End Sub
+
+        ''' <summary>An image address is shown as the engine shows it: a page holding that one image, titled after its file.</summary>
+        Private Function ImagePage() As String
+            Dim name = WebUtility.HtmlEncode(FileName("", Uri))
+            Return "<html><head><title>" & name & "</title></head><body><img src=""" & WebUtility.HtmlEncode(Uri.AbsoluteUri) &
+                   """ alt=""" & name & """></body></html>"
+        End Function
 
         ''' <summary>A request with the shared cookies, the proxy preferences and the certificate check.</summary>
         Private Shared Function Prepare(uri As Uri, load As PageLoad) As HttpWebRequest

@@ -550,6 +550,15 @@ Public Class PageToolTests
                        Using saved As New Bitmap(file)
                            Assert.Equal(Color.Red.ToArgb(), saved.GetPixel(1, 1).ToArgb())
                        End Using
+                       ' Open picture: a new tab shows the picture's address as a page holding that picture.
+                       Using downloads As New Answer(Function(f) TypeOf f Is frmNdownload, Sub(f) f.Close())
+                           tab.openPicture.PerformClick()
+                           Dim shown = main.getCurrentBrowser()
+                           Assert.True(Ui.WaitFor(Function() Program.Loaded(shown)))
+                           Assert.Equal("pic.png", shown.DocumentTitle)
+                           Assert.Equal(server.Url("pic.png"), shown.Document.Images.Single().GetAttribute("src"))
+                           Assert.Empty(downloads.Seen)
+                       End Using
                    End Using
                End Sub)
     End Sub
