@@ -16,8 +16,8 @@ Partial Public Class frmBrowser
 
             Select Case e.KeyCode
 
-                ' Navigation and deletion keys never start a search.
-                Case Keys.Back, Keys.Left, Keys.Up, Keys.Delete, Keys.Right, Keys.Down
+                ' Navigation and deletion keys, Enter and Escape never start a search.
+                Case Keys.Back, Keys.Left, Keys.Up, Keys.Delete, Keys.Right, Keys.Down, Keys.Enter, Keys.Escape
 
                     Exit Sub
 
@@ -49,7 +49,13 @@ Partial Public Class frmBrowser
             End If
 
             frmOnlineSearch.Width = pnBar.Width
+            ' Showing the popup gives its list the focus: the bar takes it back at once, its caret
+            ' where it was (a refocused bar whose text was set in code selects it all), so the
+            ' next keys go on in the bar.
+            Dim caret As Integer = txtUrl.SelectionStart
             frmOnlineSearch.Show()
+            txtUrl.Focus()
+            txtUrl.SelectionStart = caret
             bw1.RunWorkerAsync()
         Catch ex As Exception
 
@@ -375,7 +381,7 @@ Partial Public Class frmBrowser
     Private Sub tsmOpenWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmOpenWindow.Click
         ' Starts a separate process of bellanex.exe from the current working directory, which can
         ' differ from the folder of the running executable.
-        Process.Start(Path.Combine(Environment.CurrentDirectory, "bellanex.exe"))
+        Process.Start(New ProcessStartInfo With {.FileName = Path.Combine(Environment.CurrentDirectory, "bellanex.exe"), .Arguments = """" & getLink & """"})
 
     End Sub
     Private Sub tsmAddGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAddGroup.Click

@@ -43,10 +43,21 @@ Public Class MainWindowTests
         RemoveHandler b.DocumentCompleted, h
     End Sub
 
-    ''' <summary>Types text in a tab's URL bar and presses Enter there.</summary>
+    ''' <summary>Types text in a tab's URL bar and presses Enter there; the key comes up once the page is there.</summary>
     Private Shared Sub Enter(f As Bellanex.frmBrowser, text As String)
         f.txtUrl.Text = text
         Await(f.g1, Sub() f.txtUrl.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.txtUrl, {New KeyEventArgs(Keys.Enter)}))
+        f.txtUrl.GetType().GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.txtUrl, {New KeyEventArgs(Keys.Enter)})
+        ' The suggestions do not open again for the loaded page's title.
+        Assert.False(Bellanex.My.MyProject.Forms.frmOnlineSearch.Visible)
+    End Sub
+
+    ''' <summary>Runs xdotool (the user's keys and clicks on the display) while the program goes on.</summary>
+    Private Shared Sub Xdotool(args As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False})
+            Assert.True(WaitFor(Function() p.HasExited, 30))
+        End Using
+        Ui.Pump(0.5)
     End Sub
 
     ''' <summary>Answers the next file dialog with the given path.</summary>
@@ -140,6 +151,10 @@ Public Class MainWindowTests
                        Assert.Equal(0, tc.SelectedIndex)
                        Assert.True(WaitFor(Function() Program.Loaded(Browser(tc, 1))))
                        Assert.Equal(server.Url("a"), Browser(tc, 1).Url.ToString())
+                       ' The copy's caption and address bar follow its page.
+                       Application.DoEvents()
+                       Assert.Equal("Page A", tc.TabPages(1).Text.Trim())
+                       Assert.Equal("Page A", Tab(tc, 1).txtUrl.Text)
                        Part(Of ToolStripItem)(main, "msSideDuplicateTab").PerformClick()
                        Assert.Equal(4, tc.TabCount)
                        Assert.Equal(2, tc.SelectedIndex)
@@ -193,6 +208,13 @@ Public Class MainWindowTests
                    Assert.True(WaitFor(Function() loads(1) = 1))
                    Ui.Pump(0.3)
                    Assert.Equal(0, loads(0))
+                   ' A settings tab (the start page's "Show settings") holds no browser: it is passed over.
+                   Dim view = CType(Browser(tc, 1).Controls(0), RichTextBox)
+                   Dim at As Point = view.GetPositionFromCharIndex(view.Text.IndexOf("Show settings") + 1) + New Size(1, 2)
+                   For Each name As String In {"OnMouseDown", "OnMouseUp"}
+                       GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, {New MouseEventArgs(MouseButtons.Left, 1, at.X, at.Y, 0)})
+                   Next
+                   Assert.StartsWith("bellanex:", tc.SelectedTab.Text)
                    main.ReloadAllTabsToolStripMenuItem.PerformClick()
                    Assert.True(WaitFor(Function() loads(0) = 1 AndAlso loads(1) = 2))
                End Sub)
@@ -202,6 +224,7 @@ Public Class MainWindowTests
     Public Sub OpenAndCloseTheSidePane()
         Ui.Run(Sub()
                    Dim main = Program.Start()
+                   main.addNewTab()
                    Assert.True(main.scAllBrowser.Panel2Collapsed)
                    main.NuevaVentanaAbajoToolStripMenuItem.PerformClick()
                    Assert.False(main.scAllBrowser.Panel2Collapsed)
@@ -216,6 +239,12 @@ Public Class MainWindowTests
                    Assert.True(WaitFor(Function() Program.Loaded(Browser(side, 1))))
                    Part(Of ToolStripItem)(main, "tsClose").PerformClick()
                    Assert.True(main.scAllBrowser.Panel2Collapsed)
+                   ' The close button's "Close current" then closes the centre tab, not the hidden side one.
+                   Using New Answer(Function(f) TypeOf f Is Bellanex.frmCloseAllTab, Sub(f) CType(f, Bellanex.frmCloseAllTab).btnCloseCurrent.PerformClick())
+                       main.btnTclose.PerformClick()
+                   End Using
+                   Assert.Equal(2, main.tcCenter200.TabCount)
+                   Assert.Equal(2, main.tcSide200.TabCount)
                End Sub)
     End Sub
 
@@ -246,6 +275,51 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub TypingInTheUrlBarKeepsEveryKeyWhileTheSuggestionsShow()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim f = Tab(main.tcCenter200, 0)
+                   Using server As New TestServer()
+                       server.Add("a", "text/html", Page("Page A", "a"))
+                       Program.Go(f.g1, server.Url("a"))
+                   End Using
+                   ' The user clicks into the bar, clears it and types at about ten keys a second.
+                   Dim at As Point = f.txtUrl.PointToScreen(New Point(f.txtUrl.Width \ 2, f.txtUrl.Height \ 2))
+                   Xdotool("mousemove " & at.X & " " & at.Y & " click 1")
+                   Xdotool("key ctrl+a BackSpace")
+                   Xdotool("type --delay 100 ""blue fish""")
+                   Assert.True(Bellanex.My.MyProject.Forms.frmOnlineSearch.Visible)
+                   Assert.Equal("blue fish", f.txtUrl.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickingASuggestionOpensIt()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   Dim f = Tab(main.tcCenter200, 0)
+                   Using server As New TestServer()
+                       server.Add("a", "text/html", Page("Page A", "a"))
+                       server.Add("b", "text/html", Page("Page B", "b"))
+                       Program.Go(f.g1, server.Url("a"))
+                       Program.Go(f.g1, server.Url("b"))
+                       ' Typing shows the suggestions, the visited page A among them.
+                       Dim at As Point = f.txtUrl.PointToScreen(New Point(f.txtUrl.Width \ 2, f.txtUrl.Height \ 2))
+                       Xdotool("mousemove " & at.X & " " & at.Y & " click 1")
+                       Xdotool("key ctrl+a BackSpace")
+                       Xdotool("type --delay 100 page")
+                       Dim list As ListView = Bellanex.My.MyProject.Forms.frmOnlineSearch.lv1
+                       Dim item As ListViewItem = list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "Page A")
+                       at = list.PointToScreen(item.Bounds.Location + New Size(5, 5))
+                       Await(f.g1, Sub() Xdotool("mousemove " & at.X & " " & at.Y & " click --repeat 2 --delay 80 1"))
+                       Assert.Equal(server.Url("a"), f.g1.Url.ToString())
+                       Ui.Pump(1)
+                       Assert.False(Bellanex.My.MyProject.Forms.frmOnlineSearch.Visible)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ShowAndHideTheBarsKeptForTheNextStart()
         Ui.Run(Sub()
                    Dim main = Program.Start()
@@ -271,6 +345,16 @@ Public Class MainWindowTests
                    Next
                    doc.Load(Data.Sys("settings.xml"))
                    Assert.Equal("False", doc.DocumentElement.ChildNodes(0).Attributes(0).Value)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PressingTheHeaderHandsTheWindowToTheMove()
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   ' The header's press releases the capture and sends the window the caption press (user32 both).
+                   GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main.pnTopBar, {New MouseEventArgs(MouseButtons.Left, 1, 50, 5, 0)})
+                   Assert.True(main.Visible)
                End Sub)
     End Sub
 
@@ -339,18 +423,17 @@ Public Class MainWindowTests
                    Dim tc = main.tcCenter200
                    Dim f = Tab(tc, 0)
                    Using server As New TestServer()
-                       server.Add("a", "text/html", Page("Page A", "<a href=""b"">to page b</a>"))
+                       server.Add("a", "text/html", Page("Page A", "A few words first (the window starts a little left of the screen), then <a href=""b"">to page b</a>"))
                        server.Add("b", "text/html", Page("Page B", "b"))
                        Program.Go(f.g1, server.Url("a"))
-                       ' The pointer over the link, then the right button there.
+                       ' The pointer over the link, then the right button there: the link's menu shows, not the page's as well.
                        Dim view = CType(f.g1.Controls(0), RichTextBox)
-                       Dim at As Point = view.GetPositionFromCharIndex(view.Text.IndexOf("to page b") + 2) + New Size(1, 3)
-                       Dim raise = Sub(name As String, b As MouseButtons) GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, {New MouseEventArgs(b, 1, at.X, at.Y, 0)})
-                       raise("OnMouseMove", MouseButtons.None)
+                       Dim at As Point = view.PointToScreen(view.GetPositionFromCharIndex(view.Text.IndexOf("to page b") + 2) + New Size(1, 3))
+                       Xdotool("mousemove " & at.X & " " & at.Y)
                        Assert.Equal(server.Url("b"), f.g1.StatusText)
-                       raise("OnMouseDown", MouseButtons.Right)
-                       raise("OnMouseUp", MouseButtons.Right)
+                       Xdotool("click 3")
                        Assert.True(f.menuLinksCenter.Visible)
+                       Assert.False(f.menNoLinksCenter.Visible)
                        f.tsmOpenNew.PerformClick()
                        f.menuLinksCenter.Close()
                        Assert.Equal(3, tc.TabCount)
@@ -360,6 +443,17 @@ Public Class MainWindowTests
                        Clipboard.Clear()
                        f.CopyLinkToolStripMenuItem1.PerformClick()
                        Assert.Equal(server.Url("b"), Clipboard.GetText())
+                       ' Open in new window: a new program is started with the link.
+                       Dim home As String = Path.GetDirectoryName(Environment.GetEnvironmentVariable("XDG_CONFIG_HOME"))
+                       f.tsmOpenWindow.PerformClick()
+                       Try
+                           Assert.True(WaitFor(Function() Programs(home).Count = 1))
+                           Assert.Contains(ControlChars.NullChar & server.Url("b") & ControlChars.NullChar, IO.File.ReadAllText("/proc/" & Programs(home)(0).Id & "/cmdline"))
+                       Finally
+                           For Each p In Programs(home)
+                               p.Kill()
+                           Next
+                       End Try
                    End Using
                End Sub)
     End Sub

@@ -116,7 +116,13 @@ Public Class PageToolTests
                        Open(server, main)
                        main.SearchWordToolStripMenuItem.PerformClick()
                        Dim find = Shown(Of frmFindWordOnBody)()
-                       find.txtSearchWord.Text = "apple"
+                       find.cb1.Checked = True
+                       find.txtSearchWord.Text = "Apple"
+                       find.btnSearch.PerformClick()
+                       Assert.Equal("Found word: 0 times", find.lblFoundCount.Text)
+                       ' Without "Match case" the word is found whatever its case.
+                       find.cb1.Checked = False
+                       find.txtSearchWord.Text = "Apple"
                        find.btnSearch.PerformClick()
                        Assert.Equal("Found word: 2 times", find.lblFoundCount.Text)
                        Dim body = main.getCurrentBrowser().Document.Body
@@ -381,6 +387,16 @@ Public Class PageToolTests
                            Click(main, "msSideSecurityInfo")
                        End Using
                        Assert.Equal({"two.html", "two.html", "big.html"}, listed)
+
+                       ' Tools, Cookies Explorer: a viewer of its own, about the same page.
+                       Dim texts As String() = Nothing
+                       Using New Answer(Function(f) TypeOf f Is frmCookieViewer AndAlso f IsNot viewer, Sub(f)
+                                                                                                        texts = {DirectCast(f, frmCookieViewer).lblHostName.Text, DirectCast(f, frmCookieViewer).lblEncrypt.Text}
+                                                                                                        f.Close()
+                                                                                                    End Sub)
+                           Click(main, "msSideCookiesExplorer")
+                       End Using
+                       Assert.Equal({"127.0.0.1", "Your connection to the server is unencrypted"}, texts)
                    End Using
                End Sub)
     End Sub
@@ -517,6 +533,15 @@ Public Class PageToolTests
                        End Using
                        Using saved As New Bitmap(file)
                            Assert.Equal(Color.Red.ToArgb(), saved.GetPixel(1, 1).ToArgb())
+                       End Using
+                       ' Open picture: a new tab shows the picture's address as a page holding that picture.
+                       Using downloads As New Answer(Function(f) TypeOf f Is frmNdownload, Sub(f) f.Close())
+                           tab.openPicture.PerformClick()
+                           Dim shown = main.getCurrentBrowser()
+                           Assert.True(Ui.WaitFor(Function() Program.Loaded(shown)))
+                           Assert.Equal("pic.png", shown.DocumentTitle)
+                           Assert.Equal(server.Url("pic.png"), shown.Document.Images.Single().GetAttribute("src"))
+                           Assert.Empty(downloads.Seen)
                        End Using
                    End Using
                End Sub)

@@ -587,6 +587,26 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub AnErrorShowsOneMessageWhoseCloseSafelyEndsTheProgram()
+        Ui.Run(Sub()
+                   Start()
+                   Ui.AnswersErrors = True
+                   Dim ended As Integer = 0
+                   Using shown As New Answer(Function(f) TypeOf f Is Bellanex.frmExceptionMsg, Sub(f)
+                                                                                            DirectCast(f, Bellanex.frmExceptionMsg).btnClose.PerformClick()
+                                                                                            ended = Program.Closings.Count
+                                                                                            f.Close()
+                                                                                        End Sub)
+                       ' An error that reaches the UI thread's message loop.
+                       Application.OnThreadException(New InvalidOperationException("Broken step"))
+                       Ui.Pump(1)
+                       Assert.Single(shown.Seen)
+                   End Using
+                   Assert.Equal(1, ended)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MediaPageOpensTheProgramsTools()
         Ui.Run(Sub()
                    Dim main = Start()
@@ -604,7 +624,19 @@ Public Class SettingsTests
                    Ctl(Of Button)(page, "btnBookmarks").PerformClick()
                    WhenShown(Of Bellanex.frmAddSitesGroup)(Sub(f) shown.Add("groups"))
                    Ctl(Of Button)(page, "btnGroups").PerformClick()
-                   Assert.True(Ui.WaitFor(Function() shown.Count = 3), String.Join(", ", shown))
+                   ' Source code: the button the user finds at the dialog's button spot shows the chosen tab's source.
+                   WhenShown(Of Bellanex.frmChooseTabPage)(Sub(f)
+                                                               Dim at As Point = f.btnSource.Location + New Size(5, 5)
+                                                               Assert.Same(f.btnSource, f.GetChildAtPoint(at, GetChildAtPointSkip.Invisible))
+                                                               DirectCast(f.pnTabPages.Controls(0), RadioButton).Checked = True
+                                                               f.btnSource.PerformClick()
+                                                               shown.Add("source")
+                                                           End Sub)
+                   Ctl(Of Button)(page, "btnSource").PerformClick()
+                   Assert.True(Ui.WaitFor(Function() shown.Count = 4), String.Join(", ", shown))
+                   Dim source = Bellanex.My.MyProject.Forms.frmSourceUrl
+                   Assert.True(source.Visible)
+                   Assert.Equal(DirectCast(main.tcCenter200.TabPages(0).Controls(0), Gecko.GeckoWebBrowser).Url, source.GeckoSource.Url)
                    main.Dispose()
                End Sub)
     End Sub
