@@ -244,7 +244,7 @@ Public Class MainWindowTests
                        main.btnTclose.PerformClick()
                    End Using
                    Assert.Equal(2, main.tcCenter200.TabCount)
-                   Assert.Equal(2, main.tcSide200.TabCount)
+                   Assert.Equal(3, side.TabCount)
                End Sub)
     End Sub
 

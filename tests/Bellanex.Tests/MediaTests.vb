@@ -162,7 +162,7 @@ Public Class MediaTests
                     main.tsNavigatorDownloadHistory.PerformClick()
                     Assert.Equal(video.lblFileProgressDetails.Text, main.tsNavigatorDownloadHistory.ToolTipText)
                     Assert.Empty(Application.OpenForms.OfType(Of frmDLHistory)())
-                End Sub)
+                End Sub, server.Base)
         End Using
         silent.Stop()
     End Sub
