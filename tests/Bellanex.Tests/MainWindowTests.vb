@@ -353,8 +353,14 @@ Public Class MainWindowTests
         Ui.Run(Sub()
                    Dim main = Program.Start()
                    ' The header's press releases the capture and sends the window the caption press (user32 both).
-                   GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main.pnTopBar, {New MouseEventArgs(MouseButtons.Left, 1, 50, 5, 0)})
+                   Dim press As MethodInfo = GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+                   press.Invoke(main.pnTopBar, {New MouseEventArgs(MouseButtons.Left, 1, 50, 5, 0)})
                    Assert.True(main.Visible)
+                   ' So does the header of a dialog that declares them with Declare (the tab's add-bookmark dialog).
+                   Part(Of ToolStripItem)(Tab(main.tcCenter200, 0), "tsAddToFavorites").PerformClick()
+                   Dim add = Bellanex.My.MyProject.Forms.frmAddFavorites
+                   press.Invoke(Part(Of Control)(add, "pnT"), {New MouseEventArgs(MouseButtons.Left, 1, 50, 5, 0)})
+                   Assert.True(add.Visible)
                End Sub)
     End Sub
 
