@@ -465,6 +465,16 @@ Public Class SettingsTests
                End Sub)
     End Sub
 
+    ''' <summary>Waits up to a minute for a visible window of the child whose name fits the pattern; gives its id, or Nothing.</summary>
+    Private Shared Function WindowOf(child As Process, pattern As String) As String
+        Dim id As String = Nothing
+        Ui.WaitFor(Function()
+                       id = Run("xdotool", "search --onlyvisible --pid " & child.Id & " --name """ & pattern & """").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
+                       Return id IsNot Nothing
+                   End Function, 60)
+        Return id
+    End Function
+
     ''' <summary>Runs a command and returns what it printed.</summary>
     Private Shared Function Run(file As String, args As String) As String
         Using p As Process = Process.Start(New ProcessStartInfo(file, args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
@@ -487,11 +497,8 @@ Public Class SettingsTests
         Ui.Run(Sub()
                    Dim child As Process = Process.Start(start)
                    Try
-                       Dim window As String = ""
-                       Assert.True(Ui.WaitFor(Function()
-                                                  window = Run("xdotool", "search --onlyvisible --pid " & child.Id & " --name ""^Error message$""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
-                                                  Return window IsNot Nothing
-                                              End Function, 60), "No error message.")
+                       Dim window As String = WindowOf(child, "^Error message$")
+                       Assert.True(window IsNot Nothing, "No error message.")
                        File.Delete(settings)
                        Ui.Pump(2)
                        Dim at As String() = Run("xdotool", "getwindowgeometry --shell " & window).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
@@ -524,11 +531,8 @@ Public Class SettingsTests
         start.EnvironmentVariables("LC_ALL") = "fr_FR.UTF-8"
         Dim child As Process = Process.Start(start)
         Try
-            Dim page As String = Nothing
-            Assert.True(Ui.WaitFor(Function()
-                                       page = Run("xdotool", "search --onlyvisible --pid " & child.Id & " --name ""^BELLANEX 4$""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
-                                       Return page IsNot Nothing
-                                   End Function, 60), "No first tab.")
+            Dim page As String = WindowOf(child, "^BELLANEX 4$")
+            Assert.True(page IsNot Nothing, "No first tab.")
             Threading.Thread.Sleep(1500)
             Run("xdotool", "mousemove --window " & page & " 400 300 click 1 key ctrl+w")
             Assert.True(child.WaitForExit(30000), "The program did not end.")
@@ -579,7 +583,7 @@ Public Class SettingsTests
                    End Sub)
             ' The next start (a process of its own, same data) opens the page without asking again.
             child = Process.Start(New ProcessStartInfo("mono", "bellanex.exe " & url) With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
-            Ui.Run(Sub() Assert.True(Ui.WaitFor(Function() Run("xdotool", "search --onlyvisible --pid " & child.Id & " --name ""^Secure page""").Trim() <> "", 60), "The page did not load at the next start."))
+            Ui.Run(Sub() Assert.True(WindowOf(child, "^Secure page") IsNot Nothing, "The page did not load at the next start."))
         Finally
             If child IsNot Nothing AndAlso Not child.HasExited Then child.Kill()
             listener.Stop()
