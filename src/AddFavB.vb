@@ -12,7 +12,7 @@ Public Class AddFavB
     ''' Shared initializers run once, the first time the class is used, so a browser must be open by
     ''' then; b_MouseUp overwrites both fields later.
     ''' </summary>
-    Public Shared adress As String = frmMain.getCurrentBrowser.Url.ToString()
+    Public Shared adress As String = If(frmMain.getCurrentBrowser.Url Is Nothing, "", frmMain.getCurrentBrowser.Url.ToString())
     Public Shared siteName As String = frmMain.getCurrentBrowser.DocumentTitle
 
     Public Sub New()
@@ -94,7 +94,13 @@ Public Class AddFavB
         Dim httpReq As [String] = "http://" & source.Host & "/favicon.ico"
         Dim img As Image
         Try
-            img = Drawing.Image.FromStream(WebRequest.Create(httpReq).GetResponse().GetResponseStream())
+            Using resp As WebResponse = WebRequest.Create(httpReq).GetResponse()
+                Using s As Stream = resp.GetResponseStream()
+                    Using fetched As Image = Drawing.Image.FromStream(s)
+                        img = New Bitmap(fetched)
+                    End Using
+                End Using
+            End Using
         Catch exp As System.Exception
             img = My.Resources.empty
         End Try
