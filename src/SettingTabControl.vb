@@ -53,8 +53,10 @@ Class SettingTabControl
         Catch
         End Try
         g.Clear(Color.White)
-        g.FillRectangle(New SolidBrush(Color.FromArgb(224, 224, 224)), New Rectangle(0, 0, ItemSize.Height + 4, Height))
-        g.DrawLine(New Pen(Color.FromArgb(170, 187, 204)), New Point(ItemSize.Height + 3, 0), New Point(ItemSize.Height + 3, 999))
+        Using stripBrush As New SolidBrush(Color.FromArgb(224, 224, 224)), stripPen As New Pen(Color.FromArgb(170, 187, 204))
+            g.FillRectangle(stripBrush, New Rectangle(0, 0, ItemSize.Height + 4, Height))
+            g.DrawLine(stripPen, New Point(ItemSize.Height + 3, 0), New Point(ItemSize.Height + 3, 999))
+        End Using
         For i = 0 To TabCount - 1
 
             If i = SelectedIndex Then
@@ -67,19 +69,26 @@ Class SettingTabControl
                 ' InterpolationColors.
                 gradient.Colors = {getNumberColor(My.Settings.numberColor), Color.White, Color.White}
                 gradient.Positions = {0.0F, 0.2F, 1.0F}
-                Dim linearBrush As New LinearGradientBrush(r, Color.Black, Color.Black, 90.0F)
-                linearBrush.InterpolationColors = gradient
-                g.FillRectangle(linearBrush, r)
+                Using linearBrush As New LinearGradientBrush(r, Color.Black, Color.Black, 90.0F)
+                    linearBrush.InterpolationColors = gradient
+                    g.FillRectangle(linearBrush, r)
+                End Using
 
 
-                g.DrawRectangle(New Pen(Color.FromArgb(170, 187, 204)), r)
+                Using borderPen As New Pen(Color.FromArgb(170, 187, 204))
+                    g.DrawRectangle(borderPen, r)
+                End Using
 
                 g.SmoothingMode = SmoothingMode.HighQuality
                 Dim pointarray() As Point = {New Point(ItemSize.Height - 3, GetTabRect(i).Location.Y + 20), New Point(ItemSize.Height + 4, GetTabRect(i).Location.Y + 14)}
                 g.FillPolygon(Brushes.White, pointarray)
-                g.DrawPolygon(New Pen(Color.White), pointarray)
+                Using polygonPen As New Pen(Color.White)
+                    g.DrawPolygon(polygonPen, pointarray)
+                End Using
 
 
+                Dim boldFont As New Font(Font.FontFamily, Font.Size, FontStyle.Bold)
+                Dim centerFormat As New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center}
                 If ImageList IsNot Nothing Then
                     Try
                         ' An ImageIndex of -1 or out of range throws, and the Catch then draws
@@ -88,27 +97,33 @@ Class SettingTabControl
                             g.DrawImage(ImageList.Images.Item(TabPages(i).ImageIndex), New Point(r.Location.X + 8, r.Location.Y + 8))
                             ' The leading spaces push the centred caption right so it clears
                             ' the icon drawn at X + 8.
-                            g.DrawString("      " & TabPages(i).Text, New Font(Font.FontFamily, Font.Size, FontStyle.Bold), Brushes.DimGray, r, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                            g.DrawString("      " & TabPages(i).Text, boldFont, Brushes.DimGray, r, centerFormat)
 
                         Else
-                            g.DrawString(TabPages(i).Text, New Font(Font.FontFamily, Font.Size, FontStyle.Bold), Brushes.DimGray, r, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                            g.DrawString(TabPages(i).Text, boldFont, Brushes.DimGray, r, centerFormat)
                         End If
                     Catch ex As Exception
-                        g.DrawString(TabPages(i).Text, New Font(Font.FontFamily, Font.Size, FontStyle.Bold), Brushes.DimGray, r, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                        g.DrawString(TabPages(i).Text, boldFont, Brushes.DimGray, r, centerFormat)
                     End Try
                 Else
-                    g.DrawString(TabPages(i).Text, New Font(Font.FontFamily, Font.Size, FontStyle.Bold), Brushes.DimGray, r, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                    g.DrawString(TabPages(i).Text, boldFont, Brushes.DimGray, r, centerFormat)
                 End If
+                boldFont.Dispose()
+                centerFormat.Dispose()
 
-                g.DrawLine(New Pen(Color.FromArgb(50, 150, 250)), New Point(r.Location.X - 1, r.Location.Y - 1), New Point(r.Location.X, r.Location.Y)) 'left-top
-                g.DrawLine(New Pen(Color.FromArgb(50, 150, 250)), New Point(r.Location.X - 1, r.Bottom - 1), New Point(r.Location.X, r.Bottom)) 'left-bottom
+                Using cornerPen As New Pen(Color.FromArgb(50, 150, 250))
+                    g.DrawLine(cornerPen, New Point(r.Location.X - 1, r.Location.Y - 1), New Point(r.Location.X, r.Location.Y)) 'left-top
+                    g.DrawLine(cornerPen, New Point(r.Location.X - 1, r.Bottom - 1), New Point(r.Location.X, r.Bottom)) 'left-bottom
+                End Using
 
             Else
 
 
                 Dim r As New Rectangle(New Point(GetTabRect(i).Location.X - 2, GetTabRect(i).Location.Y - 2), New Size(GetTabRect(i).Width + 3, GetTabRect(i).Height + 1))
-                g.FillRectangle(New SolidBrush(Color.White), r)
-                g.DrawLine(New Pen(Color.FromArgb(170, 187, 204)), New Point(r.Right, r.Top), New Point(r.Right, r.Bottom))
+                Using tabBrush As New SolidBrush(Color.White), tabPen As New Pen(Color.FromArgb(170, 187, 204))
+                    g.FillRectangle(tabBrush, r)
+                    g.DrawLine(tabPen, New Point(r.Right, r.Top), New Point(r.Right, r.Bottom))
+                End Using
                 If ImageList IsNot Nothing Then
                     Try
                         If ImageList.Images.Item(TabPages(i).ImageIndex) IsNot Nothing Then
@@ -128,7 +143,7 @@ Class SettingTabControl
             End If
         Next
         ' Everything is drawn to the bitmap first and copied to the screen in one call.
-        e.Graphics.DrawImage(doubleBuffer.Clone(), 0, 0)
+        e.Graphics.DrawImage(doubleBuffer, 0, 0)
 
         g.Dispose()
         doubleBuffer.Dispose()
