@@ -13,7 +13,7 @@ Partial Public Class ShowGalery
 #Region "Move form"
 	Private Sub MoveForm()
 		ReleaseCapture()
-		SendMessage(Handle, WM_NCLBUTTONDOWN, 2, 0)
+		SendMessage(FindForm().Handle, WM_NCLBUTTONDOWN, 2, 0)
 	End Sub
 #End Region
 
@@ -52,7 +52,14 @@ Partial Public Class ShowGalery
 		Dim web1 As String = "http://" & uri.Host & "/favicon.ico"
 		Dim icon As Image
 		Try
-			icon = Image.FromStream(WebRequest.Create(web1).GetResponse.GetResponseStream)
+			Using resp As WebResponse = WebRequest.Create(web1).GetResponse()
+				Using s As Stream = resp.GetResponseStream()
+					Dim ms As New MemoryStream()
+					s.CopyTo(ms)
+					ms.Position = 0
+					icon = Image.FromStream(ms)
+				End Using
+			End Using
 		Catch ex As Exception
 			icon = My.Resources.empty
 		End Try
@@ -80,7 +87,11 @@ Partial Public Class ShowGalery
 		xmldoc.Load(urlIConXml)
 		For Each id As XmlElement In xmldoc.DocumentElement.ChildNodes
 			If id.GetAttribute("name").Contains(iUri.Host) Then
-				imgList.Images.Add(iUri.Host, Image.FromFile(id.GetAttribute("path")))
+				If imgList.Images.ContainsKey(iUri.Host) = False Then
+					Using img As Image = Image.FromFile(id.GetAttribute("path"))
+						imgList.Images.Add(iUri.Host, New Bitmap(img))
+					End Using
+				End If
 				Return imgList.Images.IndexOfKey(iUri.Host)
 			End If
 		Next
