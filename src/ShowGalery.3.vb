@@ -43,7 +43,7 @@ Partial Public Class ShowGalery
             Next
         End If
 
-        If listFav.Count = -1 Then
+        If listFav.Count = 0 Then
             listFav.Add("https://www.google.com")
             getCurrentBrowser6().Navigate(listFav(0))
 
@@ -155,28 +155,19 @@ Partial Public Class ShowGalery
 #End Region
 #Region "Close horizontal mode"
     ''' <summary>
-    ''' Same teardown as tsbtnCloseV_Click; keep the two in step. Each panel's second control is
+    ''' Same teardown as tsbtnCloseV_Click; keep the two in step. Each panel's preview browser is
     ''' stopped and disposed.
     ''' </summary>
     Private Sub tsbtnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbtnCloseH.Click
         Me.Visible = False
-        CType(pnInside1.Controls(1), WebBrowser).Stop()
-        CType(pnInside1.Controls(1), WebBrowser).Dispose()
+        CType(pnInside4.Controls(0), GeckoWebBrowser).Stop()
+        CType(pnInside4.Controls(0), GeckoWebBrowser).Dispose()
 
-        CType(pnInside2.Controls(1), WebBrowser).Stop()
-        CType(pnInside2.Controls(1), WebBrowser).Dispose()
+        CType(pnInside5.Controls(0), GeckoWebBrowser).Stop()
+        CType(pnInside5.Controls(0), GeckoWebBrowser).Dispose()
 
-        CType(pnInside3.Controls(1), WebBrowser).Stop()
-        CType(pnInside3.Controls(1), WebBrowser).Dispose()
-
-        CType(pnInside4.Controls(1), WebBrowser).Stop()
-        CType(pnInside4.Controls(1), WebBrowser).Dispose()
-
-        CType(pnInside5.Controls(1), WebBrowser).Stop()
-        CType(pnInside5.Controls(1), WebBrowser).Dispose()
-
-        CType(pnInside6.Controls(1), WebBrowser).Stop()
-        CType(pnInside6.Controls(1), WebBrowser).Dispose()
+        CType(pnInside6.Controls(0), GeckoWebBrowser).Stop()
+        CType(pnInside6.Controls(0), GeckoWebBrowser).Dispose()
 
     End Sub
 
@@ -239,23 +230,14 @@ Partial Public Class ShowGalery
 
     Private Sub tsbtnCloseV_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbtnCloseV.Click
         Me.Visible = False
-        CType(pnInside1.Controls(1), WebBrowser).Stop()
-        CType(pnInside1.Controls(1), WebBrowser).Dispose()
+        CType(pnInside4.Controls(0), GeckoWebBrowser).Stop()
+        CType(pnInside4.Controls(0), GeckoWebBrowser).Dispose()
 
-        CType(pnInside2.Controls(1), WebBrowser).Stop()
-        CType(pnInside2.Controls(1), WebBrowser).Dispose()
+        CType(pnInside5.Controls(0), GeckoWebBrowser).Stop()
+        CType(pnInside5.Controls(0), GeckoWebBrowser).Dispose()
 
-        CType(pnInside3.Controls(1), WebBrowser).Stop()
-        CType(pnInside3.Controls(1), WebBrowser).Dispose()
-
-        CType(pnInside4.Controls(1), WebBrowser).Stop()
-        CType(pnInside4.Controls(1), WebBrowser).Dispose()
-
-        CType(pnInside5.Controls(1), WebBrowser).Stop()
-        CType(pnInside5.Controls(1), WebBrowser).Dispose()
-
-        CType(pnInside6.Controls(1), WebBrowser).Stop()
-        CType(pnInside6.Controls(1), WebBrowser).Dispose()
+        CType(pnInside6.Controls(0), GeckoWebBrowser).Stop()
+        CType(pnInside6.Controls(0), GeckoWebBrowser).Dispose()
 
     End Sub
 
