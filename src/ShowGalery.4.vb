@@ -3,6 +3,7 @@ Imports System.Runtime.InteropServices
 Imports System.Windows.Forms
 Imports System.IO
 Imports System.Xml
+Imports System.Linq
 Partial Public Class ShowGalery
     Inherits System.Windows.Forms.UserControl
 
@@ -17,7 +18,7 @@ Partial Public Class ShowGalery
             xdocs.Load(favXml)
             For Each item In lv6.SelectedItems
                 If item.Selected = True Then
-                    For Each node In xdocs.DocumentElement.ChildNodes
+                    For Each node In xdocs.DocumentElement.ChildNodes.Cast(Of XmlNode)().ToList()
                         ' Entries of other users are skipped. The stored UserName is passed
                         ' through dUserNameXml before it is compared with My.Settings.CurrentUser,
                         ' and the url must equal the item text exactly. A favourite stored twice
