@@ -131,8 +131,22 @@ Public Class TabControlButton
         ' it to redraw.
         Dim hFont As IntPtr = Me.Font.ToHfont()
         SendMessage(Me.Handle, WM_SETFONT, hFont, New IntPtr(-1))
+        ' On Windows ToHfont makes a new GDI font, deleted once the next one replaces it or the
+        ' handle goes. Mono on Linux hands back the Font's own object and has no DeleteObject.
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+            If _hFont <> IntPtr.Zero Then DeleteObject(_hFont)
+            _hFont = hFont
+        End If
         SendMessage(Me.Handle, WM_FONTCHANGE, IntPtr.Zero, IntPtr.Zero)
         Me.UpdateStyles()
+    End Sub
+
+    Protected Overrides Sub OnHandleDestroyed(e As EventArgs)
+        MyBase.OnHandleDestroyed(e)
+        If _hFont <> IntPtr.Zero Then
+            DeleteObject(_hFont)
+            _hFont = IntPtr.Zero
+        End If
     End Sub
 
     ''' <summary>
@@ -223,7 +237,7 @@ Public Class TabControlButton
     End Sub
 
     Function getControlNumber(ByVal i As Integer) As Integer
-        Dim wbToFind As Gecko.GeckoWebBrowser = Nothing
+        Dim wbToFind As Gecko.GeckoWebBrowser = TryCast(TabPages(i).Controls("gwb"), Gecko.GeckoWebBrowser)
         Dim wbfound As Integer = 0
         For Each ctr As Control In TabPages(i).Controls
             If ctr.Equals(wbToFind) Then
@@ -398,7 +412,11 @@ Public Class TabControlButton
                     blender_new.InterpolationColors = colors_new
 
                     e.Graphics.FillRectangle(blender_new, newTabNew)
-                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(&HAA, &HBB, &HCC)), newTabNew)
+                    blender_new.Dispose()
+                    shape_new.Dispose()
+                    Using borderPen As New Pen(Color.FromArgb(&HAA, &HBB, &HCC))
+                        e.Graphics.DrawRectangle(borderPen, newTabNew)
+                    End Using
 
                     e.Graphics.SmoothingMode = SmoothingMode.HighQuality
                     Me.DrawTabContentLast(e.Graphics, i)
@@ -419,7 +437,11 @@ Public Class TabControlButton
                     blender.InterpolationColors = colors
 
                     e.Graphics.FillRectangle(blender, tabBounds)
-                    e.Graphics.DrawPath(New Pen(Color.FromArgb(&HAA, &HBB, &HCC)), addTabBorder(shape, tabBounds))
+                    blender.Dispose()
+                    Using borderPen As New Pen(Color.FromArgb(&HAA, &HBB, &HCC))
+                        e.Graphics.DrawPath(borderPen, addTabBorder(shape, tabBounds))
+                    End Using
+                    shape.Dispose()
 
                     e.Graphics.SmoothingMode = SmoothingMode.HighQuality
                     Me.DrawTabContent(e.Graphics, i)
@@ -504,8 +526,9 @@ Public Class TabControlButton
 #Region "windows_messages"
     Private _dragStartPosition As Point = Point.Empty
     Private _SourceTabPage As TabPage = Nothing
+    Private _hFont As IntPtr = IntPtr.Zero
     Private Const WM_NULL As Integer = 0
-    Private Const WM_SETFONT As Integer = &H38
+    Private Const WM_SETFONT As Integer = &H30
     Private Const WM_FONTCHANGE As Integer = &H1D
     Private Const WM_MOUSEDOWN As Integer = &H201
     Private Const TCM_FIRST As Integer = &H1300
@@ -514,6 +537,10 @@ Public Class TabControlButton
     ''' </summary>
     Private Const TCM_HITTEST As Integer = TCM_FIRST + 13
     Private Const TCM_SETPADDING As Integer = &H132B
+
+    <DllImport("gdi32.dll")>
+    Private Shared Function DeleteObject(ByVal hObject As IntPtr) As Boolean
+    End Function
 
     <DllImport("user32.dll")>
     Private Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Int32, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
@@ -664,6 +691,7 @@ Public Class TabControlButton
                             TabPages.RemoveAt(HotTabIndex)
                             SelectedIndex = HotTabIndex - 1
                             MyGCCollect.collectMe(wb)
+                            m.Msg = WM_NULL
                         End If
                     ElseIf r.Contains(p) AndAlso (HotTabIndex = 0) AndAlso (TabPages.Count = 2) Then
                         If Me.Name = "tcCenter200" Then
@@ -698,6 +726,7 @@ Public Class TabControlButton
                     End If
                 End If
             Catch
+                MyBase.WndProc(m)
                 Exit Sub
             End Try
         End If
@@ -881,7 +910,7 @@ Public Class TabControlButton
         ' TabAlignment Left and Right are 2 and 3, so this is true for vertical strips.
         Dim isRotated As Boolean = CInt(Alignment) >= 2
 
-        Dim textBounds As Rectangle = If(isRotated, New Rectangle(0, 0, 5, 5), New Rectangle(Point.Empty, tabBounds.Size))
+        Dim textBounds As Rectangle = If(isRotated, New Rectangle(0, 0, tabBounds.Height, tabBounds.Width), New Rectangle(Point.Empty, tabBounds.Size))
 
         Dim bounds As Rectangle = textBounds
         bounds.Width -= FontHeight
@@ -1057,6 +1086,8 @@ Public Class TabControlButton
 
             graphics.DrawImage(bmp, tabBounds)
         End Using
+        If id = SelectedIndex Then myFont.Dispose()
+        If id = HotTabIndex Then hotfont.Dispose()
     End Sub
 
     Private Sub DrawCloseButtonOnMouseHover(ByVal graphics As Graphics, ByVal bounds As Rectangle)
