@@ -29,7 +29,7 @@ Public Class cPic
     Private Function DirSearch(ByVal sWord As String) As Boolean
         Dim dir = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Data\Images"
         Try
-            Dim directories = Directory.GetFiles(dir, sWord)
+            Dim directories = Directory.GetFiles(dir, sWord & ".bmp")
             For Each d As String In directories
                 If d.Contains(sWord.ToLower()) Then
                     Return True
@@ -75,7 +75,9 @@ Public Class cPic
             m_Bitmap = New Bitmap(m_WebBrowser.ClientRectangle.Width, m_WebBrowser.ClientRectangle.Height)
             m_WebBrowser.DrawToBitmap(m_Bitmap, m_WebBrowser.Bounds)
             ' Stretched to the exact thumbnail size; the aspect ratio is not kept.
-            m_Bitmap = DirectCast(m_Bitmap.GetThumbnailImage(m_ThumbnailWidth, m_ThumbnailHeight, Nothing, IntPtr.Zero), Bitmap)
+            Dim fullBitmap As Bitmap = m_Bitmap
+            m_Bitmap = DirectCast(fullBitmap.GetThumbnailImage(m_ThumbnailWidth, m_ThumbnailHeight, Nothing, IntPtr.Zero), Bitmap)
+            fullBitmap.Dispose()
             If m_WebBrowser.DocumentTitle.Equals("BELLANEX SE") Then
                 l = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Data\Images" & "\BellanexSE.bmp"
             Else
