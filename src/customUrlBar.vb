@@ -48,7 +48,7 @@ Public Class customUrlBar
     End Sub
 
     Private Sub ts1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ts1.Paint
-        Dim rec As Rectangle = e.ClipRectangle
+        Dim rec As Rectangle = ts1.ClientRectangle
         Dim colorBlend As New ColorBlend()
         Dim gpath As New GraphicsPath
         ' At 90 degrees the settings colour sits at the top and fades to white by 20% of the
@@ -60,6 +60,8 @@ Public Class customUrlBar
         gradientBrush.InterpolationColors = colorBlend
         'Fill the rectangle using our gradient brush
         e.Graphics.FillRectangle(gradientBrush, rec)
+        gradientBrush.Dispose()
+        gpath.Dispose()
 
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
     End Sub
