@@ -35,8 +35,9 @@ Public Class frm1
             ' A click without a drag leaves a zero size, the Bitmap constructor throws, and the
             ' Catch just closes the overlay.
             Dim pic As New Bitmap(pc1.Width, pc1.Height, Imaging.PixelFormat.Format24bppRgb)
-            Dim g As Graphics = Graphics.FromImage(pic)
-            g.CopyFromScreen(pc1.Bounds.X, pc1.Bounds.Y, 0, 0, pc1.Size, CopyPixelOperation.SourceCopy)
+            Using g As Graphics = Graphics.FromImage(pic)
+                g.CopyFromScreen(pc1.Bounds.X, pc1.Bounds.Y, 0, 0, pc1.Size, CopyPixelOperation.SourceCopy)
+            End Using
             Dim d As Object = Clipboard.GetData(DataFormats.Text)
             Clipboard.SetImage(pic)
             ' pic is not disposed here because the preview keeps showing it.
