@@ -87,16 +87,18 @@ Public Class frmAds
             ' skips painting.
             Dim bounds As System.Drawing.Rectangle = e.ClipRectangle
             Dim blend As New Drawing2D.ColorBlend()
-            Dim path As New GraphicsPath()
-            blend.Colors = {Me.getNumberColor(My.Settings.numberColor), Color.White, Color.White}
-            ' Colors and Positions must have equal length, and Positions must run from 0 to 1. At
-            ' 90 degrees the band runs top to bottom, so the theme colour fades to white within
-            ' the top 30%.
-            blend.Positions = {0.0F, 0.3F, 1.0F}
-            Dim brush As New LinearGradientBrush(bounds, Color.Gainsboro, Color.Gainsboro, 90.0F)
-            brush.InterpolationColors = blend
-            e.Graphics.FillRectangle(brush, bounds)
-            e.Graphics.SmoothingMode = SmoothingMode.HighQuality
+            Using path As New GraphicsPath()
+                blend.Colors = {Me.getNumberColor(My.Settings.numberColor), Color.White, Color.White}
+                ' Colors and Positions must have equal length, and Positions must run from 0 to 1. At
+                ' 90 degrees the band runs top to bottom, so the theme colour fades to white within
+                ' the top 30%.
+                blend.Positions = {0.0F, 0.3F, 1.0F}
+                Using brush As New LinearGradientBrush(bounds, Color.Gainsboro, Color.Gainsboro, 90.0F)
+                    brush.InterpolationColors = blend
+                    e.Graphics.FillRectangle(brush, bounds)
+                End Using
+                e.Graphics.SmoothingMode = SmoothingMode.HighQuality
+            End Using
         Catch ex As Exception
 
         End Try
@@ -119,14 +121,16 @@ Public Class frmAds
         Try
             Dim bounds As System.Drawing.Rectangle = e.ClipRectangle
             Dim blend As New Drawing2D.ColorBlend()
-            Dim path As New GraphicsPath()
-            blend.Colors = {Color.White, Color.White, Me.getNumberColor(My.Settings.numberColor)}
-            ' The bottom 60% fades from white into the theme colour at the lower edge.
-            blend.Positions = {0.0F, 0.4F, 1.0F}
-            Dim brush As New LinearGradientBrush(bounds, Color.Gainsboro, Color.Gainsboro, 90.0F)
-            brush.InterpolationColors = blend
-            e.Graphics.FillRectangle(brush, bounds)
-            e.Graphics.SmoothingMode = SmoothingMode.HighQuality
+            Using path As New GraphicsPath()
+                blend.Colors = {Color.White, Color.White, Me.getNumberColor(My.Settings.numberColor)}
+                ' The bottom 60% fades from white into the theme colour at the lower edge.
+                blend.Positions = {0.0F, 0.4F, 1.0F}
+                Using brush As New LinearGradientBrush(bounds, Color.Gainsboro, Color.Gainsboro, 90.0F)
+                    brush.InterpolationColors = blend
+                    e.Graphics.FillRectangle(brush, bounds)
+                End Using
+                e.Graphics.SmoothingMode = SmoothingMode.HighQuality
+            End Using
         Catch ex As Exception
         End Try
     End Sub
