@@ -284,9 +284,12 @@ Partial Public Class frmBrowser
         ' The Gainsboro colors given to the brush are replaced by InterpolationColors. The 90
         ' degree angle makes the blend run from top to bottom across rect.
         e.Graphics.FillRectangle(brush, rect)
+        brush.Dispose()
 
         'Creating border
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(170, 187, 204)), rect)
+        Using borderPen As New Pen(Color.FromArgb(170, 187, 204))
+            e.Graphics.DrawRectangle(borderPen, rect)
+        End Using
 
         'Rendering
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
