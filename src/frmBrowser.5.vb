@@ -46,7 +46,7 @@ Partial Public Class frmBrowser
         Else
             xmlDoc.Load(urlIConXml)
 
-            For Each el As XmlElement In xmlDoc.DocumentElement.ChildNodes
+            For Each el As XmlElement In xmlDoc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                 If el.GetAttribute("name").Contains(hostName) Then
                     xmlDoc.DocumentElement.RemoveChild(el)
                 End If
@@ -66,7 +66,7 @@ Partial Public Class frmBrowser
     Private Sub spWatch()
         nWatch.Stop()
         Dim ts As TimeSpan = nWatch.Elapsed
-        Dim elapsedTime As String = [String].Format("{0}: {1:00}.{2:00}s", tm1, ts.Seconds, ts.Milliseconds / 10)
+        Dim elapsedTime As String = [String].Format("{0}: {1:00}.{2:00}s", tm1, Math.Floor(ts.TotalSeconds), ts.Milliseconds / 10)
         timeload = elapsedTime
     End Sub
     Friend Function getSize(ByVal Url As String) As String
@@ -179,6 +179,7 @@ Partial Public Class frmBrowser
     Private Sub gwBrowser_NSSError(ByVal sender As Object, ByVal e As Events.GeckoNSSErrorEventArgs)
         For Each item In My.Settings.listOfCertificates()
             If e.Uri.AbsoluteUri.Equals(item) Then
+                CertOverrideService.RememberRecentBadCert(e.Uri)
                 g1.Navigate(item)
                 e.Handled = True
                 Return
@@ -307,7 +308,7 @@ Partial Public Class frmBrowser
     Private Sub getLinks(ByVal wb As GeckoWebBrowser)
         For Each link As GeckoHtmlElement In wb.Document.Links
             Dim instance As New onlineAds
-            instance.Main(wb, link.ParentElement.GetAttribute("href"))
+            instance.Main(wb, link.GetAttribute("href"))
         Next
     End Sub
 
@@ -320,7 +321,7 @@ Partial Public Class frmBrowser
         If url.Length > tmLen Then
             documetLength = url.Substring(0, 18) + "..."
         ElseIf done.Length > tmLen Then
-            documetLength = done.Substring(0, 21)
+            documetLength = done.Substring(0, Math.Min(21, done.Length))
         Else
             If url.Length = 0 Then
                 If url.Length > 18 Then
@@ -340,7 +341,7 @@ Partial Public Class frmBrowser
         If wb.DocumentTitle.Length > tmLen Then
             tp.Text = wb.DocumentTitle.Substring(0, 18) + "..."
         ElseIf done.Length > tmLen Then
-            tp.Text = done.Substring(0, 21)
+            tp.Text = done.Substring(0, Math.Min(21, done.Length))
         End If
         If wb.DocumentTitle.Length = 0 Then
             If wb.Url.ToString.Length > 18 Then
@@ -484,8 +485,11 @@ Partial Public Class frmBrowser
         Try
             NewTab.Text = documetLength(g1.DocumentTitle)
             txtUrl.Text = g1.DocumentTitle
-            frmMain.imgList.Images.Add(showIcon_Img(g1.Url.ToString))
-            NewTab.ImageIndex = frmMain.imgList.Images.Count - 1
+            Dim iconKey As String = If(g1.Url.Host = String.Empty, g1.Url.ToString, g1.Url.Host)
+            If frmMain.imgList.Images.ContainsKey(iconKey) = False Then
+                frmMain.imgList.Images.Add(iconKey, showIcon_Img(g1.Url.ToString))
+            End If
+            NewTab.ImageIndex = frmMain.imgList.Images.IndexOfKey(iconKey)
             frmMain.tcCenter200.ShowToolTips = True
             NewTab.ToolTipText = g1.Url.ToString
             frmMain.Text = g1.DocumentTitle + " - " + My.Application.Info.Title

@@ -580,6 +580,11 @@ Public Class SettingsTests
                            Program.Go(main.getCurrentBrowser(), url)
                            Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().DocumentTitle = "Secure page"), "The page did not load.")
                        End Using
+                       ' An address an earlier session kept in the accepted list, whose host the engine does not know: it loads, without asking.
+                       Dim kept As String = url.Replace("127.0.0.1", "localhost")
+                       Bellanex.My.MySettings.Default.listOfCertificates.Add(kept)
+                       Program.Go(main.getCurrentBrowser(), kept)
+                       Assert.Equal("Secure page", main.getCurrentBrowser().DocumentTitle)
                    End Sub)
             ' The next start (a process of its own, same data) opens the page without asking again.
             child = Process.Start(New ProcessStartInfo("mono", "bellanex.exe " & url) With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
