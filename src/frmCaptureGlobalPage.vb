@@ -53,7 +53,7 @@ Public Class frmCaptureGlobalPage
             .Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
             .RestoreDirectory = True
             If .ShowDialog = DialogResult.OK Then
-                pb1.Image.Save(.FileName)
+                pb1.Image.Save(.FileName, If(.FilterIndex = 1, Imaging.ImageFormat.Png, If(.FilterIndex = 2, Imaging.ImageFormat.Jpeg, Imaging.ImageFormat.Bmp)))
             End If
             .Dispose()
         End With
@@ -96,6 +96,8 @@ Public Class frmCaptureGlobalPage
             Dim niceBrush As Drawing2D.LinearGradientBrush = New Drawing2D.LinearGradientBrush(rect, Color.Gainsboro, Color.Gainsboro, 90.0F)
             niceBrush.InterpolationColors = gColors
             e.Graphics.FillRectangle(niceBrush, rect)
+            niceBrush.Dispose()
+            gPath.Dispose()
             e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         Catch
         End Try

@@ -78,8 +78,10 @@ Public Class PageToolTests
     End Function
 
     ''' <summary>Answers a file dialog (Open/Save) with the given path.</summary>
-    Private Shared Sub FileDialog(f As Form, path As String)
+    Private Shared Sub FileDialog(f As Form, path As String, Optional type As Integer = 0)
         Dim dialog = f.GetType().GetField("owner", Flags).GetValue(f)
+        ' type: the file type the user picks, 0 being the first of the dialog's filter.
+        If type > 0 Then DirectCast(GetType(FileDialog).GetField("fileTypeComboBox", Flags).GetValue(dialog), ComboBox).SelectedIndex = type
         DirectCast(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dialog), ComboBox).Text = path
         f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
     End Sub
@@ -253,6 +255,15 @@ Public Class PageToolTests
                        End Using
                        Using saved = Image.FromFile(file)
                            Assert.Equal(capture.pb1.Image.Size, saved.Size)
+                           Assert.Equal(Imaging.ImageFormat.Png, saved.RawFormat)
+                       End Using
+                       ' JPG picked in the dialog writes a JPEG.
+                       file = TempFile(".jpg")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, file, 1))
+                           capture.btnSave.PerformClick()
+                       End Using
+                       Using saved = Image.FromFile(file)
+                           Assert.Equal(Imaging.ImageFormat.Jpeg, saved.RawFormat)
                        End Using
                        capture.btnCancel.PerformClick()
                        Assert.False(IO.File.Exists(Bellanex.My.MyProject.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\CapturaTemporal.bmp"))
