@@ -97,10 +97,12 @@ Public Class frmCloseAllTab
 
     Private Sub cb1_CheckedChanged(sender As Object, e As EventArgs) Handles cb1.CheckedChanged
         If My.Settings.CurrentUser = "sys" Then
-            doc.Load(settingsXml)
-            ' Writes "True" or "False", the text the load step converts back.
-            doc.DocumentElement.ChildNodes.Item(7).Attributes.Item(0).Value = cb1.Checked.ToString()
-            doc.Save(settingsXml)
+            If File.Exists(settingsXml) Then
+                doc.Load(settingsXml)
+                ' Writes "True" or "False", the text the load step converts back.
+                doc.DocumentElement.ChildNodes.Item(7).Attributes.Item(0).Value = cb1.Checked.ToString()
+                doc.Save(settingsXml)
+            End If
         Else
             If File.Exists(pathUser & "\" & My.Settings.CurrentUser & "Load.xml") Then
                 doc.Load(pathUser & "\" & My.Settings.CurrentUser & "Load.xml")
