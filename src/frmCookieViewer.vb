@@ -135,6 +135,7 @@ Public Class frmCookieViewer
                 If MessageBox.Show(t3 & " " & Me.tvCookies.SelectedNode.Text & "?", t2, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     File.Delete(SelNode.Tag)
                     Me.tvCookies.SelectedNode.Remove()
+                    SelNode = Me.tvCookies.SelectedNode
                 End If
             End If
         Catch ex As Exception
@@ -237,6 +238,7 @@ Public Class frmCookieViewer
         g.ResetTransform()
         FillBrush.Dispose()
         TextBrush.Dispose()
+        sf.Dispose()
     End Sub
 
 #End Region
@@ -255,7 +257,7 @@ Public Class frmCookieViewer
 
     Private Sub pnT_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnT.Paint
         Try
-            Dim r As Rectangle = e.ClipRectangle
+            Dim r As Rectangle = pnT.ClientRectangle
             Dim g As Graphics = e.Graphics
             Dim cb As New Drawing2D.ColorBlend
             Dim gp As New Drawing2D.GraphicsPath
@@ -267,6 +269,8 @@ Public Class frmCookieViewer
             lBrush.InterpolationColors = cb
             g.FillRectangle(lBrush, r)
             g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+            lBrush.Dispose()
+            gp.Dispose()
         Catch ex As Exception
 
         End Try
