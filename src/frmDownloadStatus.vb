@@ -64,6 +64,9 @@ Public Class frmDownloadStatus
     End Sub
     Private Sub Completed(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
         If e.Cancelled OrElse e.Error IsNot Nothing Then
+            If Not e.Cancelled AndAlso e.Error IsNot Nothing Then
+                MessageBox.Show(e.Error.Message, t3, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
             Me.Close()
             Return
         End If
