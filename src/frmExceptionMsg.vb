@@ -36,22 +36,24 @@ Public Class frmExceptionMsg
         Dim searchNode As Xml.XmlElement = xmlDoc.CreateElement("item")
 
         If Not File.Exists(recoveryTabXml) Then
-            xmlDoc.DocumentElement.AppendChild(searchListNode)
+            xmlDoc.AppendChild(searchListNode)
             For Each itab As TabPage In tc.TabPages
+                searchNode = xmlDoc.CreateElement("item")
                 searchNode.SetAttribute("name", CType(itab.Controls(0), Gecko.GeckoWebBrowser).DocumentTitle)
                 searchNode.SetAttribute("url", CType(itab.Controls(0), Gecko.GeckoWebBrowser).Url.ToString)
+                searchListNode.AppendChild(searchNode)
             Next
-            searchListNode.AppendChild(searchNode)
         Else
             xmlDoc.Load(recoveryTabXml)
-            For Each searchNode In xmlDoc.DocumentElement.ChildNodes
-                xmlDoc.DocumentElement.RemoveChild(searchNode)
-            Next
+            Do While xmlDoc.DocumentElement.HasChildNodes
+                xmlDoc.DocumentElement.RemoveChild(xmlDoc.DocumentElement.FirstChild)
+            Loop
             For Each itab As TabPage In tc.TabPages
+                searchNode = xmlDoc.CreateElement("item")
                 searchNode.SetAttribute("name", CType(itab.Controls(0), Gecko.GeckoWebBrowser).DocumentTitle)
                 searchNode.SetAttribute("url", CType(itab.Controls(0), Gecko.GeckoWebBrowser).Url.ToString)
+                xmlDoc.DocumentElement.AppendChild(searchNode)
             Next
-            xmlDoc.DocumentElement.AppendChild(searchNode)
         End If
 
         xmlDoc.Save(recoveryTabXml)
