@@ -102,8 +102,7 @@ Public Class frmFeedback
             Try
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
-                Dim mail As New SmtpClient("smtp.gmail.com", 587)
-                Dim msg As New MailMessage
+                Using mail As New SmtpClient("smtp.gmail.com", 587), msg As New MailMessage
                 mail.DeliveryMethod = SmtpDeliveryMethod.Network 'Método de envío SMTP por red  
                 Dim pvd As String = Encrypt("<SMTP_PASSWORD>", "<ENCRYPTION_KEY_1>")
                 Dim uvd As String = Encrypt("feedback@mail.example", "<ENCRYPTION_KEY_2>")
@@ -131,6 +130,7 @@ Public Class frmFeedback
                 Me.Cursor = System.Windows.Forms.Cursors.Default
 
                 Me.Close()
+                End Using
             Catch ex As Exception
                 ' The cursor is reset in both branches because there is no Finally.
                 MsgBox(ex.Message.ToString)
