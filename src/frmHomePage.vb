@@ -95,7 +95,7 @@ Public Class frmHomePage
                 Me.Close()
                 Exit Sub
             ElseIf rb1.Checked Then
-                If System.IO.File.Exists(settingsXml) Then
+                If System.IO.File.Exists(pathUser & "\" & My.Settings.CurrentUser & "Load.xml") Then
                     settings.Load(pathUser & "\" & My.Settings.CurrentUser & "Load.xml")
                     Dim _site As String = wB.Url.ToString
                     settings.DocumentElement.ChildNodes(5).Attributes(0).InnerText = wB.Url.ToString
@@ -103,7 +103,7 @@ Public Class frmHomePage
                     frmMain.tsNavigatorHomePage.Text = wB.Url.ToString
                 End If
             ElseIf rb3.Checked Then
-                If System.IO.File.Exists(settingsXml) Then
+                If System.IO.File.Exists(pathUser & "\" & My.Settings.CurrentUser & "Load.xml") Then
                     settings.Load(pathUser & "\" & My.Settings.CurrentUser & "Load.xml")
                     settings.DocumentElement.ChildNodes(5).Attributes(0).InnerText = "about:blank"
                     settings.Save(pathUser & "\" & My.Settings.CurrentUser & "Load.xml")
