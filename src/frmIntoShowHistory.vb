@@ -4,6 +4,7 @@ Imports System.Text.RegularExpressions
 Imports System.Xml
 Imports System.IO
 Imports System
+Imports System.Collections.Generic
 Public Class frmIntoShowHistory
     Dim cboString(3) As String
     Dim filerString(8) As String
@@ -50,6 +51,14 @@ Public Class frmIntoShowHistory
 
         Return Regex.IsMatch(ipAddress, "^(25[0-5]|2[0-4]\d|[0-1]?\d?\d)(\.(25[0-5]|2[0-4]\d|[0-1]?\d?\d)){3}$")
 
+    End Function
+
+    Private Shared Function NodeSnapshot(ByVal nodes As XmlNodeList) As List(Of XmlNode)
+        Dim copy As New List(Of XmlNode)
+        For Each n As XmlNode In nodes
+            copy.Add(n)
+        Next
+        Return copy
     End Function
     Private Function showIcon_Img(ByVal hostName As String) As Image
         If File.Exists(urlIConXml) = False Then
@@ -100,7 +109,7 @@ Public Class frmIntoShowHistory
             xElemRoot.AppendChild(xElemItem)
         Else 'del elements and add new.
             xmlDoc.Load(urlIConXml)
-            For Each xElem As XmlElement In xmlDoc.DocumentElement.ChildNodes
+            For Each xElem As XmlElement In NodeSnapshot(xmlDoc.DocumentElement.ChildNodes)
                 If xElem.GetAttribute("name").Contains(hostName) Then
                     'del elem
                     xmlDoc.DocumentElement.RemoveChild(xElem)
@@ -129,7 +138,11 @@ Public Class frmIntoShowHistory
             pro = System.Net.WebRequest.DefaultWebProxy
             pro.Credentials = System.Net.CredentialCache.DefaultCredentials
             req.Proxy = pro
-            webimg = Image.FromStream(req.GetResponse.GetResponseStream())
+            Using resp As System.Net.WebResponse = req.GetResponse()
+                Using tmp As Image = Image.FromStream(resp.GetResponseStream())
+                    webimg = New Bitmap(tmp)
+                End Using
+            End Using
         Catch ex As Exception
             webimg = getFaviconFromGoogle(ImageURL, file)
         End Try
@@ -150,7 +163,11 @@ Public Class frmIntoShowHistory
             pro = System.Net.WebRequest.DefaultWebProxy
             pro.Credentials = System.Net.CredentialCache.DefaultCredentials
             req.Proxy = pro
-            webimg = Image.FromStream(req.GetResponse.GetResponseStream())
+            Using resp As System.Net.WebResponse = req.GetResponse()
+                Using tmp As Image = Image.FromStream(resp.GetResponseStream())
+                    webimg = New Bitmap(tmp)
+                End Using
+            End Using
         Catch ex As Exception
             webimg = My.Resources.empty
         End Try
@@ -179,7 +196,7 @@ Public Class frmIntoShowHistory
                 Return img
             End If
         Catch
-            Return My.Resources.empty
+            Return img
         End Try
         Return img
     End Function
@@ -265,7 +282,7 @@ Public Class frmIntoShowHistory
             If File.Exists(historyXml) Then
                 xDoc.Load(historyXml)
                 Me.Cursor = Cursors.WaitCursor
-                For Each xElem As XmlElement In xDoc.DocumentElement.ChildNodes
+                For Each xElem As XmlElement In NodeSnapshot(xDoc.DocumentElement.ChildNodes)
                     If dUserNameXml(xElem.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                         Dim datevisited As DateTime
                         Date.TryParse(xElem.GetAttribute("lastVisited"), datevisited)
@@ -313,8 +330,8 @@ Public Class frmIntoShowHistory
                             xDoc.DocumentElement.RemoveChild(xElem)
                         End If
                     End If
-                    Me.Cursor = Cursors.Default
                 Next
+                Me.Cursor = Cursors.Default
                 'Add History, the lastest at the end.
                 If frmIntoHistoryThisMonth.lv1.Items.Count > 0 Then
                     frmShowHistory.favTabPage.Controls.Add(frmIntoHistoryThisMonth.pnMajor)
