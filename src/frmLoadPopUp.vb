@@ -60,7 +60,10 @@ Public Class frmLoadPopUp
             lgb.InterpolationColors = cb
 
             e.Graphics.FillRectangle(lgb, rect)
-            e.Graphics.DrawRectangle(New Pen(Color.FromArgb(170, 187, 204)), rect)
+            lgb.Dispose()
+            Using borderPen As New Pen(Color.FromArgb(170, 187, 204))
+                e.Graphics.DrawRectangle(borderPen, rect)
+            End Using
             e.Graphics.SmoothingMode = SmoothingMode.HighQuality
             Dim flags As TextFormatFlags = TextFormatFlags.HorizontalCenter Or TextFormatFlags.NoFullWidthCharacterBreak Or TextFormatFlags.VerticalCenter
             e.DrawText(flags)
@@ -120,7 +123,7 @@ Public Class frmLoadPopUp
 
     Private Sub pnT_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles pnT.Paint
         Try
-            Dim rect As Rectangle = e.ClipRectangle
+            Dim rect As Rectangle = pnT.ClientRectangle
 
             Dim cb As New ColorBlend()
             Dim path As New GraphicsPath()
@@ -135,6 +138,8 @@ Public Class frmLoadPopUp
             lgb.InterpolationColors = cb
 
             e.Graphics.FillRectangle(lgb, rect)
+            lgb.Dispose()
+            path.Dispose()
             e.Graphics.SmoothingMode = SmoothingMode.HighQuality
         Catch
             'do nothing
