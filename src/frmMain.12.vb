@@ -346,12 +346,12 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub txtSearchWord_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tsNavigatorSearchBar.KeyDown
-        ' Unlike the button click, this checks only for an empty box, so text equal to the
-        ' placeholder is sent as a query when Enter is pressed.
-        If tsNavigatorSearchBar.Text <> "" Then
+        ' Like the button click, this rejects an empty box and the placeholder text, so the
+        ' placeholder is never sent as a query when Enter is pressed.
+        If tsNavigatorSearchBar.Text <> "" AndAlso tsNavigatorSearchBar.Text <> searchOn AndAlso tsNavigatorSearchBar.Text <> "Search website" Then
             If e.KeyCode = Keys.Enter Then
                 getCurrentBrowser.Stop()
-                getCurrentBrowser.Navigate(tsNavigatorSearchButton.ToolTipText & tsNavigatorSearchBar.Text)
+                getCurrentBrowser.Navigate(tsNavigatorSearchButton.ToolTipText & Uri.EscapeDataString(tsNavigatorSearchBar.Text))
                 tsNavigatorSearchBar.Text = searchOn
                 tsNavigatorSearchBar.ForeColor = Color.Gray
                 tsNavigatorSearchBar.Font = New Font("Microsoft Sans Serif", 9, FontStyle.Italic)

@@ -271,6 +271,11 @@ Public Class MainWindowTests
                    bing.PerformClick()
                    Enter(f, "blue fish")
                    Assert.Equal(bing.ToolTipText & "blue%20fish", f.g1.Url.AbsoluteUri)
+                   ' The search box sends its words to that engine too, the query encoded.
+                   Dim box = Part(Of ToolStripTextBox)(main, "tsNavigatorSearchBar")
+                   box.Text = "fish & chips"
+                   Await(f.g1, Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box.TextBox, {New KeyEventArgs(Keys.Enter)}))
+                   Assert.Equal(bing.ToolTipText & "fish%20%26%20chips", f.g1.Url.AbsoluteUri)
                End Sub)
     End Sub
 
