@@ -126,20 +126,22 @@ Partial Public Class frmMain
 
         Dim order As XmlElement = doc.DocumentElement
         For Each orderChildren As XmlElement In order.ChildNodes
-            ' The bar item is found by its Name, which showFavOnLinkBar sets to the url. Its text
-            ' is compared with the name attribute of the root's direct children that belong to the
+            ' The entry's text and address, kept in Name and adress by b_MouseUp, are compared with
+            ' the name and url attributes of the entries inside each folder that belong to the
             ' current user.
-            If orderChildren.GetAttribute("name").Equals(msBarFav.Items.Item(adress).Text) AndAlso dUserNameXml(orderChildren.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
-                order.RemoveChild(orderChildren)
-                ' The file is saved after each match.
-                doc.Save(favXml)
-            End If
+            For Each favChild As XmlElement In orderChildren.ChildNodes
+                If favChild.GetAttribute("name").Equals(Name) AndAlso favChild.GetAttribute("url").Equals(adress) AndAlso dUserNameXml(favChild.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
+                    orderChildren.RemoveChild(favChild)
+                    ' The file is saved after each match.
+                    doc.Save(favXml)
+                End If
+            Next
         Next
 
-        ' The bar item is only removed while the bar is shown; a hidden bar is rebuilt from the
+        ' The bar is only rebuilt while it is shown; a hidden bar is rebuilt from the
         ' file when it is shown again.
         If msBarFav.Visible = True Then
-            msBarFav.Items.Remove(msBarFav.Items.Item(adress))
+            showFavOnLinkBar()
         End If
     End Sub
 
@@ -286,10 +288,12 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub tsAddToFavoritesFromHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsAddToFavoritesFromHistory.Click
+        If historyTreeView.SelectedNode Is Nothing Then Exit Sub
         Dim url As String = historyTreeView.SelectedNode.Text
+        ' Node text that is not an absolute URI is ignored.
+        Dim siteUri As Uri = Nothing
+        If Not Uri.TryCreate(url, UriKind.Absolute, siteUri) Then Exit Sub
         Dim addFav As New frmAddFavorites
-        ' New Uri throws when the node text is not an absolute URI.
-        Dim siteUri As New Uri(url)
         addFav.url = url
         addFav.urlHost = siteUri.Host
         addFav.Show()
@@ -493,10 +497,10 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CloseOtherTabsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' The loop stops at TabCount - 2, so the last tab page is never closed, and the selected
+        ' The loop runs down from TabCount - 2, so the last tab page is never closed, and the selected
         ' tab is skipped. Any failure, such as a page whose first control is not a
         ' GeckoWebBrowser, ends the loop.
-        For index As Integer = 0 To tcCenter200.TabCount - 2
+        For index As Integer = tcCenter200.TabCount - 2 To 0 Step -1
             Try
                 Dim browser As GeckoWebBrowser = CType(tcCenter200.TabPages(index).Controls(0), GeckoWebBrowser)
                 If browser IsNot Nothing AndAlso tcCenter200.SelectedIndex <> index Then
