@@ -32,19 +32,19 @@ Partial Public Class frmMain
 
     Private Sub tsNavigatorCoreTv_ButtonClick(sender As Object, e As EventArgs) Handles tsNavigatorCoreTv.ButtonClick
         If tsNavigatorCoreTv.HasDropDownItems Then
-            tsNavigatorCoreTv.DropDown.Show(Me.PointToClient(Cursor.Position))
+            tsNavigatorCoreTv.DropDown.Show(Cursor.Position)
         End If
     End Sub
 
     Private Sub tsNavigatorCoreEdit_ButtonClick(sender As Object, e As EventArgs) Handles tsNavigatorCoreEdit.ButtonClick
         If tsNavigatorCoreEdit.HasDropDownItems Then
-            tsNavigatorCoreEdit.DropDown.Show(Me.PointToClient(Cursor.Position))
+            tsNavigatorCoreEdit.DropDown.Show(Cursor.Position)
         End If
     End Sub
 
     Private Sub tsTopSignIn_ButtonClick(sender As Object, e As EventArgs) Handles tsTopSignIn1.ButtonClick
         If tsTopSignIn1.HasDropDownItems Then
-            tsTopSignIn1.DropDown.Show(Me.PointToClient(Cursor.Position))
+            tsTopSignIn1.DropDown.Show(Cursor.Position)
         End If
     End Sub
 
@@ -109,7 +109,7 @@ Partial Public Class frmMain
     Private Sub tsbtnFav_ButtonClick(sender As Object, e As EventArgs) Handles tsbtnFav.Click
         If tsbtnFav.HasDropDownItems Then
             menuNavigatorFavorites()
-            tsbtnFav.DropDown.Show(Me.PointToClient(Cursor.Position))
+            tsbtnFav.DropDown.Show(Cursor.Position)
         End If
     End Sub
 
@@ -187,8 +187,8 @@ Partial Public Class frmMain
         If getCurrentBrowserSide() IsNot Nothing Then
             fa.url = getCurrentBrowserSide.StatusText
         End If
-        Dim uriModal As Uri = New Uri(getCurrentBrowserSide.StatusText)
-        If getCurrentBrowserSide() IsNot Nothing Then
+        Dim uriModal As Uri = Nothing
+        If getCurrentBrowserSide() IsNot Nothing AndAlso Uri.TryCreate(getCurrentBrowserSide.StatusText, UriKind.Absolute, uriModal) Then
             fa.nameSite = uriModal.Host
         End If
         fa.Show(Me)
@@ -318,7 +318,7 @@ Partial Public Class frmMain
 
     Private Sub tsMediaFeatures_ButtonClick(sender As Object, e As EventArgs) Handles tsMediaFeatures.ButtonClick
         If tsMediaFeatures.HasDropDownItems Then
-            tsMediaFeatures.DropDown.Show(Me.PointToClient(Cursor.Position))
+            tsMediaFeatures.DropDown.Show(Cursor.Position)
         End If
     End Sub
 
@@ -327,6 +327,7 @@ Partial Public Class frmMain
             Dim organizerFav As New frmOrgFav
             organizerFav.ShowDialog()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, ex.Source)
         End Try
     End Sub
 
@@ -337,6 +338,7 @@ Partial Public Class frmMain
                     FindInTreeView(tn.Nodes, txtSearchTree.Text.ToLower)
                 Next
             ElseIf txtSearchTree.Text.Length = 0 Then
+                showHistory()
                 For Each tn As TreeNode In historyTreeView.Nodes
                     PaintInTreeView(tn.Nodes, txtSearchTree.Text.ToLower)
                 Next
@@ -389,9 +391,10 @@ Partial Public Class frmMain
             fp.FilterIndex = 1
             If fp.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim s As String = fp.FileName
-                Dim pic As New Bitmap(s)
                 Dim tmp As Object = Clipboard.GetData(DataFormats.Text)
-                Clipboard.SetImage(pic)
+                Using pic As New Bitmap(s)
+                    Clipboard.SetImage(pic)
+                End Using
                 Dim type As DataFormats.Format = DataFormats.GetFormat(DataFormats.Bitmap)
                 If rtb1.CanPaste(type) Then
                     rtb1.Paste(type)
@@ -438,8 +441,8 @@ Partial Public Class frmMain
     End Sub
     Private Function loadPageGmail() As String
         Try
-            Clipboard.SetData(DataFormats.Html, CStr(rtb1.Text))
-            Dim linkGmail As String = String.Format("https://mail.google.com/mail/u/0/?view=cm&fs=1&to&su={0}&body={1}&ui=2&tf=1&shva=1", "", Clipboard.GetData(DataFormats.Html))
+            Dim body As String = Uri.EscapeDataString(CStr(rtb1.Text))
+            Dim linkGmail As String = String.Format("https://mail.google.com/mail/u/0/?view=cm&fs=1&to&su={0}&body={1}&ui=2&tf=1&shva=1", "", body)
             Return linkGmail
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -587,7 +590,7 @@ Partial Public Class frmMain
             Dim sName As String = CStr(cboFont.Items(e.Index))
             Dim sampleFont As Font = Nothing
 
-            Dim fam As New FontFamily(sName)
+            Using fam As New FontFamily(sName)
 
             If fam.IsStyleAvailable(FontStyle.Regular) Then
                 sampleFont = New Font(fam, 14, FontStyle.Regular)
@@ -603,6 +606,8 @@ Partial Public Class frmMain
 
             'draw the font name
             e.Graphics.DrawString(sName, sampleFont, brush, e.Bounds)
+            If sampleFont IsNot Nothing Then sampleFont.Dispose()
+            End Using
 
         Catch ex As Exception
 

@@ -375,12 +375,14 @@ Public Class BookmarkHistoryTests
                    mode.SelectedIndex = 2
                    Assert.Equal({"127.0.0.1"}, tree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                    Assert.Equal(a & " " & b & " " & c, under(0))
-                   ' The search keeps the matching entries of each group and removes the rest.
+                   ' The search keeps the matching entries of each group and removes the rest;
+                   ' clearing it lists them all again.
                    Using boxes = AnswerMessageBoxes("OK")
                        main.txtSearchTree.Text = "xigma"
                        Assert.Equal(b, under(0))
                        Assert.Equal(Color.Beige, tree.Nodes(0).Nodes(0).BackColor)
                        main.txtSearchTree.Text = ""
+                       Assert.Equal(a & " " & b & " " & c, under(0))
                        mode.SelectedIndex = 0
                        main.txtSearchTree.Text = "xigma"
                        Assert.Equal({"", "", "", b, ""}, Enumerable.Range(0, 5).Select(under))
