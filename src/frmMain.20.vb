@@ -257,7 +257,7 @@ Partial Public Class frmMain
         ' same form.
         Dim cookieV As frmCookieViewer = frmCookieViewer
         cookieV.StartPosition = FormStartPosition.Manual
-        cookieV.Location = PointToClient(Cursor.Position)
+        cookieV.Location = Cursor.Position
 
         If getSelectedBrowser() Then
             ' CurrentGecko is set before LoadCookies, which takes no browser argument.
@@ -344,7 +344,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub frmMain_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
-        Dim rec As New Rectangle(New Point(Me.Location.X, Me.Location.Y), New Size(Me.Width, Me.Height))
+        Dim rec As New Rectangle(New Point(0, 0), New Size(Me.Width, Me.Height))
         Dim cb As New Drawing2D.ColorBlend
         ' The Gainsboro start and end colours are replaced by InterpolationColors. The 90-degree
         ' angle makes the blend run top to bottom. For a 600 px tall rectangle, WhiteSmoke is
@@ -356,6 +356,7 @@ Partial Public Class frmMain
         End With
         g.InterpolationColors = cb
         e.Graphics.FillRectangle(g, rec)
+        g.Dispose()
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
     End Sub
 
@@ -418,6 +419,8 @@ Partial Public Class frmMain
             Dim linGrBrush As New LinearGradientBrush(rec, Color.Gainsboro, Color.Gainsboro, 90.0F)
             linGrBrush.InterpolationColors = cb
             e.Graphics.FillRectangle(linGrBrush, rec)
+            linGrBrush.Dispose()
+            path.Dispose()
             e.Graphics.SmoothingMode = SmoothingMode.HighQuality
         Catch : End Try
 
@@ -435,6 +438,8 @@ Partial Public Class frmMain
             Dim linGrBrush As New LinearGradientBrush(rec, Color.Gainsboro, Color.Gainsboro, 90.0F)
             linGrBrush.InterpolationColors = cb
             e.Graphics.FillRectangle(linGrBrush, rec)
+            linGrBrush.Dispose()
+            path.Dispose()
             e.Graphics.SmoothingMode = SmoothingMode.HighQuality
         Catch : End Try
     End Sub
@@ -469,6 +474,8 @@ Partial Public Class frmMain
             Dim linGrBrush As New LinearGradientBrush(rec, Color.Gainsboro, Color.Gainsboro, 90.0F)
             linGrBrush.InterpolationColors = cb
             e.Graphics.FillRectangle(linGrBrush, rec)
+            linGrBrush.Dispose()
+            path.Dispose()
             e.Graphics.SmoothingMode = SmoothingMode.HighQuality
         Catch : End Try
 
@@ -552,6 +559,8 @@ Partial Public Class frmMain
             Dim linGrBrush As New LinearGradientBrush(rec, Color.Gainsboro, Color.Gainsboro, 90.0F)
             linGrBrush.InterpolationColors = cb
             e.Graphics.FillRectangle(linGrBrush, rec)
+            linGrBrush.Dispose()
+            path.Dispose()
             e.Graphics.SmoothingMode = SmoothingMode.HighQuality
         Catch : End Try
     End Sub
@@ -565,6 +574,8 @@ Partial Public Class frmMain
             Dim linGrBrush As New LinearGradientBrush(rec, Color.Gainsboro, Color.Gainsboro, 90.0F)
             linGrBrush.InterpolationColors = cb
             e.Graphics.FillRectangle(linGrBrush, rec)
+            linGrBrush.Dispose()
+            path.Dispose()
             e.Graphics.SmoothingMode = SmoothingMode.HighQuality
         Catch : End Try
     End Sub
@@ -578,6 +589,8 @@ Partial Public Class frmMain
             Dim linGrBrush As New LinearGradientBrush(rec, Color.Gainsboro, Color.Gainsboro, 90.0F)
             linGrBrush.InterpolationColors = cb
             e.Graphics.FillRectangle(linGrBrush, rec)
+            linGrBrush.Dispose()
+            path.Dispose()
             e.Graphics.SmoothingMode = SmoothingMode.HighQuality
         Catch : End Try
     End Sub
