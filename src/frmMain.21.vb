@@ -330,8 +330,12 @@ Me.WindowState = Windows.Forms.FormWindowState.Normal Then
         Dim lGrBrush As New LinearGradientBrush(rect, Color.Gainsboro, Color.Gainsboro, 90)
         lGrBrush.InterpolationColors = blend
         e.Graphics.FillRectangle(lGrBrush, rect)
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(170, 187, 204)), rect)
+        Using borderPen As New Pen(Color.FromArgb(170, 187, 204))
+            e.Graphics.DrawRectangle(borderPen, rect)
+        End Using
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
+        lGrBrush.Dispose()
+        Pat.Dispose()
         Catch
         End Try
     End Sub
@@ -346,6 +350,8 @@ Me.WindowState = Windows.Forms.FormWindowState.Normal Then
         lGrBrush.InterpolationColors = blend
         e.Graphics.FillRectangle(lGrBrush, rect)
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
+        lGrBrush.Dispose()
+        Pat.Dispose()
 
     End Sub
 
