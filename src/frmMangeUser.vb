@@ -264,7 +264,7 @@ Public Class frmMangeUser
             xd.Load(fileName)
 
             For Each x As XmlElement In xd.DocumentElement.ChildNodes
-                If dUserNameXml(x.GetAttribute("UserName")).Equals(txtUser.Text) Then
+                If String.Equals(dUserNameXml(x.GetAttribute("UserName")), txtUser.Text, StringComparison.OrdinalIgnoreCase) Then
                     MessageBox.Show(msg10, msg0, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
@@ -432,6 +432,11 @@ Public Class frmMangeUser
         Else
             'the files exists already, now will be checked of the selected user has already this engine
             x2.Load(EngineXml)
+            For Each child As XmlElement In x2.DocumentElement.ChildNodes
+                If child.GetAttribute("UserName") = eUserNameXml(txtUser.Text) Then
+                    Exit Sub
+                End If
+            Next
 
             newelem5 = x2.CreateElement("engine")
             newelem5.SetAttribute("url", "https://www.google.com/?hl=en#hl=en&q=")
@@ -605,6 +610,26 @@ Public Class frmMangeUser
         deleteFavorites()
         deleteSetVisibility()
         deleteLinks()
+        deleteEngines()
+        deleteGroups()
+    End Sub
+    Private Sub deleteEngines()
+        If File.Exists(EngineXml) Then
+            Dim xx As New XmlDocument
+            xx.Load(EngineXml)
+            Dim x As XmlElement = xx.DocumentElement
+            For Each child As XmlElement In x.ChildNodes.Cast(Of XmlElement)().ToList()
+                If dUserNameXml(child.GetAttribute("UserName")).Equals(cUser) Then
+                    x.RemoveChild(child)
+                End If
+            Next
+            xx.Save(EngineXml)
+        End If
+    End Sub
+    Private Sub deleteGroups()
+        If File.Exists(pathUser + "\" + cUser + "Groups.xml") Then
+            File.Delete(pathUser + "\" + cUser + "Groups.xml")
+        End If
     End Sub
     Private Sub deleteHistory()
         If File.Exists(historyXml) Then
@@ -733,7 +758,8 @@ Public Class frmMangeUser
     Private Sub pnT_Paint(sender As Object, e As PaintEventArgs) Handles pnT.Paint
 
         Dim rekt As System.Drawing.Rectangle
-        rekt = e.ClipRectangle
+        rekt = pnT.ClientRectangle
+        If rekt.Width <= 0 OrElse rekt.Height <= 0 Then Exit Sub
         'create a color blend object
 
         Dim myColorblend As New ColorBlend
@@ -747,6 +773,8 @@ Public Class frmMangeUser
         myLinearGradientBrush.InterpolationColors = myColorblend
 
         e.Graphics.FillRectangle(myLinearGradientBrush, rekt)
+        myLinearGradientBrush.Dispose()
+        myGraphicsPath.Dispose()
 
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
     End Sub
@@ -754,7 +782,8 @@ Public Class frmMangeUser
     Private Sub pnB_Paint(sender As Object, e As PaintEventArgs) Handles pnB.Paint
 
         Dim rekt As System.Drawing.Rectangle
-        rekt = e.ClipRectangle
+        rekt = pnB.ClientRectangle
+        If rekt.Width <= 0 OrElse rekt.Height <= 0 Then Exit Sub
         'create a color blend object
 
         Dim myColorblend As New ColorBlend
@@ -768,6 +797,8 @@ Public Class frmMangeUser
         myLinearGradientBrush.InterpolationColors = myColorblend
 
         e.Graphics.FillRectangle(myLinearGradientBrush, rekt)
+        myLinearGradientBrush.Dispose()
+        myGraphicsPath.Dispose()
 
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
     End Sub

@@ -215,6 +215,8 @@ Public Class UserTests
                    Assert.Equal({"sys", "alice", "bob"}.Select(AddressOf BookmarkHistoryTests.Enc), engines.SelectNodes("//engine[@name='Yandex' and @url='https://yandex.com/search/?text=']").Cast(Of XmlElement).Select(Function(x) x.GetAttribute("UserName")))
                    ' a name taken already is refused
                    Assert.Equal({"bob", "alice"}, AddUsers("alice"))
+                   ' also in other letters' case: its settings and groups files would be alice's
+                   Assert.Equal({"bob", "alice"}, AddUsers("Alice"))
                    main.Dispose()
                End Sub)
     End Sub
@@ -392,6 +394,10 @@ Public Class UserTests
             users.Load(Path.Combine(dataDir, "Sys", "UsersSessions.xml"))
             Assert.Equal(1, users.DocumentElement.ChildNodes.Count)
             Assert.False(File.Exists(Path.Combine(dataDir, "Users", "bobLoad.xml")))
+            Assert.False(File.Exists(Path.Combine(dataDir, "Users", "bobGroups.xml")))
+            Dim engines As New XmlDocument()
+            engines.Load(Path.Combine(dataDir, "Sys", "SearchEngine.xml"))
+            Assert.DoesNotContain(BookmarkHistoryTests.Enc("bob"), engines.SelectNodes("//engine").Cast(Of XmlElement).Select(Function(x) x.GetAttribute("UserName")))
         Finally
             For Each p As Process In Programs(home)
                 p.Kill()
