@@ -71,7 +71,7 @@ Partial Class frmOnlineSearch
         'cMenuTs
         '
         Me.cMenuTs.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OnlyTextToolStripMenuItem, Me.OnlyImageToolStripMenuItem, Me.TextAndImageToolStripMenuItem})
-        Me.cMenuTs.Name = "cMenuLv"
+        Me.cMenuTs.Name = "cMenuTs"
         Me.cMenuTs.Size = New System.Drawing.Size(155, 70)
         '
         'OnlyTextToolStripMenuItem
