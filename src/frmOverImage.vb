@@ -31,6 +31,8 @@ Public Class frmOverImage
 
             e.Graphics.FillRectangle(br, rect)
             e.Graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
+            br.Dispose()
+            gp.Dispose()
         Catch : End Try
     End Sub
     ''' <summary>
@@ -85,10 +87,13 @@ Public Class frmOverImage
                 proxy = System.Net.WebRequest.DefaultWebProxy
                 proxy.Credentials = System.Net.CredentialCache.DefaultCredentials
                 req.Proxy = proxy
-                Dim img As Image = Image.FromStream(req.GetResponse.GetResponseStream)
-                If img IsNot Nothing Then
-                    System.Windows.Forms.Clipboard.SetImage(img)
-                End If
+                Using resp As WebResponse = req.GetResponse
+                    Using img As Image = Image.FromStream(resp.GetResponseStream)
+                        If img IsNot Nothing Then
+                            System.Windows.Forms.Clipboard.SetImage(img)
+                        End If
+                    End Using
+                End Using
             Catch : End Try
         End If
     End Sub
@@ -102,16 +107,28 @@ Public Class frmOverImage
                 proxy = System.Net.WebRequest.DefaultWebProxy
                 proxy.Credentials = System.Net.CredentialCache.DefaultCredentials
                 req.Proxy = proxy
-                Dim img As Image = Image.FromStream(req.GetResponse.GetResponseStream)
-                If img IsNot Nothing Then
-                    ' The dialog only appears once the download has decoded into an image.
-                    Dim SaveFileDialog As New SaveFileDialog
-                    SaveFileDialog.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
-                    SaveFileDialog.RestoreDirectory = True
-                    If SaveFileDialog.ShowDialog() = DialogResult.OK Then
-                        img.Save(SaveFileDialog.FileName)
-                    End If
-                End If
+                Using resp As WebResponse = req.GetResponse
+                    Using img As Image = Image.FromStream(resp.GetResponseStream)
+                        If img IsNot Nothing Then
+                            ' The dialog only appears once the download has decoded into an image.
+                            Dim SaveFileDialog As New SaveFileDialog
+                            SaveFileDialog.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
+                            SaveFileDialog.RestoreDirectory = True
+                            If SaveFileDialog.ShowDialog() = DialogResult.OK Then
+                                Dim fmt As System.Drawing.Imaging.ImageFormat = img.RawFormat
+                                Select Case Path.GetExtension(SaveFileDialog.FileName).Trim().ToLowerInvariant()
+                                    Case ".png"
+                                        fmt = System.Drawing.Imaging.ImageFormat.Png
+                                    Case ".jpg", ".jpeg"
+                                        fmt = System.Drawing.Imaging.ImageFormat.Jpeg
+                                    Case ".bmp"
+                                        fmt = System.Drawing.Imaging.ImageFormat.Bmp
+                                End Select
+                                img.Save(SaveFileDialog.FileName, fmt)
+                            End If
+                        End If
+                    End Using
+                End Using
             Catch : End Try
         End If
     End Sub
@@ -160,9 +177,17 @@ Public Class frmOverImage
     Private Function getIcon(ByVal gwb As GeckoWebBrowser) As Icon
         ' Returns Nothing when the XML file or a matching entry is missing. This line then throws,
         ' and viewSource_Click's Catch handles it.
-        Dim cBmp As Bitmap = showIcon_bmp(gwb.Url.ToString).GetThumbnailImage(16, 16, Nothing, IntPtr.Zero)
-        cBmp.MakeTransparent()
-        Return Icon.FromHandle(cBmp.GetHicon)
+        Dim result As Icon
+        Using srcBmp As Bitmap = showIcon_bmp(gwb.Url.ToString)
+            Using cBmp As Bitmap = CType(srcBmp.GetThumbnailImage(16, 16, Nothing, IntPtr.Zero), Bitmap)
+                cBmp.MakeTransparent()
+                Dim hIcon As IntPtr = cBmp.GetHicon
+                Using tmpIcon As Icon = Icon.FromHandle(hIcon)
+                    result = CType(tmpIcon.Clone, Icon)
+                End Using
+            End Using
+        End Using
+        Return result
     End Function
     Friend Function getSelectedBrowser() As Boolean
         If My.Settings.SelectedTabControl = "Center" Then
