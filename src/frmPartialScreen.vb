@@ -56,7 +56,7 @@ Public Class frmPartialScreen
             sfd1.RestoreDirectory = True
             If (sfd1.ShowDialog = System.Windows.Forms.DialogResult.OK) Then
                 ' Requires pb1.Image to be set by the caller. Cancelling leaves the form open.
-                pb1.Image.Save(sfd1.FileName)
+                pb1.Image.Save(sfd1.FileName, If(sfd1.FilterIndex = 2, System.Drawing.Imaging.ImageFormat.Jpeg, If(sfd1.FilterIndex = 3, System.Drawing.Imaging.ImageFormat.Bmp, System.Drawing.Imaging.ImageFormat.Png)))
                 sfd1.Dispose()
                 Me.Close()
             End If

@@ -297,6 +297,21 @@ Public Class PageToolTests
                        Using saved = Image.FromFile(file)
                            Assert.Equal(New Size(200, 150), saved.Size)
                        End Using
+                       ' A second region, saved with JPG picked in the dialog, is a JPEG.
+                       tab.btnPartialPic.PerformClick()
+                       overlay = Shown(Of frm1)()
+                       Ui.Pump(0.3)
+                       drag("Down", New Point(100, 120))
+                       drag("Move", New Point(300, 270))
+                       drag("Up", New Point(300, 270))
+                       region = Bellanex.My.MyProject.Forms.frmPartialScreen
+                       file = TempFile(".jpg")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, file, 1))
+                           region.btnSave.PerformClick()
+                       End Using
+                       Using saved = Image.FromFile(file)
+                           Assert.Equal(Imaging.ImageFormat.Jpeg, saved.RawFormat)
+                       End Using
                    End Using
                End Sub)
     End Sub
