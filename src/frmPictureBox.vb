@@ -58,7 +58,7 @@ Public Class frmPictureBox
         Me.Close()
     End Sub
 
-    Private Sub frmPictureBox_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPictureBox_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         If Me IsNot Nothing Then
             Me.Dispose()
             MyGCCollect.collectMe(Me)
