@@ -73,19 +73,21 @@ Public Class frmPopUp
     End Sub
     Private Sub frmPopUp_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         Try
-            Dim rect As Rectangle = e.ClipRectangle
+            Dim rect As Rectangle = Me.ClientRectangle
             Dim cb As New Drawing2D.ColorBlend
-            Dim gp As New System.Drawing.Drawing2D.GraphicsPath
+            Using gp As New System.Drawing.Drawing2D.GraphicsPath
 
-            cb.Colors = New Color() {getNumberColor(My.Settings.numberColor), Color.White,
-                                      Color.White}
-            ' The theme tint fills only the top 10%, then fades to white.
-            cb.Positions = New Single() {0.0F, 0.1F, 1.0F}
-            Dim br As New System.Drawing.Drawing2D.LinearGradientBrush(rect, Color.Gainsboro, Color.Gainsboro, 90.0F)
-            br.InterpolationColors = cb
+                cb.Colors = New Color() {getNumberColor(My.Settings.numberColor), Color.White,
+                                          Color.White}
+                ' The theme tint fills only the top 10%, then fades to white.
+                cb.Positions = New Single() {0.0F, 0.1F, 1.0F}
+                Using br As New System.Drawing.Drawing2D.LinearGradientBrush(rect, Color.Gainsboro, Color.Gainsboro, 90.0F)
+                    br.InterpolationColors = cb
 
-            e.Graphics.FillRectangle(br, rect)
-            e.Graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
+                    e.Graphics.FillRectangle(br, rect)
+                End Using
+                e.Graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
+            End Using
 
         Catch : End Try
     End Sub
