@@ -243,7 +243,7 @@ Public Class frmSecurityCenter
 					loadCertificates()
 					txtCert.Text = String.Empty
 				Catch ex As Exception
-
+					MessageBox.Show(ex.Message)
 					loadCertificates()
 
 				End Try
@@ -306,6 +306,7 @@ Public Class frmSecurityCenter
 		e.Graphics.ResetTransform()
 		fillBrush.Dispose()
 		textBrush.Dispose()
+		sf.Dispose()
 	End Sub
 
 	''' <summary>
