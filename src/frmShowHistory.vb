@@ -5,6 +5,7 @@ Imports System.Resources
 Imports System.Security.Cryptography
 Imports System.IO
 Imports System.Text
+Imports System.Linq
 
 Public Class frmShowHistory
     'create two string array for the combobox and the filer menu
@@ -46,7 +47,6 @@ Public Class frmShowHistory
         InitializeComponent()
         'add the Translation function to translate the string
         translation()
-        showHistory()
     End Sub
     'geticon Images
     Private Function showIcon_Img(ByVal hostName As String) As Image
@@ -95,7 +95,7 @@ Public Class frmShowHistory
             bookMarkCategory.AppendChild(bookMarkItem)
         Else
             xmlDoc.Load(urlIConXml)
-            For Each childNode As XmlElement In xmlDoc.DocumentElement.ChildNodes
+            For Each childNode As XmlElement In xmlDoc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                 If childNode.GetAttribute("name").Contains(hostName) Then
                     xmlDoc.DocumentElement.RemoveChild(childNode)
                 End If
@@ -119,7 +119,12 @@ Public Class frmShowHistory
                     proxy.Credentials = CredentialCache.DefaultCredentials
                     .Proxy = proxy
                     Dim outputImage As Image
-                    outputImage = Image.FromStream(.GetResponse().GetResponseStream())
+                    Dim ms As New MemoryStream
+                    Using response As WebResponse = .GetResponse()
+                        response.GetResponseStream().CopyTo(ms)
+                    End Using
+                    ms.Position = 0
+                    outputImage = Image.FromStream(ms)
                     Return outputImage
                 End With
             Catch ex As Exception
@@ -139,7 +144,12 @@ Public Class frmShowHistory
                     proxy.Credentials = CredentialCache.DefaultCredentials
                     .Proxy = proxy
                     Dim outputImage As Image
-                    outputImage = Image.FromStream(.GetResponse().GetResponseStream())
+                    Dim ms As New MemoryStream
+                    Using response As WebResponse = .GetResponse()
+                        response.GetResponseStream().CopyTo(ms)
+                    End Using
+                    ms.Position = 0
+                    outputImage = Image.FromStream(ms)
                     Return outputImage
                 End With
             Catch ex As Exception
@@ -298,14 +308,14 @@ Public Class frmShowHistory
             If File.Exists(historyXml) Then
                 doc.Load(historyXml)
                 Me.Cursor = Cursors.WaitCursor
-                For Each element As XmlElement In doc.DocumentElement.ChildNodes
+                For Each element As XmlElement In doc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                     If dUserNameXml(element.GetAttribute("UserName")).Equals(My.MySettings.Default.CurrentUser) Then
                         Dim dt As DateTime
                         Date.TryParse(element.GetAttribute("lastVisited"), dt)
                         If (dt.Date()).CompareTo(Now.Date()) = 0 Then
                             frmTODAY.lv1.Items.Add(element.GetAttribute("friendlyName"), showIcon_Int(element.GetAttribute("url")))
                             For Each i As ListViewItem In frmTODAY.lv1.Items
-                                i.SubItems.Add(element.GetAttribute("url"))
+                                If i.SubItems.Count = 1 Then i.SubItems.Add(element.GetAttribute("url"))
                                 i.UseItemStyleForSubItems = False
                                 i.SubItems.Item(1).ForeColor = Color.FromArgb(224, 224, 224)
                             Next
@@ -313,7 +323,7 @@ Public Class frmShowHistory
                         ElseIf dt.AddDays(1).ToShortDateString.Equals(Now.ToShortDateString) Then
                             frmYESTERDAY.lv1.Items.Add(element.GetAttribute("friendlyName"), showIcon_Int(element.GetAttribute("url")))
                             For Each i As ListViewItem In frmYESTERDAY.lv1.Items
-                                i.SubItems.Add(element.GetAttribute("url"))
+                                If i.SubItems.Count = 1 Then i.SubItems.Add(element.GetAttribute("url"))
                                 i.UseItemStyleForSubItems = False
                                 i.SubItems.Item(1).ForeColor = Color.FromArgb(224, 224, 224)
                             Next
@@ -321,7 +331,7 @@ Public Class frmShowHistory
                         ElseIf dt.AddDays(7).CompareTo(Now()) > 0 Then
                             frmWEEK.lv1.Items.Add(element.GetAttribute("friendlyName"), showIcon_Int(element.GetAttribute("url")))
                             For Each i As ListViewItem In frmWEEK.lv1.Items
-                                i.SubItems.Add(element.GetAttribute("url"))
+                                If i.SubItems.Count = 1 Then i.SubItems.Add(element.GetAttribute("url"))
                                 i.UseItemStyleForSubItems = False
                                 i.SubItems.Item(1).ForeColor = Color.FromArgb(224, 224, 224)
                             Next
@@ -330,7 +340,7 @@ Public Class frmShowHistory
                         ElseIf dt.AddDays(14).CompareTo(Now()) > 0 Then
                             frMONTH.lv1.Items.Add(element.GetAttribute("friendlyName"), showIcon_Int(element.GetAttribute("url")))
                             For Each i As ListViewItem In frMONTH.lv1.Items
-                                i.SubItems.Add(element.GetAttribute("url"))
+                                If i.SubItems.Count = 1 Then i.SubItems.Add(element.GetAttribute("url"))
                                 i.UseItemStyleForSubItems = False
                                 i.SubItems.Item(1).ForeColor = Color.FromArgb(224, 224, 224)
                             Next
@@ -338,7 +348,7 @@ Public Class frmShowHistory
                         ElseIf dt.AddDays(21).CompareTo(Now()) > 0 Then
                             frmAllEarlier.lv1.Items.Add(element.GetAttribute("friendlyName"), showIcon_Int(element.GetAttribute("url")))
                             For Each i As ListViewItem In frmAllEarlier.lv1.Items
-                                i.SubItems.Add(element.GetAttribute("url"))
+                                If i.SubItems.Count = 1 Then i.SubItems.Add(element.GetAttribute("url"))
                                 i.UseItemStyleForSubItems = False
                                 i.SubItems.Item(1).ForeColor = Color.FromArgb(224, 224, 224)
                             Next
@@ -347,8 +357,8 @@ Public Class frmShowHistory
                             doc.DocumentElement.RemoveChild(element)
                         End If
                     End If
-                    Me.Cursor = Cursors.Default
                 Next
+                Me.Cursor = Cursors.Default
                 If frmAllEarlier.lv1.Items.Count > 0 Then
                     favTabPage.Controls.Add(frmAllEarlier.pnMajor)
                 End If
