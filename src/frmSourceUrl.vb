@@ -9,7 +9,6 @@ Public Class frmSourceUrl
     End Sub
     Private Sub frmSourceUrl_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If Not (Me Is Nothing) Then
-            Me.Dispose()
             MyGCCollect.collectMe(Me)
         End If
     End Sub
