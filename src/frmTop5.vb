@@ -114,6 +114,7 @@ Public Class frmTop5
         r = New Drawing.Drawing2D.LinearGradientBrush(rect, Color.Gainsboro, Color.Gainsboro, 90.0F)
         r.InterpolationColors = blend
         e.Graphics.FillRectangle(r, rect)
+        r.Dispose()
         e.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.HighQuality
     End Sub
 
@@ -130,6 +131,7 @@ Public Class frmTop5
         r = New Drawing.Drawing2D.LinearGradientBrush(rect, Color.Gainsboro, Color.Gainsboro, 90.0F)
         r.InterpolationColors = blend
         e.Graphics.FillRectangle(r, rect)
+        r.Dispose()
         e.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.HighQuality
     End Sub
 
@@ -175,6 +177,7 @@ Public Class frmTop5
         r = New Drawing.Drawing2D.LinearGradientBrush(rect, Color.Gainsboro, Color.Gainsboro, 90.0F)
         r.InterpolationColors = blend
         e.Graphics.FillRectangle(r, rect)
+        r.Dispose()
         e.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.HighQuality
     End Sub
 
