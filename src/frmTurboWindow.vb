@@ -39,6 +39,8 @@ Public Class frmTurboWindow
         lg.InterpolationColors = cb
         e.Graphics.FillRectangle(lg, area)
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        lg.Dispose()
+        myPath.Dispose()
 
     End Sub
 
@@ -77,6 +79,8 @@ Public Class frmTurboWindow
         lg.InterpolationColors = cb
         e.Graphics.FillRectangle(lg, area)
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        lg.Dispose()
+        myPath.Dispose()
 
     End Sub
 
