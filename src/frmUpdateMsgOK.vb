@@ -17,7 +17,6 @@ Public Class frmUpdateMsgOK
     End Sub
     Private Sub frmUpdateMsgOK_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not Me Is Nothing Then
-            MyBase.Dispose()
             MyGCCollect.collectMe(Me)
         End If
     End Sub
