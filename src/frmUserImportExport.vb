@@ -393,10 +393,12 @@ Public Class frmUserImportExport
     Private Sub btnImportFrom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportTo.Click
         Dim sfd As New SaveFileDialog
         sfd.Filter = "File XML (*.xml)|*.xml"
-        sfd.DefaultExt = My.Settings.CurrentUser & ".xml"
+        sfd.DefaultExt = "xml"
+        sfd.FileName = My.Settings.CurrentUser & ".xml"
 
         If sfd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             copyFolder = sfd.FileName
+            If File.Exists(sfd.FileName) Then File.Delete(sfd.FileName)
             createGroupsFile(sfd.FileName)
             tmExport.Start()
         End If
@@ -862,5 +864,7 @@ Public Class frmUserImportExport
         br.InterpolationColors = cb
         e.Graphics.FillRectangle(br, rect)
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
+        br.Dispose()
+        gp.Dispose()
     End Sub
 End Class

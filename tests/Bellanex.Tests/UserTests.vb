@@ -304,6 +304,13 @@ Public Class UserTests
                        Dim main = StartAs("alice")
                        MakeOwnData(main, server, "alice")
                        Assert.Equal({"Export complete"}, ImportExport(file, Function(f) f.btnExportTo))
+                       ' exported again over the file: it holds the user once
+                       Using New MessageBoxWatch("Yes")
+                           Assert.Contains("Export complete", ImportExport(file, Function(f) f.btnExportTo))
+                       End Using
+                       Dim exported As New XmlDocument()
+                       exported.Load(file)
+                       Assert.Equal(1, exported.SelectNodes("/ListOfGroups/Groups[@groupName='UserSessions']/item").Count)
                    End Sub)
             Ui.Run(Sub()
                        Dim main = Program.Start()
