@@ -70,7 +70,7 @@ Public Class frmIntoShowHistory
             For Each xElem As XmlElement In xmlDoc.DocumentElement.ChildNodes
                 If xElem.GetAttribute("name").Contains(url.Host) Then
 
-                    imgList.Images.Add(url.Host, Image.FromFile(osPath(xElem.GetAttribute("path"))))
+                    If Not imgList.Images.ContainsKey(url.Host) Then imgList.Images.Add(url.Host, Image.FromFile(osPath(xElem.GetAttribute("path"))))
                     Return imgList.Images.Item(url.Host)
                 End If
             Next
@@ -86,7 +86,7 @@ Public Class frmIntoShowHistory
             xmlDoc.Load(urlIConXml)
             For Each xElem As XmlElement In xmlDoc.DocumentElement.ChildNodes
                 If xElem.GetAttribute("name").Contains(url.Host) Then
-                    imgList.Images.Add(url.Host, Image.FromFile(osPath(xElem.GetAttribute("path"))))
+                    If Not imgList.Images.ContainsKey(url.Host) Then imgList.Images.Add(url.Host, Image.FromFile(osPath(xElem.GetAttribute("path"))))
                     Return imgList.Images.IndexOfKey(url.Host)
                 End If
             Next
@@ -289,7 +289,7 @@ Public Class frmIntoShowHistory
                         If Date.Compare(datevisited.Date, Now.Date) = 0 Then
                             frmIntoHistoryToday.lv1.Items.Add(xElem.GetAttribute("friendlyName"), showIcon_Int(xElem.GetAttribute("url")))
                             For Each lv As ListViewItem In frmIntoHistoryToday.lv1.Items
-                                lv.SubItems.Add(xElem.GetAttribute("url"))
+                                If lv.SubItems.Count = 1 Then lv.SubItems.Add(xElem.GetAttribute("url"))
                                 lv.UseItemStyleForSubItems = False
                                 lv.SubItems.Item(1).ForeColor = Color.FromArgb(224, 224, 224)
                             Next
@@ -297,7 +297,7 @@ Public Class frmIntoShowHistory
                         ElseIf datevisited.AddDays(1).ToShortDateString.Equals(Now.ToShortDateString) Then
                             frmIntoHistoryYesterday.lv1.Items.Add(xElem.GetAttribute("friendlyName"), showIcon_Int(xElem.GetAttribute("url")))
                             For Each lv As ListViewItem In frmIntoHistoryYesterday.lv1.Items
-                                lv.SubItems.Add(xElem.GetAttribute("url"))
+                                If lv.SubItems.Count = 1 Then lv.SubItems.Add(xElem.GetAttribute("url"))
                                 lv.UseItemStyleForSubItems = False
                                 lv.SubItems.Item(1).ForeColor = Color.FromArgb(224, 224, 224)
                             Next
@@ -305,7 +305,7 @@ Public Class frmIntoShowHistory
                         ElseIf Date.Compare(datevisited.AddDays(7), Now) > 0 Then
                             frmIntoHistoryThisWeek.lv1.Items.Add(xElem.GetAttribute("friendlyName"), showIcon_Int(xElem.GetAttribute("url")))
                             For Each lv As ListViewItem In frmIntoHistoryThisWeek.lv1.Items
-                                lv.SubItems.Add(xElem.GetAttribute("url"))
+                                If lv.SubItems.Count = 1 Then lv.SubItems.Add(xElem.GetAttribute("url"))
                                 lv.UseItemStyleForSubItems = False
                                 lv.SubItems.Item(1).ForeColor = Color.FromArgb(224, 224, 224)
                             Next
@@ -313,7 +313,7 @@ Public Class frmIntoShowHistory
                         ElseIf Date.Compare(datevisited.AddDays(14), Now) > 0 Then
                             frmIntoHistoryLastWeek.lv1.Items.Add(xElem.GetAttribute("friendlyName"), showIcon_Int(xElem.GetAttribute("url")))
                             For Each lv As ListViewItem In frmIntoHistoryLastWeek.lv1.Items
-                                lv.SubItems.Add(xElem.GetAttribute("url"))
+                                If lv.SubItems.Count = 1 Then lv.SubItems.Add(xElem.GetAttribute("url"))
                                 lv.UseItemStyleForSubItems = False
                                 lv.SubItems.Item(1).ForeColor = Color.FromArgb(224, 224, 224)
                             Next
@@ -321,7 +321,7 @@ Public Class frmIntoShowHistory
                         ElseIf Date.Compare(datevisited.AddDays(21), Now) > 0 Then
                             frmIntoHistoryThisMonth.lv1.Items.Add(xElem.GetAttribute("friendlyName"), showIcon_Int(xElem.GetAttribute("url")))
                             For Each lv As ListViewItem In frmIntoHistoryThisMonth.lv1.Items
-                                lv.SubItems.Add(xElem.GetAttribute("url"))
+                                If lv.SubItems.Count = 1 Then lv.SubItems.Add(xElem.GetAttribute("url"))
                                 lv.UseItemStyleForSubItems = False
                                 lv.SubItems.Item(1).ForeColor = Color.FromArgb(224, 224, 224)
                             Next
