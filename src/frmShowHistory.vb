@@ -58,7 +58,7 @@ Public Class frmShowHistory
             urlIconNode.Load(urlIConXml)
             For Each childNode As XmlElement In urlIconNode.DocumentElement.ChildNodes
                 If childNode.GetAttribute("name").Contains(root.Host) Then
-                    imgList.Images.Add(root.Host, Image.FromFile(childNode.GetAttribute("path")))
+                    If Not imgList.Images.ContainsKey(root.Host) Then imgList.Images.Add(root.Host, Image.FromFile(childNode.GetAttribute("path")))
                     Return imgList.Images(root.Host)
                 End If
             Next
@@ -75,7 +75,7 @@ Public Class frmShowHistory
             urlIconNode.Load(urlIConXml)
             For Each childNode As XmlElement In urlIconNode.DocumentElement.ChildNodes
                 If childNode.GetAttribute("name").Contains(root.Host) Then
-                    imgList.Images.Add(root.Host, Image.FromFile(childNode.GetAttribute("path")))
+                    If Not imgList.Images.ContainsKey(root.Host) Then imgList.Images.Add(root.Host, Image.FromFile(childNode.GetAttribute("path")))
                     Return imgList.Images.IndexOfKey(root.Host)
                 End If
             Next
@@ -178,7 +178,7 @@ Public Class frmShowHistory
                 Return ico
             End If
         Catch
-            Return My.Resources.empty
+            Return ico
         End Try
         Return ico
     End Function
