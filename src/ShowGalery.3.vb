@@ -612,7 +612,7 @@ Partial Public Class ShowGalery
 
             For Each item As ListViewItem In lv3.SelectedItems
                 If (item.Selected) Then
-                    For Each elem As XmlElement In doc.DocumentElement.ChildNodes
+                    For Each elem As XmlElement In doc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                         If (dUsernameXml(elem.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) AndAlso elem.GetAttribute("url").Equals(item.Text)) Then
                                 ' The question is asked once for each matching entry. Answering No
                                 ' leaves the file and the list unchanged.
