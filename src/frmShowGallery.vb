@@ -118,7 +118,7 @@ Public Class frmShowGallery
             doc.Load(urlIConXml)
             For Each noduri As XmlElement In doc.DocumentElement.ChildNodes
                 If noduri.GetAttribute("name").Contains(uri.Host) Then
-                    imgList.Images.Add(uri.Host, Image.FromFile(osPath(noduri.GetAttribute("path"))))
+                    If Not imgList.Images.ContainsKey(uri.Host) Then imgList.Images.Add(uri.Host, Image.FromFile(osPath(noduri.GetAttribute("path"))))
                     Return imgList.Images.IndexOfKey(uri.Host)
                 End If
             Next
@@ -413,7 +413,7 @@ Public Class frmShowGallery
             docHist.Load(favXml)
             For Each item As ListViewItem In lv6.SelectedItems
                 If item.Selected = True Then
-                    For Each nodhist As XmlElement In docHist.DocumentElement.ChildNodes
+                    For Each nodhist As XmlElement In docHist.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                         If dUserNameXml(nodhist.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                             If nodhist.GetAttribute("url").Equals(item.Text) Then
                                 If MessageBox.Show(t6, t7, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
