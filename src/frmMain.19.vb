@@ -250,7 +250,7 @@ Private Sub btnDelete6_Click(sender As System.Object, e As System.EventArgs) Han
                 For Each node As XmlElement In doc.DocumentElement.ChildNodes
                     If Not node.GetAttribute("folderName").Equals(String.Empty) Then
                         If dUserNameXml(node.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
-                            For Each cNode As XmlElement In node.ChildNodes
+                            For Each cNode As XmlElement In node.ChildNodes.Cast(Of XmlElement)().ToList()
                                 If dUserNameXml(cNode.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                                     If cNode.GetAttribute("url").Equals(li.Text) Then
                                         If MessageBox.Show(t16, t17, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -270,7 +270,7 @@ Private Sub btnDelete6_Click(sender As System.Object, e As System.EventArgs) Han
                         End If
                     ElseIf node.GetAttribute("folderName").Equals(String.Empty) Then
                         If dUserNameXml(node.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
-                            For Each cNode As XmlElement In node.ChildNodes
+                            For Each cNode As XmlElement In node.ChildNodes.Cast(Of XmlElement)().ToList()
                                 If dUserNameXml(cNode.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                                     If cNode.GetAttribute("url").Equals(li.Text) Then
                                         If MessageBox.Show(t16, t17, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then

@@ -379,6 +379,7 @@ Public Class MediaTests
                     Program.Go(main.getCurrentBrowser(), server.Url("a"))
                     Program.Go(main.getCurrentBrowser(), server.Url("b"))
                     main.addFavorit(server.Url("c"), "Site c", "")
+                    main.addFavorit(server.Url("c"), "Site c", "")
                     main.tsbtnGallery.PerformClick()
                     main.tsbtnGallery.PerformClick()
                     main.tsbtnGallery.PerformClick()
@@ -416,7 +417,7 @@ Public Class MediaTests
                     main.btnDelete4.PerformClick()
                     Assert.DoesNotContain(server.Url("a"), texts(main.lv4))
                     Assert.DoesNotContain(server.Url("a"), IO.File.ReadAllText(Data.Sys("history.xml")))
-                    main.lv6.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = server.Url("c")).Selected = True
+                    main.lv6.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = server.Url("c")).Selected = True
                     Using boxes = AnswerMessageBoxes("Yes")
                         main.btnDelete6.PerformClick()
                     End Using
