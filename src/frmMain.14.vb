@@ -94,7 +94,7 @@ Partial Public Class frmMain
             root.AppendChild(item)
         Else
             xdoc.Load(urlIConXml)
-            For Each el As XmlElement In xdoc.DocumentElement.ChildNodes
+            For Each el As XmlElement In xdoc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                 If el.GetAttribute("name").Contains(hostName) Then
                     xdoc.DocumentElement.RemoveChild(el)
                 End If
@@ -245,7 +245,7 @@ Partial Public Class frmMain
                     Me.historyTreeView.Nodes.Add("Yesterday", filerString(5), 2, 2)
                     Me.historyTreeView.Nodes.Add("Today", filerString(6), 2, 2)
 
-                    For Each item As XmlElement In xdoc.DocumentElement.ChildNodes
+                    For Each item As XmlElement In xdoc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                         If dUserNameXml(item.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                             Dim parsedDate As DateTime
                             ' A failed parse leaves parsedDate at DateTime.MinValue, which matches
@@ -270,8 +270,8 @@ Partial Public Class frmMain
                                 xdoc.DocumentElement.RemoveChild(item)
                             End If
                         End If
-                        Me.Cursor = Cursors.Default
                     Next
+                    Me.Cursor = Cursors.Default
                 ElseIf cboHistory.SelectedItem.Equals(cboString(3)) Then
                     Me.Cursor = Cursors.WaitCursor
                     ' The same index rule applies here: Nodes(0) is the "100" group and Nodes(4)
@@ -370,7 +370,7 @@ Partial Public Class frmMain
             xdoc.Load(urlIConXml)
             For Each item As XmlElement In xdoc.DocumentElement.ChildNodes
                 If item.GetAttribute("name").Contains(useUrl.Host) Then
-                    imgList.Images.Add(useUrl.Host, Image.FromFile(osPath(item.GetAttribute("path"))))
+                    If Not imgList.Images.ContainsKey(useUrl.Host) Then imgList.Images.Add(useUrl.Host, Image.FromFile(osPath(item.GetAttribute("path"))))
                     showIcon_Img = imgList.Images.Item(useUrl.Host)
                     Return showIcon_Img
                 End If
@@ -390,7 +390,7 @@ Partial Public Class frmMain
             xdoc.Load(urlIConXml)
             For Each item As XmlElement In xdoc.DocumentElement.ChildNodes
                 If item.GetAttribute("name").Contains(useUrl.Host) Then
-                    imgList.Images.Add(useUrl.Host, Image.FromFile(osPath(item.GetAttribute("path"))))
+                    If Not imgList.Images.ContainsKey(useUrl.Host) Then imgList.Images.Add(useUrl.Host, Image.FromFile(osPath(item.GetAttribute("path"))))
                     showIcon_Int = imgList.Images.IndexOfKey(useUrl.Host)
                     Return showIcon_Int
                 End If
@@ -462,7 +462,7 @@ Partial Public Class frmMain
                 Return img2
             End If
         Catch
-            Return My.Resources.empty
+            Return img2
         End Try
         Return img2
     End Function
