@@ -527,7 +527,7 @@ Partial Public Class frmBrowser
             ' This is a substring test, and the first entry whose name contains the host is used.
             If s.GetAttribute("name").Contains(uriHost.Host) Then
                 ' Image.FromFile keeps the icon file locked for as long as the image is alive.
-                imgList16.Images.Add(uriHost.Host, System.Drawing.Image.FromFile(osPath(s.GetAttribute("path"))))
+                If Not imgList16.Images.ContainsKey(uriHost.Host) Then imgList16.Images.Add(uriHost.Host, System.Drawing.Image.FromFile(osPath(s.GetAttribute("path"))))
                 Return imgList16.Images.Item(uriHost.Host)
             End If
         Next
@@ -545,7 +545,7 @@ Partial Public Class frmBrowser
 
         For Each s As XmlElement In doc.DocumentElement.ChildNodes()
             If s.GetAttribute("name").Contains(uriHost.Host) Then
-                imgList16.Images.Add(uriHost.Host, System.Drawing.Image.FromFile(osPath(s.GetAttribute("path"))))
+                If Not imgList16.Images.ContainsKey(uriHost.Host) Then imgList16.Images.Add(uriHost.Host, System.Drawing.Image.FromFile(osPath(s.GetAttribute("path"))))
                 Return imgList16.Images.IndexOfKey(uriHost.Host)
             End If
         Next
@@ -613,7 +613,7 @@ Partial Public Class frmBrowser
                 Return image
             End If
         Catch e As System.Exception
-            Return My.Resources.empty
+            Return image
         End Try
         Return image
 
