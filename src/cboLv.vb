@@ -164,7 +164,7 @@ Public Class cboLv
             ySeting.AppendChild(wSetting)
         Else
             xDoc.Load(urlIConXml)
-            For Each xD As XmlElement In xDoc.DocumentElement.ChildNodes
+            For Each xD As XmlElement In xDoc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                 If xD.GetAttribute("name").Contains(hostName) Then
                     xDoc.DocumentElement.RemoveChild(xD)
                 End If
@@ -265,7 +265,7 @@ Public Class cboLv
             For Each x As XmlElement In xDoc.DocumentElement.ChildNodes
                 If x.GetAttribute("name").Contains(uri.Host) Then
                     Try
-                        imgListLv.Images.Add(uri.Host, Image.FromFile(osPath((x.GetAttribute("path")))))
+                        If Not imgListLv.Images.ContainsKey(uri.Host) Then imgListLv.Images.Add(uri.Host, Image.FromFile(osPath((x.GetAttribute("path")))))
                         Return imgListLv.Images.IndexOfKey(uri.Host)
                     Catch
                     Finally
