@@ -448,7 +448,7 @@ Public Class frmOnlineSearch
         Else
             xD.XmlResolver = Nothing
             xD.Load(urlIConXml)
-            For Each item1 As XmlElement In xD.DocumentElement.ChildNodes
+            For Each item1 As XmlElement In xD.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                 If item1.GetAttribute("name").Contains(hostName) Then xD.DocumentElement.RemoveChild(item1)
             Next
             item.SetAttribute("path", pathImg)
@@ -535,7 +535,7 @@ Public Class frmOnlineSearch
             For Each item As XmlElement In xD.DocumentElement.ChildNodes
                 If item.GetAttribute("name").Contains(uri.Host) Then
                     Try
-                        imgListLv.Images.Add(uri.Host, Image.FromFile(osPath(item.GetAttribute("path"))))
+                        If Not imgListLv.Images.ContainsKey(uri.Host) Then imgListLv.Images.Add(uri.Host, Image.FromFile(osPath(item.GetAttribute("path"))))
                         Return imgListLv.Images.IndexOfKey(uri.Host)
                     Catch
                         'No hacer nada
