@@ -402,7 +402,7 @@ Public Class frmAddSitesGroup
         doc.Load(urlIConXml)
         For Each node As XmlElement In doc.DocumentElement.ChildNodes
             If node.GetAttribute("name").Contains(hostName) Then
-                imgLv.Images.Add(hostName, Image.FromFile(osPath(node.GetAttribute("path"))))
+                If Not imgLv.Images.ContainsKey(hostName) Then imgLv.Images.Add(hostName, Image.FromFile(osPath(node.GetAttribute("path"))))
                 Return imgLv.Images.IndexOfKey(hostName)
             End If
         Next
