@@ -78,9 +78,9 @@ Public Class frmDLHistory
 
             For Each elmSubNode As XmlElement In xmlDoc.DocumentElement.ChildNodes
                 ' The first entry whose name contains hostName wins. Its image is added to imglist
-                ' under the key hostName on every call.
+                ' under the key hostName once.
                 If elmSubNode.GetAttribute("name").Contains(hostName) Then
-                    imglist.Images.Add(hostName, Image.FromFile(osPath(elmSubNode.GetAttribute("path"))))
+                    If Not imglist.Images.ContainsKey(hostName) Then imglist.Images.Add(hostName, Image.FromFile(osPath(elmSubNode.GetAttribute("path"))))
                     Return imglist.Images.IndexOfKey(hostName)
                 End If
             Next
