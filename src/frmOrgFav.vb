@@ -91,7 +91,7 @@ Public Class frmOrgFav
         xmlCache.Load(urlIConXml)
         For Each cacheDomain As XmlElement In xmlCache.DocumentElement.ChildNodes
             If cacheDomain.GetAttribute("name").Contains(siteUri.Host) Then
-                imgList.Images.Add(siteUri.Host, Bitmap.FromFile(osPath(cacheDomain.GetAttribute("path"))))
+                If Not imgList.Images.ContainsKey(siteUri.Host) Then imgList.Images.Add(siteUri.Host, Bitmap.FromFile(osPath(cacheDomain.GetAttribute("path"))))
                 Return imgList.Images.IndexOfKey(siteUri.Host)
             End If
         Next
