@@ -348,7 +348,7 @@ Public Class frmTabManager
                 If newE.GetAttribute("url").Contains(uri.Host) Then
                     If Not newE.GetAttribute("path") = String.Empty Then
                         ' Image.FromFile keeps the file open for as long as the image lives.
-                        imgList.Images.Add(uri.Host, Image.FromFile(osPath(newE.GetAttribute("path"))))
+                        If Not imgList.Images.ContainsKey(uri.Host) Then imgList.Images.Add(uri.Host, Image.FromFile(osPath(newE.GetAttribute("path"))))
                         Return imgList.Images.IndexOfKey(uri.Host)
                     Else
                         ' An entry with no path adds the default image but the search goes on; if
@@ -373,7 +373,7 @@ Public Class frmTabManager
                 ' qualifies.
                 If newE.GetAttribute("host").Contains(hostName) Then
                     If Not newE.GetAttribute("path") = String.Empty Then
-                        imgList.Images.Add(hostName, Image.FromFile(osPath(newE.GetAttribute("path"))))
+                        If Not imgList.Images.ContainsKey(hostName) Then imgList.Images.Add(hostName, Image.FromFile(osPath(newE.GetAttribute("path"))))
                         Return imgList.Images.IndexOfKey(hostName)
                     Else
                         imgList.Images.Add(hostName, My.Resources.Sky)
