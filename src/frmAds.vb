@@ -83,9 +83,9 @@ Public Class frmAds
 
     Private Sub pnT_Paint(sender As Object, e As PaintEventArgs) Handles pnT.Paint
         Try
-            ' An empty clip rectangle makes LinearGradientBrush throw, and the empty Catch then
+            ' An empty panel makes LinearGradientBrush throw, and the empty Catch then
             ' skips painting.
-            Dim bounds As System.Drawing.Rectangle = e.ClipRectangle
+            Dim bounds As System.Drawing.Rectangle = pnT.ClientRectangle
             Dim blend As New Drawing2D.ColorBlend()
             Using path As New GraphicsPath()
                 blend.Colors = {Me.getNumberColor(My.Settings.numberColor), Color.White, Color.White}
@@ -119,7 +119,7 @@ Public Class frmAds
     End Sub
     Private Sub pnB_Paint(sender As Object, e As PaintEventArgs) Handles pnB.Paint
         Try
-            Dim bounds As System.Drawing.Rectangle = e.ClipRectangle
+            Dim bounds As System.Drawing.Rectangle = pnB.ClientRectangle
             Dim blend As New Drawing2D.ColorBlend()
             Using path As New GraphicsPath()
                 blend.Colors = {Color.White, Color.White, Me.getNumberColor(My.Settings.numberColor)}
