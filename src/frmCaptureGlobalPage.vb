@@ -85,7 +85,7 @@ Public Class frmCaptureGlobalPage
 
     Private Sub pnB_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles pnB.Paint
         Try
-            Dim rect As Rectangle = e.ClipRectangle
+            Dim rect As Rectangle = pnB.ClientRectangle
             Dim gColors As Drawing2D.ColorBlend = New Drawing2D.ColorBlend
             Dim gPath As Drawing2D.GraphicsPath
             gPath = New Drawing2D.GraphicsPath
