@@ -403,13 +403,14 @@ Partial Public Class frmBrowser
     End Function
 
     Private Sub msBarFav_Paint(sender As Object, e As PaintEventArgs) Handles msBarFav.Paint
-        Dim rect As Rectangle = e.ClipRectangle
+        Dim rect As Rectangle = msBarFav.ClientRectangle
         Dim colorBlend As ColorBlend = New ColorBlend()
         colorBlend.Colors = New Color() {Color.White, Color.White, getNumberColor(My.Settings.numberColor)}
         colorBlend.Positions = New Single() {0.0F, 0.8F, 1.0F}
         Dim linear As LinearGradientBrush = New LinearGradientBrush(rect, Color.Gainsboro, Color.Gainsboro, 90.0F)
         linear.InterpolationColors = colorBlend
         e.Graphics.FillRectangle(linear, rect)
+        linear.Dispose()
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
     End Sub
 
