@@ -761,7 +761,7 @@ Public Class cboLv
 
 
     Private Sub tsLoadhistory_Paint(sender As Object, e As PaintEventArgs) Handles tsLoadhistory.Paint
-        Dim r As Rectangle = e.ClipRectangle
+        Dim r As Rectangle = tsLoadhistory.ClientRectangle
         Dim gB As New ColorBlend()
         Dim myPath As New GraphicsPath()
         gB.Colors = New Color() {Color.White, Color.White, getNumberColor(My.Settings.numberColor)}
@@ -769,6 +769,8 @@ Public Class cboLv
         Dim bV As New LinearGradientBrush(r, Color.Gainsboro, Color.Gainsboro, 90.0F)
         bV.InterpolationColors = gB
         e.Graphics.FillRectangle(bV, r)
+        bV.Dispose()
+        myPath.Dispose()
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
     End Sub
 
