@@ -969,7 +969,10 @@ Public Class TabControlButton
             tabBounds.Width = Me.Width
             tabBounds.Height -= 3
             graphics.FillRectangle(Brushes.Transparent, tabBounds)
-            graphics.DrawPath(New Pen(Color.FromArgb(&HAA, &HBB, &HCC)), freeTab(path, tabBounds))
+            Using borderPen As New Pen(Color.FromArgb(&HAA, &HBB, &HCC))
+                graphics.DrawPath(borderPen, freeTab(path, tabBounds))
+            End Using
+            path.Dispose()
         End If
     End Sub
 
@@ -1002,7 +1005,10 @@ Public Class TabControlButton
             tabBounds.Width -= 3
             tabBounds.Height -= 3
             graphics.FillRectangle(Brushes.Transparent, tabBounds)
-            graphics.DrawRectangle(New Pen(Color.FromArgb(&HAA, &HBB, &HCC)), tabBounds)
+            Using borderPen As New Pen(Color.FromArgb(&HAA, &HBB, &HCC))
+                graphics.DrawRectangle(borderPen, tabBounds)
+            End Using
+            path.Dispose()
 
         End If
     End Sub
