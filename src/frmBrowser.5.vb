@@ -271,8 +271,10 @@ Partial Public Class frmBrowser
         ' cambia la imagen y el texto cuando carga la paginad 
         If DirectCast(g1.Document, GeckoDomDocument).GetElementById("fav47") IsNot Nothing Then
             translateHomePage(g1)
-            frmMain.imgList.Images.Add("BELLANEX 4", My.Resources.iHomePage)
-            frmMain.tcCenter200.SelectedTab.ImageIndex = frmMain.imgList.Images.Count - 1
+            If frmMain.imgList.Images.ContainsKey("BELLANEX 4") = False Then
+                frmMain.imgList.Images.Add("BELLANEX 4", My.Resources.iHomePage)
+            End If
+            frmMain.tcCenter200.SelectedTab.ImageIndex = frmMain.imgList.Images.IndexOfKey("BELLANEX 4")
             frmMain.tcCenter200.SelectedTab.Text = "BELLANEX 4"
             frmMain.tcCenter200.SelectedTab.ToolTipText = t20
             txtUrl.Text = t20
