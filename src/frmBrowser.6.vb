@@ -310,10 +310,13 @@ Partial Public Class frmBrowser
 
             NewTab.Text = documetLength(g1.DocumentTitle)
             txtUrl.Text = g1.DocumentTitle
-            ' Each navigation appends a new icon to the shared image list, and DocumentCompleted
-            ' adds another. Count - 1 is the index of the one just added.
-            frmMain.imgList.Images.Add(showIcon_Img(g1.Url.ToString))
-            NewTab.ImageIndex = frmMain.imgList.Images.Count - 1
+            ' The shared image list keeps one icon per host (per address when there is no host);
+            ' Navigated and DocumentCompleted both point the tab at it.
+            Dim iconKey As String = If(g1.Url.Host = String.Empty, g1.Url.ToString, g1.Url.Host)
+            If frmMain.imgList.Images.ContainsKey(iconKey) = False Then
+                frmMain.imgList.Images.Add(iconKey, showIcon_Img(g1.Url.ToString))
+            End If
+            NewTab.ImageIndex = frmMain.imgList.Images.IndexOfKey(iconKey)
             frmMain.tcSide200.ShowToolTips = True
             NewTab.ToolTipText = g1.Url.ToString
             frmMain.Text = g1.DocumentTitle + " - " + My.Application.Info.Title
@@ -539,8 +542,10 @@ Partial Public Class frmBrowser
         Dim Home15 As GeckoHtmlElement = CType((CType(g1.Document, GeckoDomDocument)).GetElementById("fav47"), GeckoHtmlElement)
         If Not Home15 Is Nothing Then
             translateHomePage(g1)
-            frmMain.imgList.Images.Add("BELLANEX 4", My.Resources.iHomePage)
-            frmMain.tcSide200.SelectedTab.ImageIndex = frmMain.imgList.Images.Count - 1
+            If frmMain.imgList.Images.ContainsKey("BELLANEX 4") = False Then
+                frmMain.imgList.Images.Add("BELLANEX 4", My.Resources.iHomePage)
+            End If
+            frmMain.tcSide200.SelectedTab.ImageIndex = frmMain.imgList.Images.IndexOfKey("BELLANEX 4")
             frmMain.tcSide200.SelectedTab.Text = "BELLANEX 4"
             frmMain.tcSide200.SelectedTab.ToolTipText = t20
             txtUrl.Text = t20
@@ -581,8 +586,11 @@ Partial Public Class frmBrowser
             Dim m As New cPic(g1.Url.ToString, Me.g1.Width, Me.g1.Height, 256, 256)
             m._DocumentCompleted(g1)
             NewTab.Text = documetLength(g1.DocumentTitle)
-            frmMain.imgList.Images.Add(showIcon_Img(g1.Url.ToString))
-            NewTab.ImageIndex = frmMain.imgList.Images.Count - 1
+            Dim iconKey As String = If(g1.Url.Host = String.Empty, g1.Url.ToString, g1.Url.Host)
+            If frmMain.imgList.Images.ContainsKey(iconKey) = False Then
+                frmMain.imgList.Images.Add(iconKey, showIcon_Img(g1.Url.ToString))
+            End If
+            NewTab.ImageIndex = frmMain.imgList.Images.IndexOfKey(iconKey)
 
         End If
 
