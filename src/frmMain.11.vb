@@ -187,6 +187,7 @@ Partial Public Class frmMain
 				Dim newDoc As New XmlDocument
 				newDoc.Load(tabUrlXml)
 				For Each v As XmlElement In newDoc.DocumentElement.ChildNodes
+					printElement = doc.CreateElement("item")
 					printElement.SetAttribute("name", v.GetAttribute("host"))
 					printElement.SetAttribute("url", v.GetAttribute("url"))
 					printElement.SetAttribute("userName", eUserNameXml(My.Settings.CurrentUser))
@@ -196,14 +197,15 @@ Partial Public Class frmMain
 			End If
 		Else
 			doc.Load(recoveryTabXml)
-			For Each printElement In doc.DocumentElement.ChildNodes
-				doc.DocumentElement.RemoveChild(printElement)
-			Next
+			Do While doc.DocumentElement.HasChildNodes
+				doc.DocumentElement.RemoveChild(doc.DocumentElement.FirstChild)
+			Loop
 			If File.Exists(tabUrlXml) Then
 				Dim newDoc As New XmlDocument
 				newDoc.Load(tabUrlXml)
 				For Each u As XmlElement In newDoc.DocumentElement.ChildNodes
 					If u.GetAttribute("tabNumber").Equals(CStr(1)) Then
+						printElement = doc.CreateElement("item")
 						printElement.SetAttribute("name", u.GetAttribute("host"))
 						printElement.SetAttribute("url", u.GetAttribute("url"))
 						printElement.SetAttribute("userName", eUserNameXml(My.Settings.CurrentUser))
