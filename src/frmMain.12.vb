@@ -365,7 +365,7 @@ Partial Public Class frmMain
         If tsNavigatorSearchBar.Text <> String.Empty AndAlso tsNavigatorSearchBar.Text <> searchOn AndAlso tsNavigatorSearchBar.Text <> "Search website" Then
 
             getCurrentBrowser.Stop()
-            getCurrentBrowser.Navigate(tsNavigatorSearchButton.ToolTipText & tsNavigatorSearchBar.Text)
+            getCurrentBrowser.Navigate(tsNavigatorSearchButton.ToolTipText & Uri.EscapeDataString(tsNavigatorSearchBar.Text))
 
             ' After a search the box returns to the gray italic placeholder, matching its state
             ' after MouseLeave.
