@@ -26,10 +26,10 @@ Partial Public Class frmMain
                 ' Empty text, the placeholder searchOn and "Search website" are not searched. In
                 ' every case the button tooltip ends up holding the chosen engine url.
                 If tsNavigatorSearchBar.Text <> String.Format("") AndAlso tsNavigatorSearchBar.Text <> searchOn AndAlso tsNavigatorSearchBar.Text <> String.Format("Search website") Then
-                    ' The query is appended to the engine url as typed, with no encoding, so a
-                    ' stored url must end where the query begins. A url ending in "q=" with the
-                    ' text cats gives a url ending in "q=cats".
-                    getCurrentBrowser().Navigate(dropD.ToolTipText + tsNavigatorSearchBar.Text)
+                    ' The query is appended to the engine url, encoded, so a stored url must end
+                    ' where the query begins. A url ending in "q=" with the text cats gives a url
+                    ' ending in "q=cats".
+                    getCurrentBrowser().Navigate(dropD.ToolTipText + Uri.EscapeDataString(tsNavigatorSearchBar.Text))
                     tsNavigatorSearchButton.ToolTipText = dropD.ToolTipText
                 Else
                     tsNavigatorSearchButton.ToolTipText = dropD.ToolTipText
