@@ -586,7 +586,7 @@ Partial Public Class frmMain
                             getCurrentBrowser().Navigate(String.Format("http://www.{0}", tsNavigatorCboBar.Text, System.Globalization.CultureInfo.InvariantCulture, Encoding.UTF8))
                         Else
                             getCurrentBrowser().Stop()
-                            getCurrentBrowser().Navigate(Me.tsNavigatorSearchButton.ToolTipText & String.Format("{0}", tsNavigatorCboBar.Text, System.Globalization.CultureInfo.InvariantCulture, Encoding.UTF8))
+                            getCurrentBrowser().Navigate(Me.tsNavigatorSearchButton.ToolTipText & Uri.EscapeDataString(String.Format("{0}", tsNavigatorCboBar.Text, System.Globalization.CultureInfo.InvariantCulture, Encoding.UTF8)))
                         End If
 
                     ElseIf tcSide200.SelectedIndex <> -1 And My.Settings.SelectedTabControl = "Side" Then
@@ -599,7 +599,7 @@ Partial Public Class frmMain
                             getCurrentBrowserSide().Navigate(String.Format("http://www.{0}", tsNavigatorCboBar.Text, System.Globalization.CultureInfo.InvariantCulture, Encoding.UTF8))
                         Else
                             getCurrentBrowserSide().Stop()
-                            getCurrentBrowserSide().Navigate(Me.tsNavigatorSearchButton.ToolTipText & String.Format("{0}", tsNavigatorCboBar.Text, System.Globalization.CultureInfo.InvariantCulture, Encoding.UTF8))
+                            getCurrentBrowserSide().Navigate(Me.tsNavigatorSearchButton.ToolTipText & Uri.EscapeDataString(String.Format("{0}", tsNavigatorCboBar.Text, System.Globalization.CultureInfo.InvariantCulture, Encoding.UTF8)))
                         End If
                     End If
 
