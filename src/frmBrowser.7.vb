@@ -496,7 +496,7 @@ Partial Public Class frmBrowser
                         g1.Navigate(String.Format("http://www.{0}", txtUrl.Text, CultureInfo.InvariantCulture, System.Text.Encoding.UTF8))
                     Else
                         g1.Stop()
-                        g1.Navigate(frmMain.tsNavigatorSearchButton.ToolTipText + String.Format("{0}", txtUrl.Text, CultureInfo.InvariantCulture, System.Text.Encoding.UTF8))
+                        g1.Navigate(frmMain.tsNavigatorSearchButton.ToolTipText + Uri.EscapeDataString(String.Format("{0}", txtUrl.Text, CultureInfo.InvariantCulture, System.Text.Encoding.UTF8)))
                     End If
                     e.Handled = True
                     e.SuppressKeyPress = True
