@@ -644,7 +644,7 @@ Public Class cboLv
             For Each lvItem As ListViewItem In lv1.SelectedItems
                 If Not (IsValidUrl(lvItem.SubItems(1).Text)) Then
                     If lvItem.Text.EndsWith(provider) Then
-                        Dim u As String = frmMain.tsNavigatorSearchButton.ToolTipText & frmMain.tsNavigatorCboBar.Text
+                        Dim u As String = frmMain.tsNavigatorSearchButton.ToolTipText & Uri.EscapeDataString(frmMain.tsNavigatorCboBar.Text)
                         frmMain.getCurrentBrowser().Navigate(u)
                     End If
                     Exit Sub
@@ -670,7 +670,7 @@ Public Class cboLv
             For Each lvItem As ListViewItem In lv1.SelectedItems
                 If Not (IsValidUrl(lvItem.SubItems.Item(1).Text)) Then
                     If lvItem.Text.EndsWith(provider) Then
-                        Dim u As String = frmMain.tsNavigatorSearchButton.ToolTipText & frmBrowser.getCurrentTextBox(frmMain.tcCenter200).Text
+                        Dim u As String = frmMain.tsNavigatorSearchButton.ToolTipText & Uri.EscapeDataString(frmBrowser.getCurrentTextBox(frmMain.tcCenter200).Text)
                         frmMain.getCurrentBrowser().Navigate(u)
                     End If
                     Exit Sub
