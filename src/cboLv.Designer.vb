@@ -73,7 +73,7 @@ Partial Class cboLv
         'cMenuTs
         '
         Me.cMenuTs.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OnlyTextToolStripMenuItem, Me.OnlyImageToolStripMenuItem, Me.TextAndImageToolStripMenuItem})
-        Me.cMenuTs.Name = "cMenuLv"
+        Me.cMenuTs.Name = "cMenuTs"
         Me.cMenuTs.Size = New System.Drawing.Size(155, 70)
         '
         'OnlyTextToolStripMenuItem
