@@ -512,7 +512,7 @@ Public Class frmUserImportExport
                             Dim xmlDocEx As New XmlDocument
                             xmlDocEx.Load(UserSesXml)
                             For Each xmlEle As XmlElement In xmlDocEx.DocumentElement.ChildNodes
-                                If xmlEle.GetAttribute("UserName").Equals(subNodes.GetAttribute("UserName")) Then
+                                If String.Equals(dUserNameXml(xmlEle.GetAttribute("UserName")), dUserNameXml(subNodes.GetAttribute("UserName")), StringComparison.OrdinalIgnoreCase) Then
                                     MessageBox.Show(t7, t6, MessageBoxButtons.OK, MessageBoxIcon.None)
                                     Return False
                                 End If
