@@ -17,7 +17,7 @@ Public Class frmOverImage
     End Sub
     Private Sub pnB_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnB.Paint
         Try
-            Dim rect As Rectangle = e.ClipRectangle
+            Dim rect As Rectangle = pnB.ClientRectangle
             Dim cb As New Drawing2D.ColorBlend
             Dim gp As New System.Drawing.Drawing2D.GraphicsPath
 

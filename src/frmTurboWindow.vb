@@ -19,7 +19,7 @@ Public Class frmTurboWindow
     End Sub
 
     Private Sub pnT_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles pnT.Paint
-        Dim area As Rectangle = e.ClipRectangle
+        Dim area As Rectangle = pnT.ClientRectangle
         Dim cb As New Drawing2D.ColorBlend
         Dim myPath As New Drawing2D.GraphicsPath
 
@@ -63,7 +63,7 @@ Public Class frmTurboWindow
     End Function
 
     Private Sub pnB_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles pnB.Paint
-        Dim area As Rectangle = e.ClipRectangle
+        Dim area As Rectangle = pnB.ClientRectangle
         Dim cb As New Drawing2D.ColorBlend
         Dim myPath As New Drawing2D.GraphicsPath
 

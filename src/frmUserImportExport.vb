@@ -855,7 +855,7 @@ Public Class frmUserImportExport
 
     End Function
     Private Sub pnB_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnB.Paint
-        Dim rect As Rectangle = e.ClipRectangle
+        Dim rect As Rectangle = pnB.ClientRectangle
         Dim cb As New ColorBlend()
         Dim gp As New GraphicsPath()
         cb.Colors = New Color() {Color.White, Color.White, getNumberColor(My.Settings.numberColor)}
