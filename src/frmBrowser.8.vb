@@ -471,7 +471,16 @@ Partial Public Class frmBrowser
                     dlg.RestoreDirectory = True
 
                     If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                        bmap.Save(dlg.FileName)
+                        Dim fmt As System.Drawing.Imaging.ImageFormat = System.Drawing.Imaging.ImageFormat.Png
+                        Select Case Path.GetExtension(dlg.FileName).Trim().ToLowerInvariant()
+                            Case ".png"
+                                fmt = System.Drawing.Imaging.ImageFormat.Png
+                            Case ".jpg", ".jpeg"
+                                fmt = System.Drawing.Imaging.ImageFormat.Jpeg
+                            Case ".bmp"
+                                fmt = System.Drawing.Imaging.ImageFormat.Bmp
+                        End Select
+                        bmap.Save(dlg.FileName, fmt)
                     End If
 
                 End If

@@ -379,10 +379,16 @@ Partial Public Class frmMain
           tsmiSaveAsPic.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
           tsmiSaveAsPic.RestoreDirectory = True
           If tsmiSaveAsPic.ShowDialog() = DialogResult.OK Then
-            ' Image.Save with only a file name writes the image in its own raw format, falling
-            ' back to PNG when no encoder exists. The extension picked in the filter does not
-            ' convert it.
-            imagen.Save(tsmiSaveAsPic.FileName)
+            Dim fmt As System.Drawing.Imaging.ImageFormat = imagen.RawFormat
+            Select Case Path.GetExtension(tsmiSaveAsPic.FileName).Trim().ToLowerInvariant()
+              Case ".png"
+                fmt = System.Drawing.Imaging.ImageFormat.Png
+              Case ".jpg", ".jpeg"
+                fmt = System.Drawing.Imaging.ImageFormat.Jpeg
+              Case ".bmp"
+                fmt = System.Drawing.Imaging.ImageFormat.Bmp
+            End Select
+            imagen.Save(tsmiSaveAsPic.FileName, fmt)
           End If
         End If
       Catch
@@ -479,7 +485,16 @@ Partial Public Class frmMain
           savePicture.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
           savePicture.RestoreDirectory = True
           If savePicture.ShowDialog() = DialogResult.OK Then
-            imagen.Save(savePicture.FileName)
+            Dim fmt As System.Drawing.Imaging.ImageFormat = imagen.RawFormat
+            Select Case Path.GetExtension(savePicture.FileName).Trim().ToLowerInvariant()
+              Case ".png"
+                fmt = System.Drawing.Imaging.ImageFormat.Png
+              Case ".jpg", ".jpeg"
+                fmt = System.Drawing.Imaging.ImageFormat.Jpeg
+              Case ".bmp"
+                fmt = System.Drawing.Imaging.ImageFormat.Bmp
+            End Select
+            imagen.Save(savePicture.FileName, fmt)
           End If
         End If
       Catch

@@ -47,8 +47,18 @@ Public Class frmPictureBox
         ' FilterIndex is 1-based; 1 is the combined filter.
         sfd.FilterIndex = 1
         If sfd.ShowDialog() = DialogResult.OK Then
-            ' The encoder follows the image's own format, not the extension the user picked.
-            Me.pb1.Image.Save(sfd.FileName)
+            Dim fmt As System.Drawing.Imaging.ImageFormat = Me.pb1.Image.RawFormat
+            Select Case IO.Path.GetExtension(sfd.FileName).Trim().ToLowerInvariant()
+                Case ".png"
+                    fmt = System.Drawing.Imaging.ImageFormat.Png
+                Case ".jpg", ".jpeg"
+                    fmt = System.Drawing.Imaging.ImageFormat.Jpeg
+                Case ".bmp"
+                    fmt = System.Drawing.Imaging.ImageFormat.Bmp
+                Case ".gif"
+                    fmt = System.Drawing.Imaging.ImageFormat.Gif
+            End Select
+            Me.pb1.Image.Save(sfd.FileName, fmt)
         End If
         ' The form closes whether the save dialog was confirmed or cancelled.
         Me.Close()

@@ -560,6 +560,14 @@ Public Class PageToolTests
                        Using saved As New Bitmap(file)
                            Assert.Equal(Color.Red.ToArgb(), saved.GetPixel(1, 1).ToArgb())
                        End Using
+                       ' saved under .bmp, it is a bitmap file
+                       Dim bmp = TempFile(".bmp")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, bmp))
+                           tab.savePicture.PerformClick()
+                       End Using
+                       Using saved As New Bitmap(bmp)
+                           Assert.Equal(System.Drawing.Imaging.ImageFormat.Bmp, saved.RawFormat)
+                       End Using
                        ' Open picture: a new tab shows the picture's address as a page holding that picture.
                        Using downloads As New Answer(Function(f) TypeOf f Is frmNdownload, Sub(f) f.Close())
                            tab.openPicture.PerformClick()
