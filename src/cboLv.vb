@@ -164,7 +164,7 @@ Public Class cboLv
             ySeting.AppendChild(wSetting)
         Else
             xDoc.Load(urlIConXml)
-            For Each xD As XmlElement In xDoc.DocumentElement.ChildNodes
+            For Each xD As XmlElement In xDoc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                 If xD.GetAttribute("name").Contains(hostName) Then
                     xDoc.DocumentElement.RemoveChild(xD)
                 End If
@@ -265,7 +265,7 @@ Public Class cboLv
             For Each x As XmlElement In xDoc.DocumentElement.ChildNodes
                 If x.GetAttribute("name").Contains(uri.Host) Then
                     Try
-                        imgListLv.Images.Add(uri.Host, Image.FromFile(osPath((x.GetAttribute("path")))))
+                        If Not imgListLv.Images.ContainsKey(uri.Host) Then imgListLv.Images.Add(uri.Host, Image.FromFile(osPath((x.GetAttribute("path")))))
                         Return imgListLv.Images.IndexOfKey(uri.Host)
                     Catch
                     Finally
@@ -644,7 +644,7 @@ Public Class cboLv
             For Each lvItem As ListViewItem In lv1.SelectedItems
                 If Not (IsValidUrl(lvItem.SubItems(1).Text)) Then
                     If lvItem.Text.EndsWith(provider) Then
-                        Dim u As String = frmMain.tsNavigatorSearchButton.ToolTipText & frmMain.tsNavigatorCboBar.Text
+                        Dim u As String = frmMain.tsNavigatorSearchButton.ToolTipText & Uri.EscapeDataString(frmMain.tsNavigatorCboBar.Text)
                         frmMain.getCurrentBrowser().Navigate(u)
                     End If
                     Exit Sub
@@ -670,7 +670,7 @@ Public Class cboLv
             For Each lvItem As ListViewItem In lv1.SelectedItems
                 If Not (IsValidUrl(lvItem.SubItems.Item(1).Text)) Then
                     If lvItem.Text.EndsWith(provider) Then
-                        Dim u As String = frmMain.tsNavigatorSearchButton.ToolTipText & frmBrowser.getCurrentTextBox(frmMain.tcCenter200).Text
+                        Dim u As String = frmMain.tsNavigatorSearchButton.ToolTipText & Uri.EscapeDataString(frmBrowser.getCurrentTextBox(frmMain.tcCenter200).Text)
                         frmMain.getCurrentBrowser().Navigate(u)
                     End If
                     Exit Sub
@@ -761,7 +761,7 @@ Public Class cboLv
 
 
     Private Sub tsLoadhistory_Paint(sender As Object, e As PaintEventArgs) Handles tsLoadhistory.Paint
-        Dim r As Rectangle = e.ClipRectangle
+        Dim r As Rectangle = tsLoadhistory.ClientRectangle
         Dim gB As New ColorBlend()
         Dim myPath As New GraphicsPath()
         gB.Colors = New Color() {Color.White, Color.White, getNumberColor(My.Settings.numberColor)}
@@ -769,6 +769,8 @@ Public Class cboLv
         Dim bV As New LinearGradientBrush(r, Color.Gainsboro, Color.Gainsboro, 90.0F)
         bV.InterpolationColors = gB
         e.Graphics.FillRectangle(bV, r)
+        bV.Dispose()
+        myPath.Dispose()
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
     End Sub
 

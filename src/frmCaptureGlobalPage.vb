@@ -53,7 +53,7 @@ Public Class frmCaptureGlobalPage
             .Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
             .RestoreDirectory = True
             If .ShowDialog = DialogResult.OK Then
-                pb1.Image.Save(.FileName)
+                pb1.Image.Save(.FileName, If(.FilterIndex = 1, Imaging.ImageFormat.Png, If(.FilterIndex = 2, Imaging.ImageFormat.Jpeg, Imaging.ImageFormat.Bmp)))
             End If
             .Dispose()
         End With
@@ -85,7 +85,7 @@ Public Class frmCaptureGlobalPage
 
     Private Sub pnB_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles pnB.Paint
         Try
-            Dim rect As Rectangle = e.ClipRectangle
+            Dim rect As Rectangle = pnB.ClientRectangle
             Dim gColors As Drawing2D.ColorBlend = New Drawing2D.ColorBlend
             Dim gPath As Drawing2D.GraphicsPath
             gPath = New Drawing2D.GraphicsPath
@@ -96,6 +96,8 @@ Public Class frmCaptureGlobalPage
             Dim niceBrush As Drawing2D.LinearGradientBrush = New Drawing2D.LinearGradientBrush(rect, Color.Gainsboro, Color.Gainsboro, 90.0F)
             niceBrush.InterpolationColors = gColors
             e.Graphics.FillRectangle(niceBrush, rect)
+            niceBrush.Dispose()
+            gPath.Dispose()
             e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         Catch
         End Try

@@ -393,10 +393,12 @@ Public Class frmUserImportExport
     Private Sub btnImportFrom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportTo.Click
         Dim sfd As New SaveFileDialog
         sfd.Filter = "File XML (*.xml)|*.xml"
-        sfd.DefaultExt = My.Settings.CurrentUser & ".xml"
+        sfd.DefaultExt = "xml"
+        sfd.FileName = My.Settings.CurrentUser & ".xml"
 
         If sfd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             copyFolder = sfd.FileName
+            If File.Exists(sfd.FileName) Then File.Delete(sfd.FileName)
             createGroupsFile(sfd.FileName)
             tmExport.Start()
         End If
@@ -510,7 +512,7 @@ Public Class frmUserImportExport
                             Dim xmlDocEx As New XmlDocument
                             xmlDocEx.Load(UserSesXml)
                             For Each xmlEle As XmlElement In xmlDocEx.DocumentElement.ChildNodes
-                                If xmlEle.GetAttribute("UserName").Equals(subNodes.GetAttribute("UserName")) Then
+                                If String.Equals(dUserNameXml(xmlEle.GetAttribute("UserName")), dUserNameXml(subNodes.GetAttribute("UserName")), StringComparison.OrdinalIgnoreCase) Then
                                     MessageBox.Show(t7, t6, MessageBoxButtons.OK, MessageBoxIcon.None)
                                     Return False
                                 End If
@@ -853,7 +855,7 @@ Public Class frmUserImportExport
 
     End Function
     Private Sub pnB_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnB.Paint
-        Dim rect As Rectangle = e.ClipRectangle
+        Dim rect As Rectangle = pnB.ClientRectangle
         Dim cb As New ColorBlend()
         Dim gp As New GraphicsPath()
         cb.Colors = New Color() {Color.White, Color.White, getNumberColor(My.Settings.numberColor)}
@@ -862,5 +864,7 @@ Public Class frmUserImportExport
         br.InterpolationColors = cb
         e.Graphics.FillRectangle(br, rect)
         e.Graphics.SmoothingMode = SmoothingMode.HighQuality
+        br.Dispose()
+        gp.Dispose()
     End Sub
 End Class

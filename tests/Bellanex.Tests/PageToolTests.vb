@@ -78,8 +78,10 @@ Public Class PageToolTests
     End Function
 
     ''' <summary>Answers a file dialog (Open/Save) with the given path.</summary>
-    Private Shared Sub FileDialog(f As Form, path As String)
+    Private Shared Sub FileDialog(f As Form, path As String, Optional type As Integer = 0)
         Dim dialog = f.GetType().GetField("owner", Flags).GetValue(f)
+        ' type: the file type the user picks, 0 being the first of the dialog's filter.
+        If type > 0 Then DirectCast(GetType(FileDialog).GetField("fileTypeComboBox", Flags).GetValue(dialog), ComboBox).SelectedIndex = type
         DirectCast(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dialog), ComboBox).Text = path
         f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
     End Sub
@@ -253,6 +255,15 @@ Public Class PageToolTests
                        End Using
                        Using saved = Image.FromFile(file)
                            Assert.Equal(capture.pb1.Image.Size, saved.Size)
+                           Assert.Equal(Imaging.ImageFormat.Png, saved.RawFormat)
+                       End Using
+                       ' JPG picked in the dialog writes a JPEG.
+                       file = TempFile(".jpg")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, file, 1))
+                           capture.btnSave.PerformClick()
+                       End Using
+                       Using saved = Image.FromFile(file)
+                           Assert.Equal(Imaging.ImageFormat.Jpeg, saved.RawFormat)
                        End Using
                        capture.btnCancel.PerformClick()
                        Assert.False(IO.File.Exists(Bellanex.My.MyProject.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\CapturaTemporal.bmp"))
@@ -285,6 +296,21 @@ Public Class PageToolTests
                        End Using
                        Using saved = Image.FromFile(file)
                            Assert.Equal(New Size(200, 150), saved.Size)
+                       End Using
+                       ' A second region, saved with JPG picked in the dialog, is a JPEG.
+                       tab.btnPartialPic.PerformClick()
+                       overlay = Shown(Of frm1)()
+                       Ui.Pump(0.3)
+                       drag("Down", New Point(100, 120))
+                       drag("Move", New Point(300, 270))
+                       drag("Up", New Point(300, 270))
+                       region = Bellanex.My.MyProject.Forms.frmPartialScreen
+                       file = TempFile(".jpg")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, file, 1))
+                           region.btnSave.PerformClick()
+                       End Using
+                       Using saved = Image.FromFile(file)
+                           Assert.Equal(Imaging.ImageFormat.Jpeg, saved.RawFormat)
                        End Using
                    End Using
                End Sub)
@@ -533,6 +559,14 @@ Public Class PageToolTests
                        End Using
                        Using saved As New Bitmap(file)
                            Assert.Equal(Color.Red.ToArgb(), saved.GetPixel(1, 1).ToArgb())
+                       End Using
+                       ' saved under .bmp, it is a bitmap file
+                       Dim bmp = TempFile(".bmp")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, bmp))
+                           tab.savePicture.PerformClick()
+                       End Using
+                       Using saved As New Bitmap(bmp)
+                           Assert.Equal(System.Drawing.Imaging.ImageFormat.Bmp, saved.RawFormat)
                        End Using
                        ' Open picture: a new tab shows the picture's address as a page holding that picture.
                        Using downloads As New Answer(Function(f) TypeOf f Is frmNdownload, Sub(f) f.Close())
