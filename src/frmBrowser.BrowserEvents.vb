@@ -487,11 +487,7 @@ Partial Public Class frmBrowser
         Try
             NewTab.Text = documetLength(g1.DocumentTitle)
             txtUrl.Text = g1.DocumentTitle
-            Dim iconKey As String = If(g1.Url.Host = String.Empty, g1.Url.ToString, g1.Url.Host)
-            If frmMain.imgList.Images.ContainsKey(iconKey) = False Then
-                frmMain.imgList.Images.Add(iconKey, showIcon_Img(g1.Url.ToString))
-            End If
-            NewTab.ImageIndex = frmMain.imgList.Images.IndexOfKey(iconKey)
+            NewTab.ImageIndex = sharedIconIndex()
             frmMain.tcCenter200.ShowToolTips = True
             NewTab.ToolTipText = g1.Url.ToString
             frmMain.Text = g1.DocumentTitle + " - " + My.Application.Info.Title

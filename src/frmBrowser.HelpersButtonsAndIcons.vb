@@ -512,6 +512,17 @@ Partial Public Class frmBrowser
 
 #End Region
 #Region "Icon save"
+    ''' <summary>
+    ''' The shared image list keeps one icon per host (per address when there is no host);
+    ''' Navigated and DocumentCompleted both point the tab at it.
+    ''' </summary>
+    Private Function sharedIconIndex() As Integer
+        Dim iconKey As String = If(g1.Url.Host = String.Empty, g1.Url.ToString, g1.Url.Host)
+        If frmMain.imgList.Images.ContainsKey(iconKey) = False Then
+            frmMain.imgList.Images.Add(iconKey, showIcon_Img(g1.Url.ToString))
+        End If
+        Return frmMain.imgList.Images.IndexOfKey(iconKey)
+    End Function
     Private Function showIcon_Img(ByVal hostName As String) As Image
         If Not File.Exists(urlIConXml) Then
             Return getFavicon(hostName)

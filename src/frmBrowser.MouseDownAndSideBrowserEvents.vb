@@ -310,13 +310,7 @@ Partial Public Class frmBrowser
 
             NewTab.Text = documetLength(g1.DocumentTitle)
             txtUrl.Text = g1.DocumentTitle
-            ' The shared image list keeps one icon per host (per address when there is no host);
-            ' Navigated and DocumentCompleted both point the tab at it.
-            Dim iconKey As String = If(g1.Url.Host = String.Empty, g1.Url.ToString, g1.Url.Host)
-            If frmMain.imgList.Images.ContainsKey(iconKey) = False Then
-                frmMain.imgList.Images.Add(iconKey, showIcon_Img(g1.Url.ToString))
-            End If
-            NewTab.ImageIndex = frmMain.imgList.Images.IndexOfKey(iconKey)
+            NewTab.ImageIndex = sharedIconIndex()
             frmMain.tcSide200.ShowToolTips = True
             NewTab.ToolTipText = g1.Url.ToString
             frmMain.Text = g1.DocumentTitle + " - " + My.Application.Info.Title
@@ -586,11 +580,7 @@ Partial Public Class frmBrowser
             Dim m As New cPic(g1.Url.ToString, Me.g1.Width, Me.g1.Height, 256, 256)
             m._DocumentCompleted(g1)
             NewTab.Text = documetLength(g1.DocumentTitle)
-            Dim iconKey As String = If(g1.Url.Host = String.Empty, g1.Url.ToString, g1.Url.Host)
-            If frmMain.imgList.Images.ContainsKey(iconKey) = False Then
-                frmMain.imgList.Images.Add(iconKey, showIcon_Img(g1.Url.ToString))
-            End If
-            NewTab.ImageIndex = frmMain.imgList.Images.IndexOfKey(iconKey)
+            NewTab.ImageIndex = sharedIconIndex()
 
         End If
 
