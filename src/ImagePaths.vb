@@ -6,4 +6,20 @@ Friend Module ImagePaths
     Friend Function osPath(ByVal path As String) As String
         Return path.Replace("\"c, IO.Path.DirectorySeparatorChar)
     End Function
+
+    ''' <summary>
+    ''' The encoder that the extension of a saved picture's name asks for (.png, .jpg or .jpeg,
+    ''' .bmp); any other name keeps the given format.
+    ''' </summary>
+    Friend Function imageFormatOf(ByVal fileName As String, ByVal otherwise As Imaging.ImageFormat) As Imaging.ImageFormat
+        Select Case IO.Path.GetExtension(fileName).Trim().ToLowerInvariant()
+            Case ".png"
+                Return Imaging.ImageFormat.Png
+            Case ".jpg", ".jpeg"
+                Return Imaging.ImageFormat.Jpeg
+            Case ".bmp"
+                Return Imaging.ImageFormat.Bmp
+        End Select
+        Return otherwise
+    End Function
 End Module

@@ -471,16 +471,7 @@ Partial Public Class frmBrowser
                     dlg.RestoreDirectory = True
 
                     If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                        Dim fmt As System.Drawing.Imaging.ImageFormat = System.Drawing.Imaging.ImageFormat.Png
-                        Select Case Path.GetExtension(dlg.FileName).Trim().ToLowerInvariant()
-                            Case ".png"
-                                fmt = System.Drawing.Imaging.ImageFormat.Png
-                            Case ".jpg", ".jpeg"
-                                fmt = System.Drawing.Imaging.ImageFormat.Jpeg
-                            Case ".bmp"
-                                fmt = System.Drawing.Imaging.ImageFormat.Bmp
-                        End Select
-                        bmap.Save(dlg.FileName, fmt)
+                        bmap.Save(dlg.FileName, imageFormatOf(dlg.FileName, System.Drawing.Imaging.ImageFormat.Png))
                     End If
 
                 End If

@@ -379,16 +379,7 @@ Partial Public Class frmMain
           tsmiSaveAsPic.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
           tsmiSaveAsPic.RestoreDirectory = True
           If tsmiSaveAsPic.ShowDialog() = DialogResult.OK Then
-            Dim fmt As System.Drawing.Imaging.ImageFormat = imagen.RawFormat
-            Select Case Path.GetExtension(tsmiSaveAsPic.FileName).Trim().ToLowerInvariant()
-              Case ".png"
-                fmt = System.Drawing.Imaging.ImageFormat.Png
-              Case ".jpg", ".jpeg"
-                fmt = System.Drawing.Imaging.ImageFormat.Jpeg
-              Case ".bmp"
-                fmt = System.Drawing.Imaging.ImageFormat.Bmp
-            End Select
-            imagen.Save(tsmiSaveAsPic.FileName, fmt)
+            imagen.Save(tsmiSaveAsPic.FileName, imageFormatOf(tsmiSaveAsPic.FileName, imagen.RawFormat))
           End If
         End If
       Catch
@@ -485,16 +476,7 @@ Partial Public Class frmMain
           savePicture.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
           savePicture.RestoreDirectory = True
           If savePicture.ShowDialog() = DialogResult.OK Then
-            Dim fmt As System.Drawing.Imaging.ImageFormat = imagen.RawFormat
-            Select Case Path.GetExtension(savePicture.FileName).Trim().ToLowerInvariant()
-              Case ".png"
-                fmt = System.Drawing.Imaging.ImageFormat.Png
-              Case ".jpg", ".jpeg"
-                fmt = System.Drawing.Imaging.ImageFormat.Jpeg
-              Case ".bmp"
-                fmt = System.Drawing.Imaging.ImageFormat.Bmp
-            End Select
-            imagen.Save(savePicture.FileName, fmt)
+            imagen.Save(savePicture.FileName, imageFormatOf(savePicture.FileName, imagen.RawFormat))
           End If
         End If
       Catch

@@ -115,16 +115,7 @@ Public Class frmOverImage
                             SaveFileDialog.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
                             SaveFileDialog.RestoreDirectory = True
                             If SaveFileDialog.ShowDialog() = DialogResult.OK Then
-                                Dim fmt As System.Drawing.Imaging.ImageFormat = img.RawFormat
-                                Select Case Path.GetExtension(SaveFileDialog.FileName).Trim().ToLowerInvariant()
-                                    Case ".png"
-                                        fmt = System.Drawing.Imaging.ImageFormat.Png
-                                    Case ".jpg", ".jpeg"
-                                        fmt = System.Drawing.Imaging.ImageFormat.Jpeg
-                                    Case ".bmp"
-                                        fmt = System.Drawing.Imaging.ImageFormat.Bmp
-                                End Select
-                                img.Save(SaveFileDialog.FileName, fmt)
+                                img.Save(SaveFileDialog.FileName, imageFormatOf(SaveFileDialog.FileName, img.RawFormat))
                             End If
                         End If
                     End Using
