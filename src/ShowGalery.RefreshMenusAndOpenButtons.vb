@@ -3,7 +3,6 @@ Imports System.Runtime.InteropServices
 Imports System.Windows.Forms
 Imports System.IO
 Imports System.Xml
-Imports System.Linq
 Partial Public Class ShowGalery
     Inherits System.Windows.Forms.UserControl
 

@@ -4,7 +4,6 @@ Imports System.Text.RegularExpressions
 Imports System.Xml
 Imports System.IO
 Imports System
-Imports System.Collections.Generic
 Public Class frmIntoShowHistory
     Dim cboString(3) As String
     Dim filerString(8) As String
@@ -51,14 +50,6 @@ Public Class frmIntoShowHistory
 
         Return Regex.IsMatch(ipAddress, "^(25[0-5]|2[0-4]\d|[0-1]?\d?\d)(\.(25[0-5]|2[0-4]\d|[0-1]?\d?\d)){3}$")
 
-    End Function
-
-    Private Shared Function NodeSnapshot(ByVal nodes As XmlNodeList) As List(Of XmlNode)
-        Dim copy As New List(Of XmlNode)
-        For Each n As XmlNode In nodes
-            copy.Add(n)
-        Next
-        Return copy
     End Function
     Private Function showIcon_Img(ByVal hostName As String) As Image
         If File.Exists(urlIConXml) = False Then
@@ -109,7 +100,7 @@ Public Class frmIntoShowHistory
             xElemRoot.AppendChild(xElemItem)
         Else 'del elements and add new.
             xmlDoc.Load(urlIConXml)
-            For Each xElem As XmlElement In NodeSnapshot(xmlDoc.DocumentElement.ChildNodes)
+            For Each xElem As XmlElement In xmlDoc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                 If xElem.GetAttribute("name").Contains(hostName) Then
                     'del elem
                     xmlDoc.DocumentElement.RemoveChild(xElem)
@@ -282,7 +273,7 @@ Public Class frmIntoShowHistory
             If File.Exists(historyXml) Then
                 xDoc.Load(historyXml)
                 Me.Cursor = Cursors.WaitCursor
-                For Each xElem As XmlElement In NodeSnapshot(xDoc.DocumentElement.ChildNodes)
+                For Each xElem As XmlElement In xDoc.DocumentElement.ChildNodes.Cast(Of XmlElement)().ToList()
                     If dUserNameXml(xElem.GetAttribute("UserName")).Equals(My.Settings.CurrentUser) Then
                         Dim datevisited As DateTime
                         Date.TryParse(xElem.GetAttribute("lastVisited"), datevisited)

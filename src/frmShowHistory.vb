@@ -5,7 +5,6 @@ Imports System.Resources
 Imports System.Security.Cryptography
 Imports System.IO
 Imports System.Text
-Imports System.Linq
 
 Public Class frmShowHistory
     'create two string array for the combobox and the filer menu
