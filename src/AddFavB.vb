@@ -37,6 +37,7 @@ Public Class AddFavB
                 b.ToolTipText = n.GetAttribute("url")
                 b.ForeColor = Color.Black
                 AddHandler b.MouseUp, AddressOf b_MouseUp
+                frmMain.msBarFav.Items.Add(b)
             Next
         End If
     End Sub

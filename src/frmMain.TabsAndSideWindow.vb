@@ -614,6 +614,7 @@ Partial Public Class frmMain
         Dim nu As XmlElement = CType(favDoc.CreateElement("item"), XmlElement)
 
         If Not File.Exists(favXml) Then
+            favDoc.AppendChild(favDoc.CreateElement("ListOfBookmarks"))
             If Not groupName.Equals(String.Empty) Then
                 newElement.SetAttribute("folderName", groupName)
                 newElement.SetAttribute("UserName", eUserNameXml(My.Settings.CurrentUser))

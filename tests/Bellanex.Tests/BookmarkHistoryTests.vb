@@ -168,6 +168,7 @@ Public Class BookmarkHistoryTests
                    Dim main = Program.Start()
                    Program.Go(main.getCurrentBrowser(), url)
                    Click(main, "msSideAddToFavBar")
+                   IO.File.Delete(Data.Sys("favorits.xml")) ' the first bookmark makes the file anew
                    main.tsBarAddFav.PerformClick()
                    Assert.Equal(url, main.msBarFav.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Beta").ToolTipText)
                    Program.Go(main.getCurrentBrowser(), other)
@@ -182,6 +183,19 @@ Public Class BookmarkHistoryTests
                    Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = url), "Not opened in a new tab.")
                    Click(main, "AbrirEnVentanaLadoToolStripMenuItem")
                    Assert.True(WaitFor(Function() main.getCurrentBrowserSide()?.Url?.ToString() = url), "Not opened in the side pane.")
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheLinkFilesBookmarksShowOnTheBarAndOpen()
+        Dim url As String = Page("Zeta")
+        Ui.Run(Sub()
+                   Dim main = Program.Start()
+                   AddFavB.addFavorit(url, "Zeta")
+                   AddFavB.showLinks()
+                   Dim b = main.msBarFav.Items.OfType(Of ToolStripButton).Single(Function(i) i.Text = "Zeta")
+                   b.PerformClick()
+                   Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = url))
                End Sub)
     End Sub
 
