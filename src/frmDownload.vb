@@ -210,6 +210,8 @@ Public Class frmDownload
         frmDownloadContainer.downloader = downloader
         frmDownloadContainer.pnLeft.Controls.Add(pnCenter)
         frmDownloadContainer.translation()
+        ' Polling stops whenever the list empties and the window hides.
+        frmDownloadContainer.tmStatus.Start()
         frmDownloadContainer.Show()
         Me.Hide()
     End Sub

@@ -32,7 +32,7 @@ Public Class frmDownloadContainer
     End Sub
     ''' <summary>
     ''' While a download is busy or paused the close is cancelled first; answering No leaves the
-    ''' window and its list in place.
+    ''' window and its list in place, answering Yes stops the download and closes.
     ''' </summary>
     Private Sub frmDownloadContainer_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not downloader Is Nothing Then
@@ -41,6 +41,8 @@ Public Class frmDownloadContainer
                 If MessageBox.Show(t1, t2, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
                 End If
+                downloader.Stop()
+                e.Cancel = False
             End If
         End If
         cleanControlChild()
@@ -69,8 +71,8 @@ Public Class frmDownloadContainer
     End Sub
 
     Friend Sub tmStatus_tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmStatus.Tick
-        ' This counts the direct children of pnMajor, not the entries inside pnLeft.
-        Dim t As Integer = pnMajor.Controls.Count
+        ' This counts the entries inside pnLeft.
+        Dim t As Integer = pnLeft.Controls.Count
         Me.Text = title & " (" & t & ")"
         ' With no children left the window hides and polling stops.
         If t = 0 Then Me.Hide() : tmStatus.Stop()

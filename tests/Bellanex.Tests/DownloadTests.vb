@@ -65,6 +65,29 @@ Public Class DownloadTests
     End Sub
 
     <Fact>
+    Public Sub TheDownloadsWindowCountsItsDownloadsAndStopsTheRunningOneWhenClosed()
+        Ui.Run(Sub()
+                   Program.Start()
+                   Dim body(3999999) As Byte
+                   Using file As New SlowFile("big.zip", body)
+                       Dim f As New Bellanex.frmDownload With {.sourceURL = file.Url, .downloadName = "big.zip", .defaultFolder = NewFolder()}
+                       f.Show()
+                       Assert.True(WaitFor(Function() f.downloader.BytesDownloaded > 0))
+                       f.btnDockDownload.PerformClick()
+                       Dim box = Bellanex.My.MyProject.Forms.frmDownloadContainer
+                       Assert.True(WaitFor(Function() box.Text.EndsWith("(1)")), box.Text)
+                       ' Yes to "cancel the download?" stops it and closes the window.
+                       Using AnswerMessageBoxes("Yes")
+                           box.Close()
+                       End Using
+                       Assert.True(WaitFor(Function() Not f.downloader.IsBusy))
+                       Assert.Equal(Bellanex.FileDownloader.DownloadResult.Stopped, f.downloader.Result)
+                       Assert.True(box.IsDisposed)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TheHistoryFromTheMainWindowListsTheDownloadUnderItsType()
         Ui.Run(Sub()
                    Application.EnableVisualStyles() ' as the program's Main does: the list then shows its groups
