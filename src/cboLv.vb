@@ -735,6 +735,8 @@ Public Class cboLv
             Dim lvitem As New ListViewItem
             lvitem.ImageIndex = 2
             lvitem.Text = S
+            ' The Enter and double-click handlers read the address from the first subitem.
+            lvitem.SubItems.Add(String.Empty)
             lv1.Items.Add(lvitem)
             lv1.Items(0).Group = lv1.Groups(0)
             Return False

@@ -144,8 +144,9 @@ Public Class frmSearchImages
         lblCount.Text = String.Format("{0}-{1} of {2}", CStr(((cTour + 1) * 6) - 6), CStr((cTour + 1) * 6), list.Count)
     End Sub
     ''' <summary>
-    ''' Returns the list index shown in pb6 for page i, which is i*6; pb1 then gets i*6-5. With 14
-    ''' entries and i=2, pb6 shows list(12) and pb1 shows list(7).
+    ''' Returns the list index shown in pb6 for page i, which is i*6+5, or the last index on a last
+    ''' page that is not full; pb1 then gets that index less 5. With 14 entries and i=1, pb6 shows
+    ''' list(11) and pb1 list(6); with i=2, pb6 shows list(13) and pb1 list(8).
     ''' </summary>
     Private Function getTotalImagesFoward(ByVal i As Integer) As Integer
 
@@ -153,14 +154,14 @@ Public Class frmSearchImages
         Dim lTonext As Integer = i * 6
         Dim ltoBack As Integer = (i * 6) - 6
         If total >= lTonext Then
-            Return lTonext
+            Return Math.Min(lTonext + 5, total)
 
         Else
             ' Undoes the increment made by btnFoward_Click when page i would pass the last index.
-            ' With 10 entries and i=2, cTour goes back to 1 and 6 is returned.
+            ' With 10 entries and i=2, cTour goes back to 1 and 9 is returned.
             cTour -= 1 'Impotant
 
-            Return ltoBack
+            Return Math.Min(ltoBack + 5, total)
 
 
         End If
@@ -236,10 +237,10 @@ Public Class frmSearchImages
             lblCount.Text = String.Format("{0}-{1} of {2}", CStr(0), CStr(6), list.Count)
 
         Else
-            lblCount.Text = String.Format("{0}-{1} of {2}", CStr((cTour * 6) - 6), CStr(cTour * 6), list.Count)
+            lblCount.Text = String.Format("{0}-{1} of {2}", CStr(((cTour + 1) * 6) - 6), CStr((cTour + 1) * 6), list.Count)
 
         End If
-        populatePictureboxBackward(getTotalImagesBackward(cTour))
+        populatePictureboxBackward(getTotalImagesBackward(cTour + 1))
 
 
     End Sub

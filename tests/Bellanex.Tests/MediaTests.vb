@@ -236,7 +236,7 @@ Public Class MediaTests
     Public Sub PictureViewerPagesThroughThePicturesAndOpensOne()
         Using server As New TestServer()
             Dim html As String = "<html><head><title>Album</title></head><body>"
-            For i As Integer = 1 To 7
+            For i As Integer = 1 To 14
                 html &= "<img src=""p" & i & ".png"">"
                 Using bmp As New Bitmap(i, 3), ms As New MemoryStream()
                     bmp.Save(ms, Imaging.ImageFormat.Png)
@@ -254,10 +254,19 @@ Public Class MediaTests
                     Dim viewer As frmSearchImages = Application.OpenForms.OfType(Of frmSearchImages)().Single()
                     Dim widths = Function() {viewer.pb1, viewer.pb2, viewer.pb3, viewer.pb4, viewer.pb5, viewer.pb6}.Select(Function(p) p.Image.Width).ToArray()
                     Assert.Equal({1, 2, 3, 4, 5, 6}, widths())
-                    Assert.Equal("0-6 of 7", viewer.lblCount.Text)
+                    Assert.Equal("0-6 of 14", viewer.lblCount.Text)
                     viewer.btnFoward.PerformClick()
-                    Assert.Equal({2, 3, 4, 5, 6, 7}, widths())
-                    Assert.Equal("6-12 of 7", viewer.lblCount.Text)
+                    Assert.Equal({7, 8, 9, 10, 11, 12}, widths())
+                    Assert.Equal("6-12 of 14", viewer.lblCount.Text)
+                    ' The last page, not full, shows the last six; past it the page stays; back is the page before.
+                    viewer.btnFoward.PerformClick()
+                    Assert.Equal({9, 10, 11, 12, 13, 14}, widths())
+                    viewer.btnFoward.PerformClick()
+                    Assert.Equal({9, 10, 11, 12, 13, 14}, widths())
+                    Assert.Equal("12-18 of 14", viewer.lblCount.Text)
+                    viewer.btnBackward.PerformClick()
+                    Assert.Equal({7, 8, 9, 10, 11, 12}, widths())
+                    Assert.Equal("6-12 of 14", viewer.lblCount.Text)
 
                     Dim zoomed As Integer = 0
                     OnForm(Of frmPictureBox)(Function(f) True, Sub(f)
@@ -266,7 +275,7 @@ Public Class MediaTests
                                                                End Sub)
                     GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
                         Invoke(viewer.pb6, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
-                    Assert.Equal(7, zoomed)
+                    Assert.Equal(12, zoomed)
                 End Sub)
         End Using
     End Sub
@@ -327,6 +336,11 @@ Public Class MediaTests
                     main.tsNavigatorCboBar.Text = "dogs"
                     main.tmSearch.Start()
                     Assert.True(Ui.WaitFor(Function() drop.lv1.Items.Count = 1 AndAlso drop.lv1.Items(0).Text.StartsWith("Search 'dogs' With")))
+                    ' Enter on it searches the words with the engine.
+                    main.tsNavigatorSearchButton.ToolTipText = server.Url("cats?q=")
+                    drop.lv1.Items(0).Selected = True
+                    Raise(drop.lv1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().Url.ToString() = server.Url("cats?q=dogs")))
                 End Sub, server.Base)
         End Using
     End Sub
