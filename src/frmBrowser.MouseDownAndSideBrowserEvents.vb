@@ -23,7 +23,7 @@ Partial Public Class frmBrowser
 
         If Not sender Is Nothing AndAlso Not e.Target Is Nothing Then
 
-            Dim CommandChild As Gecko.GeckoHtmlElement = DirectCast(e.Target.CastToGeckoElement(), GeckoHtmlElement)
+            Dim CommandChild As Gecko.GeckoHtmlElement = TryCast(e.Target.CastToGeckoElement(), GeckoHtmlElement)
 
             ' Only forms that are showing get closed. frmOnlineSearch is listed twice; the Visible
             ' check skips it on the second pass.
@@ -592,7 +592,7 @@ Partial Public Class frmBrowser
 
         If Not sender Is Nothing AndAlso Not e.Target Is Nothing Then
 
-            Dim CommandChild As Gecko.GeckoHtmlElement = DirectCast(e.Target.CastToGeckoElement(), GeckoHtmlElement)
+            Dim CommandChild As Gecko.GeckoHtmlElement = TryCast(e.Target.CastToGeckoElement(), GeckoHtmlElement)
 
             Dim ary As Form() = {frmCookieViewer, frmAddFavorites, frmLogIn, frmTurboWindow, frmOnlineSearch, frmSearchImages, frmOnlineSearch}
 

@@ -533,7 +533,10 @@ Partial Public Class frmBrowser
     Private Function getIcon(ByVal gwb As Gecko.GeckoWebBrowser) As System.Drawing.Icon
         ' Scaled to 16 by 16 for the window icon. MakeTransparent with no argument clears the
         ' colour of the lower-left pixel.
-        Dim iconLoad As Bitmap = CType(showIcon_bmp(gwb.Url.ToString()).GetThumbnailImage(16, 16, Nothing, System.IntPtr.Zero), Bitmap)
+        ' Without an icon for the host the window keeps its default icon.
+        Dim found As Bitmap = showIcon_bmp(gwb.Url.ToString())
+        If found Is Nothing Then Return Nothing
+        Dim iconLoad As Bitmap = CType(found.GetThumbnailImage(16, 16, Nothing, System.IntPtr.Zero), Bitmap)
         iconLoad.MakeTransparent()
         Return System.Drawing.Icon.FromHandle(iconLoad.GetHicon)
     End Function

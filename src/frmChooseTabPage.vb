@@ -251,7 +251,10 @@ Public Class frmChooseTabPage
 
     Private Function getIcon(ByVal gwb As Gecko.GeckoWebBrowser) As Icon
         ' Shrinks the stored bitmap to 16x16 before turning it into a window icon.
-        Dim iconBmp As Bitmap = showIcon_bmp(gwb.Url.ToString()).GetThumbnailImage(16, 16, Nothing, Nothing)
+        ' Without an icon for the host the window keeps its default icon.
+        Dim found As Bitmap = showIcon_bmp(gwb.Url.ToString())
+        If found Is Nothing Then Return Nothing
+        Dim iconBmp As Bitmap = found.GetThumbnailImage(16, 16, Nothing, Nothing)
         iconBmp.MakeTransparent()
         Return Icon.FromHandle(iconBmp.GetHicon)
     End Function

@@ -492,7 +492,7 @@ Partial Public Class frmMain
 
     Private Sub GeckoWb_MouseDown(ByVal sender As Object, ByVal e As DomEventArgs)
         If sender IsNot Nothing AndAlso e.Target IsNot Nothing Then
-            Dim element As GeckoHtmlElement = e.Target.CastToGeckoElement
+            Dim element As GeckoHtmlElement = TryCast(e.Target.CastToGeckoElement, GeckoHtmlElement)
             If element IsNot Nothing Then
                 If element IsNot Nothing Then
                     frmTabManager.Visible = False

@@ -399,7 +399,7 @@ Partial Public Class frmMain
     Try
       Me.Cursor = Cursors.WaitCursor
       If My.Settings.SelectedTabControl = "Center" Then
-        ' If getIcon throws here, the Catch skips the rest of this block, including ViewSource.
+        ' A host without an icon leaves the window its default icon.
         frmSourceUrl.Icon = getIcon(getCurrentBrowser())
         frmSourceUrl.Text = getCurrentBrowser().Url.Host
         frmSourceUrl.Show()
@@ -682,9 +682,11 @@ Partial Public Class frmMain
 
   ''getIcon
   Private Function getIcon(gwb As GeckoWebBrowser) As Drawing.Icon
-    ' showIcon_bmp returns Nothing when the icon file or a matching entry is missing. This line
-    ' then throws, and callers rely on their own Catch.
-    Dim image As Bitmap = showIcon_bmp(gwb.Url.ToString()).GetThumbnailImage(16, 16, Nothing, IntPtr.Zero)
+    ' showIcon_bmp returns Nothing when the icon file or a matching entry is missing. The window
+    ' then keeps its default icon.
+    Dim found As Bitmap = showIcon_bmp(gwb.Url.ToString())
+    If found Is Nothing Then Return Nothing
+    Dim image As Bitmap = found.GetThumbnailImage(16, 16, Nothing, IntPtr.Zero)
     ' Without a colour argument, MakeTransparent uses the bottom-left pixel's colour as the
     ' transparent one.
     image.MakeTransparent()

@@ -166,10 +166,11 @@ Public Class frmOverImage
         Return returnBmp
     End Function
     Private Function getIcon(ByVal gwb As GeckoWebBrowser) As Icon
-        ' Returns Nothing when the XML file or a matching entry is missing. This line then throws,
-        ' and viewSource_Click's Catch handles it.
+        ' Returns Nothing when the XML file or a matching entry is missing, and the window then
+        ' keeps its default icon.
         Dim result As Icon
         Using srcBmp As Bitmap = showIcon_bmp(gwb.Url.ToString)
+            If srcBmp Is Nothing Then Return Nothing
             Using cBmp As Bitmap = CType(srcBmp.GetThumbnailImage(16, 16, Nothing, IntPtr.Zero), Bitmap)
                 cBmp.MakeTransparent()
                 Dim hIcon As IntPtr = cBmp.GetHicon

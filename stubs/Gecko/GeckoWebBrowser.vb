@@ -404,11 +404,14 @@ Namespace Gecko
             Return node.AncestorsAndSelf().FirstOrDefault(Function(n) (n.Name = "a" OrElse n.Name = "area") AndAlso n.Attributes("href") IsNot Nothing)
         End Function
 
-        ''' <summary>What an event is aimed at: the innermost element with an id, or the link, else the element itself.</summary>
+        ''' <summary>What an event is aimed at: the innermost element with an id, or the link, else the element itself.
+        ''' As in the engine, an element of an svg drawing is no HTML element.</summary>
         Private Function TargetOf(node As HtmlNode) As GeckoElement
             If node Is Nothing Then Return Document.Body
             Dim link = LinkOf(node)
-            Return Document.Wrap(If(node.AncestorsAndSelf().FirstOrDefault(Function(n) n Is link OrElse n.Id <> ""), node))
+            Dim target = If(node.AncestorsAndSelf().FirstOrDefault(Function(n) n Is link OrElse n.Id <> ""), node)
+            If target.AncestorsAndSelf().Any(Function(n) n.Name = "svg") Then Return New GeckoElement(Document, target)
+            Return Document.Wrap(target)
         End Function
 
         Private Function Resolve(href As String) As String

@@ -100,10 +100,17 @@ Public Class PageToolTests
         Ui.Run(Sub()
                    Using server As New TestServer()
                        Dim main As frmMain = Nothing
-                       Open(server, main)
-                       main.tsNavigatorSourceEdit.PerformClick()
+                       Dim tab = Open(server, main)
+                       ' The tab's and the picture menu's View Source show it too when no icon is stored for the site.
+                       IO.File.Delete(Data.Sys("urlIcon.xml"))
+                       tab.viewSource.PerformClick()
                        Dim source = Bellanex.My.MyProject.Forms.frmSourceUrl
                        Assert.True(source.Visible)
+                       Assert.True(Ui.WaitFor(Function() source.GeckoSource.Url IsNot Nothing AndAlso source.GeckoSource.Url.ToString() = server.Url("tools.html")))
+                       source.Hide()
+                       main.viewSource.PerformClick()
+                       Assert.True(source.Visible)
+                       main.tsNavigatorSourceEdit.PerformClick()
                        Assert.True(Ui.WaitFor(Function() source.GeckoSource.Controls(0).Text.Contains("<p id=""p1"" class=""apple"">An apple")))
                        Assert.Equal(server.Url("tools.html"), source.GeckoSource.Url.ToString())
                    End Using
@@ -423,6 +430,24 @@ Public Class PageToolTests
                            Click(main, "msSideCookiesExplorer")
                        End Using
                        Assert.Equal({"127.0.0.1", "Your connection to the server is unencrypted"}, texts)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AClickOnADrawingInThePageIsPassedOver()
+        Ui.Run(Sub()
+                   Using server As New TestServer()
+                       server.Add("chart.html", "text/html", "<html><head><title>Chart</title></head><body><svg><text id=""bar"">Bars</text></svg></body></html>")
+                       Dim main As frmMain = Nothing
+                       Dim tab = Open(server, main)
+                       ' An svg element is no HTML element: the tab's and the side pane's click handlers pass it over.
+                       Program.Go(tab.g1, server.Url("chart.html"))
+                       ClickText(tab.g1, "Bars", MouseButtons.Left)
+                       main.NuevaVentanaAbajoToolStripMenuItem.PerformClick()
+                       Program.Go(main.getCurrentBrowserSide(), server.Url("chart.html"))
+                       ClickText(main.getCurrentBrowserSide(), "Bars", MouseButtons.Left)
+                       Assert.Equal("Chart", tab.g1.DocumentTitle)
                    End Using
                End Sub)
     End Sub

@@ -633,7 +633,9 @@ Public Class SettingsTests
                    Ctl(Of Button)(page, "btnBookmarks").PerformClick()
                    WhenShown(Of Bellanex.frmAddSitesGroup)(Sub(f) shown.Add("groups"))
                    Ctl(Of Button)(page, "btnGroups").PerformClick()
-                   ' Source code: the button the user finds at the dialog's button spot shows the chosen tab's source.
+                   ' Source code: the button the user finds at the dialog's button spot shows the chosen tab's source,
+                   ' also when no icon is stored for the site.
+                   IO.File.Delete(Data.Sys("urlIcon.xml"))
                    WhenShown(Of Bellanex.frmChooseTabPage)(Sub(f)
                                                                Dim at As Point = f.btnSource.Location + New Size(5, 5)
                                                                Assert.Same(f.btnSource, f.GetChildAtPoint(at, GetChildAtPointSkip.Invisible))
