@@ -244,7 +244,7 @@ Partial Public Class frmInternetOption
     End Sub
 
     Private Function loadSocialMedia() As String
-        Dim sf = File.ReadAllText(My.Resources.home)
+        Dim sf = My.Resources.home
         Return My.Resources.home
     End Function
 
