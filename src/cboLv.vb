@@ -51,7 +51,7 @@ Public Class cboLv
 
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
-        Dim Buffer As Byte() = ASCIIEncoding.ASCII.GetBytes(StringImput)
+        Dim Buffer As Byte() = Encoding.UTF8.GetBytes(StringImput)
         Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length()))
 
     End Function
@@ -60,7 +60,7 @@ Public Class cboLv
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
         Dim Buffer As Byte() = Convert.FromBase64String(EncryptedString)
-        Return ASCIIEncoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length()))
+        Return Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length()))
 
     End Function
 #End Region

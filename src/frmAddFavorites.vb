@@ -38,7 +38,7 @@ Public Class frmAddFavorites
     Public Function Encrypt(ByVal StringImput As String, ByVal Keys As String) As String
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
-        Dim encrValue As Byte() = ASCIIEncoding.ASCII.GetBytes(StringImput)
+        Dim encrValue As Byte() = Encoding.UTF8.GetBytes(StringImput)
         Dim DESEncrypter As ICryptoTransform = DES.CreateEncryptor
         Dim Buffer As Byte() = encrValue
         Return Convert.ToBase64String(DESEncrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
@@ -50,7 +50,7 @@ Public Class frmAddFavorites
         Dim encrValue As Byte() = Convert.FromBase64String(EncryptedString)
         Dim Buffer As Byte() = encrValue
         Dim DESEncrypter As ICryptoTransform = DES.CreateDecryptor
-        Return ASCIIEncoding.ASCII.GetString(DESEncrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return Encoding.UTF8.GetString(DESEncrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
 
     Private Function eUserNameXml(ByVal userName As String) As String

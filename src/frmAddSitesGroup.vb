@@ -112,7 +112,7 @@ Public Class frmAddSitesGroup
         ' default PKCS7 padding, n input bytes become 8*(n\8+1) bytes. For example, 5 characters
         ' give 8 bytes, which is 12 Base64 characters.
         DES.Mode = Security.Cryptography.CipherMode.ECB
-        Dim Buffer As Byte() = ASCIIEncoding.ASCII.GetBytes(StringImput)
+        Dim Buffer As Byte() = Encoding.UTF8.GetBytes(StringImput)
         Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
 
@@ -122,7 +122,7 @@ Public Class frmAddSitesGroup
         ' Input that is not valid Base64 throws FormatException. Text encrypted with another key
         ' normally fails the padding check and throws CryptographicException.
         Dim Buffer As Byte() = Convert.FromBase64String(EncryptedString)
-        Return ASCIIEncoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
 
     ''' <summary>

@@ -29,15 +29,14 @@ Public Class frmDLHistory
     End Function
 
     ''' <summary>
-    ''' The input is ASCII-encoded, so characters outside ASCII become '?' and do not round-trip
-    ''' through Decrypt.
+    ''' The input is UTF-8-encoded, so text outside ASCII round-trips through Decrypt.
     ''' </summary>
     Public Function Encrypt(ByVal StringImput As String, ByVal Keys As String) As String
         ' The key and mode are set again on every call, so the shared provider carries nothing
         ' over between calls. ECB does not use the IV.
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
-        Dim Buffer As Byte() = ASCIIEncoding.ASCII.GetBytes(StringImput)
+        Dim Buffer As Byte() = Encoding.UTF8.GetBytes(StringImput)
         Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
     ''' <summary>
@@ -48,7 +47,7 @@ Public Class frmDLHistory
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
         Dim Buffer As Byte() = Convert.FromBase64String(EncryptedString)
-        Return ASCIIEncoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
 
     ''' <summary>

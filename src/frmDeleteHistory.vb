@@ -64,7 +64,7 @@ Public Class frmDeleteHistory
 
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
-        Dim Buffer As Byte() = ASCIIEncoding.ASCII.GetBytes(StringImput)
+        Dim Buffer As Byte() = Encoding.UTF8.GetBytes(StringImput)
         Return System.Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
 
     End Function
@@ -74,7 +74,7 @@ Public Class frmDeleteHistory
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
         Dim Buffer As Byte() = System.Convert.FromBase64String(EncryptedString)
-        Return ASCIIEncoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
 
     End Function
 

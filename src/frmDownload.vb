@@ -292,7 +292,7 @@ Public Class frmDownload
         Using des As New TripleDESCryptoServiceProvider
             des.Key = MD5Hash(key)
             des.Mode = CipherMode.ECB
-            Dim buffer As Byte() = Encoding.ASCII.GetBytes(text)
+            Dim buffer As Byte() = Encoding.UTF8.GetBytes(text)
             Return Convert.ToBase64String(des.CreateEncryptor().TransformFinalBlock(buffer, 0, buffer.Length))
         End Using
     End Function

@@ -19,7 +19,7 @@ Public Class frmIntoShowHistory
     Public Function Encrypt(ByVal StringImput As String, ByVal Keys As String) As String
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
-        Dim Buffer As Byte() = ASCIIEncoding.ASCII.GetBytes(StringImput)
+        Dim Buffer As Byte() = Encoding.UTF8.GetBytes(StringImput)
         Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
 
@@ -27,7 +27,7 @@ Public Class frmIntoShowHistory
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
         Dim Buffer As Byte() = Convert.FromBase64String(EncryptedString)
-        Return ASCIIEncoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
 
     Private Function eUserNameXml(ByVal userName As String) As String

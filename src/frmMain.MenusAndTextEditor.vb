@@ -87,7 +87,7 @@ Partial Public Class frmMain
     Public Function Encrypt(StringImput As String, Keys As String) As String
         DES.Key = MD5Hash(Keys)
         DES.Mode = System.Security.Cryptography.CipherMode.ECB
-        Dim Buffer As Byte() = System.Text.Encoding.ASCII.GetBytes(StringImput)
+        Dim Buffer As Byte() = System.Text.Encoding.UTF8.GetBytes(StringImput)
 
 
         Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
@@ -96,7 +96,7 @@ Partial Public Class frmMain
         DES.Key = MD5Hash(Keys)
         DES.Mode = System.Security.Cryptography.CipherMode.ECB
         Dim Buffer As Byte() = Convert.FromBase64String(EncryptedString)
-        Return System.Text.Encoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return System.Text.Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
 
 

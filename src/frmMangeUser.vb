@@ -134,7 +134,7 @@ Public Class frmMangeUser
 
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
-        Dim Buffer As Byte() = ASCIIEncoding.ASCII.GetBytes(StringImput)
+        Dim Buffer As Byte() = Encoding.UTF8.GetBytes(StringImput)
         Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
 
     End Function
@@ -146,7 +146,7 @@ Public Class frmMangeUser
         DES.Mode = CipherMode.ECB
         Dim Buffer As Byte() = Convert.FromBase64String(EncryptedString)
 
-        Return ASCIIEncoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
 
     Private Sub frmMangeUser_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -51,7 +51,7 @@ Public Class frmOnlineSearch
     Public Function Encrypt(ByVal StringImput As String, ByVal Keys As String) As String
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
-        Dim Buffer As Byte() = Encoding.ASCII.GetBytes(StringImput)
+        Dim Buffer As Byte() = Encoding.UTF8.GetBytes(StringImput)
         Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
 
@@ -59,7 +59,7 @@ Public Class frmOnlineSearch
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
         Dim Buffer As Byte() = Convert.FromBase64String(EncryptedString)
-        Return Encoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
 
     Private Function eUserNameXml(ByVal userName As String) As String 'Encriptar el nombre de usuario.

@@ -61,7 +61,7 @@ Public Class frmShowGallery
         'convert data to encrypt into byte array
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
-        Dim Buffer As Byte() = ASCIIEncoding.ASCII.GetBytes(StringImput)
+        Dim Buffer As Byte() = Encoding.UTF8.GetBytes(StringImput)
         'perform encryption of data that is stored in Byte array buffer
         Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
 
@@ -72,7 +72,7 @@ Public Class frmShowGallery
         DES.Mode = CipherMode.ECB
         Dim Buffer As Byte() = Convert.FromBase64String(EncryptedString)
         'perform decryption of data that is stored in Byte array buffer
-        Return ASCIIEncoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
     Private Function eUserNameXml(ByVal userName As String) As String
         Return Encrypt(userName, "outp9073")

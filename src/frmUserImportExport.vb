@@ -55,7 +55,7 @@ Public Class frmUserImportExport
         DES.Key = MD5Hash(Keys)
         DES.Mode = CipherMode.ECB
         'Convert the string to encrypt to a set of bytes
-        Dim Buffer As Byte() = ASCIIEncoding.ASCII.GetBytes(StringImput)
+        Dim Buffer As Byte() = Encoding.UTF8.GetBytes(StringImput)
         'Covert the encrypted string to base64Str bytes
         Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
@@ -67,7 +67,7 @@ Public Class frmUserImportExport
         'Convert the encrypted string to a set of bytes
         Dim Buffer As Byte() = Convert.FromBase64String(EncryptedString)
         'Convert the decrypted bytes to string
-        Return ASCIIEncoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
+        Return Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(Buffer, 0, Buffer.Length))
     End Function
     'encrypt username used on xml writer
     Private Function eUserNameXml(ByVal userName As String) As String

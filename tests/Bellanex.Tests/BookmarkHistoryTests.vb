@@ -85,7 +85,7 @@ Public Class BookmarkHistoryTests
         Using des As New Security.Cryptography.TripleDESCryptoServiceProvider()
             des.Key = Security.Cryptography.MD5.Create().ComputeHash(Text.Encoding.ASCII.GetBytes("outp9073"))
             des.Mode = Security.Cryptography.CipherMode.ECB
-            Dim b As Byte() = Text.Encoding.ASCII.GetBytes(user)
+            Dim b As Byte() = Text.Encoding.UTF8.GetBytes(user)
             Return Convert.ToBase64String(des.CreateEncryptor().TransformFinalBlock(b, 0, b.Length))
         End Using
     End Function

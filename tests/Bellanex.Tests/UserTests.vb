@@ -200,8 +200,9 @@ Public Class UserTests
     Public Sub ManageUsersAddsTwoUsersWithPasswords()
         Ui.Run(Sub()
                    Dim main = Program.Start()
-                   Assert.Equal({"bob", "alice"}, AddUsers("alice", "bob"))
-                   For Each name As String In {"alice", "bob"}
+                   ' a letter outside ASCII is kept in the name, not made a "?"
+                   Assert.Equal({"bob", "zoë"}, AddUsers("zoë", "bob"))
+                   For Each name As String In {"zoë", "bob"}
                        ' settings and groups of their own, and a top-level bookmarks folder
                        Assert.True(File.Exists(Path.Combine(Data.Folder, "Users", name & "Load.xml")))
                        Assert.True(File.Exists(Path.Combine(Data.Folder, "Users", name & "Groups.xml")))
@@ -212,11 +213,11 @@ Public Class UserTests
                    ' the search engines the settings offer, for each user
                    Dim engines As New XmlDocument()
                    engines.Load(Data.Sys("SearchEngine.xml"))
-                   Assert.Equal({"sys", "alice", "bob"}.Select(AddressOf BookmarkHistoryTests.Enc), engines.SelectNodes("//engine[@name='Yandex' and @url='https://yandex.com/search/?text=']").Cast(Of XmlElement).Select(Function(x) x.GetAttribute("UserName")))
+                   Assert.Equal({"sys", "zoë", "bob"}.Select(AddressOf BookmarkHistoryTests.Enc), engines.SelectNodes("//engine[@name='Yandex' and @url='https://yandex.com/search/?text=']").Cast(Of XmlElement).Select(Function(x) x.GetAttribute("UserName")))
                    ' a name taken already is refused
-                   Assert.Equal({"bob", "alice"}, AddUsers("alice"))
-                   ' also in other letters' case: its settings and groups files would be alice's
-                   Assert.Equal({"bob", "alice"}, AddUsers("Alice"))
+                   Assert.Equal({"bob", "zoë"}, AddUsers("zoë"))
+                   ' also in other letters' case: its settings and groups files would be zoë's
+                   Assert.Equal({"bob", "zoë"}, AddUsers("Zoë"))
                    main.Dispose()
                End Sub)
     End Sub
@@ -231,6 +232,9 @@ Public Class UserTests
                    Assert.Empty(TryLogIn(main, "alice", ""))
                    Assert.Empty(TryLogIn(main, "carol", "pwcarol"))
                    Assert.Equal({"User or password wrong"}, TryLogIn(main, "alice", "pwbob"))
+                   ' a user and password with a letter outside ASCII: one "?" in its place is wrong
+                   AddUsers("zoë")
+                   Assert.Equal({"User or password wrong"}, TryLogIn(main, "zoë", "pwzo?"))
                    Assert.Equal("sys", Bellanex.My.MySettings.Default.CurrentUser)
                    main.Dispose()
                End Sub)
