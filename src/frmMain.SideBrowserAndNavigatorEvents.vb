@@ -822,6 +822,8 @@ Partial Public Class frmMain
         Dim seconds As String = collectionNameValue("length_seconds")      ' Duration
 
         'Dynamic video link
+        ' An answer with no streams (an error or a restricted video) offers nothing to download.
+        If collectionNameValue("url_encoded_fmt_stream_map") Is Nothing Then Return
         Dim vLink() As String = collectionNameValue("url_encoded_fmt_stream_map").Split(","c)
 
         For Each v As String In vLink

@@ -26,6 +26,8 @@ Partial Public Class frmMain
 		Dim video_length As String = rN.Item("length_seconds")
 
 		Dim url_encoded_fmt_stream_map As String = rN.Item("url_encoded_fmt_stream_map")
+		' An answer with no streams (an error or a restricted video) offers nothing to open.
+		If url_encoded_fmt_stream_map Is Nothing Then Return
 		' Each comma-separated entry is itself a query string. The first entry that parses without
 		' a FormatException opens a frmSourceUrl and ends the loop, and a failing entry shows its
 		' message and moves to the next.

@@ -140,6 +140,11 @@ Public Class MediaTests
                     Dim file As String = Path.Combine(folder, "My Clip.mp4")
                     Assert.True(Ui.WaitFor(Function() IO.File.Exists(file) AndAlso New FileInfo(file).Length = 9), "The video was not downloaded.")
                     Assert.Equal("3gp-bytes", IO.File.ReadAllText(file))
+                    ' An answer with no streams (a restricted video) opens and downloads nothing.
+                    server.Add("get_video_info", "text/plain", "status=fail&reason=Restricted")
+                    main.VideoPlaybackToolStripMenuItem.PerformClick()
+                    main.tsNavigatorDownloadTv.PerformClick()
+                    Assert.Single(Application.OpenForms.OfType(Of frmSourceUrl)())
                 End Sub, server.Base)
         End Using
     End Sub
