@@ -352,7 +352,11 @@ Partial Public Class frmMain
         ' through the same proxy as other requests from this process.
         proxy.Credentials = CredentialCache.DefaultCredentials
         request.Proxy = proxy
-        Dim imagen As Image = Image.FromStream(request.GetResponse.GetResponseStream)
+        Dim imagen As Image
+        ' A copy is kept and the response closed, or a later picture waits for a free connection.
+        Using response As WebResponse = request.GetResponse
+          imagen = New Bitmap(Image.FromStream(response.GetResponseStream))
+        End Using
         If imagen IsNot Nothing Then
           Clipboard.SetImage(imagen)
         End If
@@ -373,7 +377,13 @@ Partial Public Class frmMain
         request.Proxy = proxy
         ' Image.FromStream throws when the response is not an image; the empty Catch then ends
         ' the handler without a dialog.
-        Dim imagen As Image = Image.FromStream(request.GetResponse.GetResponseStream)
+        ' Read out and closed, or a later picture waits for a free connection; it keeps its format.
+        Dim data As New IO.MemoryStream
+        Using response As WebResponse = request.GetResponse
+          response.GetResponseStream.CopyTo(data)
+        End Using
+        data.Position = 0
+        Dim imagen As Image = Image.FromStream(data)
         If imagen IsNot Nothing Then
           Dim tsmiSaveAsPic As New SaveFileDialog
           tsmiSaveAsPic.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
@@ -444,7 +454,11 @@ Partial Public Class frmMain
         proxy = WebRequest.DefaultWebProxy
         proxy.Credentials = CredentialCache.DefaultCredentials
         request.Proxy = proxy
-        Dim imagen As Image = Image.FromStream(request.GetResponse.GetResponseStream)
+        Dim imagen As Image
+        ' A copy is kept and the response closed, or a later picture waits for a free connection.
+        Using response As WebResponse = request.GetResponse
+          imagen = New Bitmap(Image.FromStream(response.GetResponseStream))
+        End Using
         If imagen IsNot Nothing Then
           Clipboard.SetImage(imagen)
         End If
@@ -470,7 +484,13 @@ Partial Public Class frmMain
         proxy = WebRequest.DefaultWebProxy
         proxy.Credentials = CredentialCache.DefaultCredentials
         request.Proxy = proxy
-        Dim imagen As Image = Image.FromStream(request.GetResponse.GetResponseStream)
+        ' Read out and closed, or a later picture waits for a free connection; it keeps its format.
+        Dim data As New IO.MemoryStream
+        Using response As WebResponse = request.GetResponse
+          response.GetResponseStream.CopyTo(data)
+        End Using
+        data.Position = 0
+        Dim imagen As Image = Image.FromStream(data)
         If imagen IsNot Nothing Then
           Dim savePicture As New SaveFileDialog
           savePicture.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"

@@ -593,6 +593,21 @@ Public Class PageToolTests
                        Using saved As New Bitmap(bmp)
                            Assert.Equal(System.Drawing.Imaging.ImageFormat.Bmp, saved.RawFormat)
                        End Using
+                       ' The main window's own picture menus: each copy and save closes its response, so
+                       ' a third one still gets one of the host's two connections.
+                       GetType(frmMain).GetField("valueKey", Flags).SetValue(main, server.Url("pic.png"))
+                       For Each item In {"tsmiCopyCont", "CopyPictureContentToolStripMenuItem", "tsmiCopyCont"}
+                           Clipboard.Clear()
+                           Click(main, item)
+                           Assert.True(Clipboard.ContainsImage(), item)
+                       Next
+                       Dim jpg = TempFile(".jpg")
+                       Using New Answer(Titled("Save As"), Sub(f) FileDialog(f, jpg))
+                           Click(main, "savePicture")
+                       End Using
+                       Using saved As New Bitmap(jpg)
+                           Assert.Equal(System.Drawing.Imaging.ImageFormat.Jpeg, saved.RawFormat)
+                       End Using
                        ' Open picture: a new tab shows the picture's address as a page holding that picture.
                        Using downloads As New Answer(Function(f) TypeOf f Is frmNdownload, Sub(f) f.Close())
                            tab.openPicture.PerformClick()
