@@ -80,8 +80,8 @@ Partial Public Class frmMain
         frmNdownload.SourceURL = String.Empty
         'needed to avoid the duplicating information panels
         If sender IsNot Nothing Then
-            ' ShowDialog blocks until the dialog closes, so repeated Download events for the same
-            ' file find it visible and are ignored.
+            ' ShowDialog blocks until the dialog closes; a Download raised meanwhile finds it
+            ' visible and is ignored.
             If frmNdownload.Visible = False Then
                 frmNdownload.SourceURL = e.Url
                 frmNdownload.titleVideo = e.Filename
@@ -342,9 +342,9 @@ Partial Public Class frmMain
         wbrAdd.ContextMenuStrip = menNoLinksCenter
         wbrAdd.NoDefaultContextMenu = False
         tabPage.Controls.Add(wbrAdd)
-        tcCenter200.SelectedTab = tabPage
         ' Inserting at TabCount - 1 keeps the existing last tab page last.
         tcCenter200.TabPages.Insert(tcCenter200.TabCount - 1I, tabPage)
+        tcCenter200.SelectedTab = tabPage
         'questo handler deve essere richiamato sia che la nuova pagina deve essere aperta da un link sia quando è aperta dalle schede (destra o sinistra)
         all_handler(wbrAdd)
     End Sub
@@ -583,9 +583,9 @@ Partial Public Class frmMain
         AddHandler _webBrowser.NSSError, AddressOf gwBrowserSide_NSSError
         AddHandler _webBrowser.DomMouseScroll, AddressOf gwBrowserSide_MouseScroll
         AddHandler _webBrowser.DomKeyDown, AddressOf gwBrowserSide_KeyDown
-        ' LauncherDialog.Download is not tied to _webBrowser. Every call adds geckoDetect_download
-        ' once more, so a single download can raise it several times. The Visible check in that
-        ' handler keeps it to one dialog.
+        ' LauncherDialog.Download is not tied to _webBrowser: geckoDetect_download is joined once,
+        ' as in all_handler.
+        RemoveHandler LauncherDialog.Download, AddressOf geckoDetect_download
         AddHandler LauncherDialog.Download, AddressOf geckoDetect_download
         AddHandler _webBrowser.DomClick, AddressOf GeckoWbSide_MouseDown
     End Sub

@@ -109,8 +109,10 @@ Partial Public Class frmMain
         If String.IsNullOrEmpty(address) Then Return Nothing
         If address.Equals("about:blank") Then Return Nothing
 
-        If Not address.StartsWith("http://") And Not address.StartsWith("https://") Then
-            address = "http://www." & address
+        ' An address with its own scheme (file, ftp ...) stays; a name that starts with www or a
+        ' local host name (no dot) gets no www.
+        If Not address.Contains("://") Then
+            address = If(address.StartsWith("www.") OrElse Not address.Split("/"c, ":"c)(0).Contains("."), "http://", "http://www.") & address
         End If
         Return address
     End Function
@@ -164,6 +166,9 @@ Partial Public Class frmMain
         AddHandler _webBrowser.Navigated, AddressOf GeckoWb_Navigated
         AddHandler _webBrowser.DomContextMenu, AddressOf GeckoWb_ContextMenu 'context menu...
         AddHandler _webBrowser.NSSError, AddressOf gwBrowser_NSSError  ' security error
+        ' LauncherDialog.Download is shared by every browser: the handler is joined once, or each
+        ' download would show its dialog once for every browser joined.
+        RemoveHandler LauncherDialog.Download, AddressOf geckoDetect_download
         AddHandler LauncherDialog.Download, AddressOf geckoDetect_download
         AddHandler _webBrowser.DomClick, AddressOf GeckoWb_MouseDown
         AddHandler _webBrowser.DomMouseScroll, AddressOf gwBrowser_MouseScroll ' scroll
@@ -173,8 +178,8 @@ Partial Public Class frmMain
     '/////////////////////////////////////////////////////////////////////////////////////////////////////
     Private Sub hideControl()
         ' Because this uses Or, the controls are hidden unless both the centre and side browsers
-        ' are busy.
-        If Not getCurrentBrowser.IsBusy Or Not getCurrentBrowserSide.IsBusy Then
+        ' are busy; a pane with no browser (no side tab open) counts as not busy.
+        If getCurrentBrowser() Is Nothing OrElse Not getCurrentBrowser.IsBusy OrElse getCurrentBrowserSide() Is Nothing OrElse Not getCurrentBrowserSide.IsBusy Then
             msBarFav.Visible = False
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         End If
@@ -206,7 +211,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub showControl()
-        If Not getCurrentBrowser.IsBusy Or Not getCurrentBrowserSide.IsBusy Then
+        If getCurrentBrowser() Is Nothing OrElse Not getCurrentBrowser.IsBusy OrElse getCurrentBrowserSide() Is Nothing OrElse Not getCurrentBrowserSide.IsBusy Then
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
             ' Favourites bar visibility comes from child 2's first attribute, and it must also
             ' convert to Boolean.

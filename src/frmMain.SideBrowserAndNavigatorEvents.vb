@@ -111,10 +111,10 @@ Partial Public Class frmMain
 
         wbrAdd.NoDefaultContextMenu = False
         tabPage.Controls.Add(wbrAdd)
-        Me.tcSide200.SelectedTab = tabPage
         ' Inserting at TabCount - 1 keeps the current last tab at the end. With 3 tabs, the
         ' new page goes to index 2 and the old last tab moves to index 3.
         tcSide200.TabPages.Insert(tcSide200.TabCount - 1, tabPage)
+        Me.tcSide200.SelectedTab = tabPage
 
         ' Wires the side-browser event handlers onto the new control, as for any other side
         ' tab.

@@ -266,6 +266,9 @@ Public Class MainWindowTests
                    Assert.Equal("http://www.example.org/x", f.g1.Url.ToString())
                    Enter(f, "example.com")
                    Assert.Equal("http://www.example.com/", f.g1.Url.ToString())
+                   ' The main window's own completion of an address likewise.
+                   Assert.Equal({"http://www.example.org/x", "http://www.example.com", "http://localhost:8080/a.html", "ftp://example.org/f"},
+                                {"www.example.org/x", "example.com", "localhost:8080/a.html", "ftp://example.org/f"}.Select(AddressOf main.FixAddress))
                    ' Words go to the engine chosen in the search button's list.
                    Dim bing = main.tsNavigatorSearchButton.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Bing")
                    bing.PerformClick()
@@ -479,13 +482,26 @@ Public Class MainWindowTests
                    doc.Load(Data.Sys("settings.xml"))
                    doc.DocumentElement.ChildNodes(13).Attributes(0).Value = "True"
                    doc.Save(Data.Sys("settings.xml"))
-                   Dim press = Sub(k As Keys) GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.g1.Controls(0), {New KeyEventArgs(k)})
-                   press(Keys.PageUp)
+                   Dim press = Sub(view As Control, k As Keys) GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, {New KeyEventArgs(k)})
+                   press(f.g1.Controls(0), Keys.PageUp)
                    Assert.True(f.pnTop.Visible)
-                   press(Keys.PageDown)
+                   press(f.g1.Controls(0), Keys.PageDown)
                    Assert.False(f.pnTop.Visible)
-                   press(Keys.PageUp)
+                   press(f.g1.Controls(0), Keys.PageUp)
                    Assert.True(f.pnTop.Visible)
+                   ' A tab that mTabPage builds takes the main window's own handlers, while the side pane
+                   ' shows the settings (no browser there).
+                   main.NuevaVentanaAbajoToolStripMenuItem.PerformClick()
+                   Assert.True(WaitFor(Function() Program.Loaded(main.getCurrentBrowserSide())))
+                   SettingsTests.ClickText(main.getCurrentBrowserSide(), "Show settings")
+                   Assert.Null(main.getCurrentBrowserSide())
+                   Dim built As New mTabPage()
+                   built.addNewTab(main.tcCenter200, "sys", Nothing)
+                   Assert.True(WaitFor(Function() Program.Loaded(built._webBrowser)))
+                   press(built._webBrowser.Controls(0), Keys.PageDown)
+                   Assert.Equal(FormBorderStyle.None, main.FormBorderStyle)
+                   press(built._webBrowser.Controls(0), Keys.PageUp)
+                   Assert.Equal(FormBorderStyle.Sizable, main.FormBorderStyle)
                End Sub)
     End Sub
 

@@ -490,6 +490,12 @@ Public Class PageToolTests
                        Assert.True(Bellanex.My.MySettings.Default.popUpTab)
                        Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser().Url.ToString() = popUp))
                        Assert.Equal(popUp, openPopUp().Url.ToString())
+                       ' A tab that mTabPage builds takes the main window's own handlers: the pop-up's new tab is selected.
+                       Dim built As New mTabPage()
+                       built.addNewTab(main.tcCenter200, "sys", Nothing)
+                       Program.Go(built._webBrowser, server.Url("tools.html"))
+                       ClickText(built._webBrowser, "pop page", MouseButtons.Left)
+                       Assert.True(Ui.WaitFor(Function() main.getCurrentBrowser() IsNot Nothing AndAlso main.getCurrentBrowser() IsNot built._webBrowser AndAlso main.getCurrentBrowser().Url.ToString() = popUp))
                    End Using
                End Sub)
     End Sub
@@ -560,6 +566,15 @@ Public Class PageToolTests
                            Ui.Pump(2)
                            Assert.Single(dialogs.Seen)
                            Assert.Equal(server.Url("file.zip"), DirectCast(dialogs.Seen(0), frmNdownload).SourceURL)
+                       End Using
+                       ' Tabs that mTabPage builds join the main window's own handler, once for them all.
+                       Dim built As New mTabPage()
+                       built.addNewTab(main.tcCenter200, "sys", Nothing)
+                       Call New mTabPage().addNewTab(main.tcCenter200, "sys", Nothing)
+                       Using dialogs As New Answer(Function(f) TypeOf f Is frmNdownload, Sub(f) f.Close())
+                           built._webBrowser.Navigate(server.Url("file.zip"))
+                           Ui.Pump(2)
+                           Assert.Single(dialogs.Seen)
                        End Using
                    End Using
                End Sub)

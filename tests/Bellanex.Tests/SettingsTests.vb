@@ -24,7 +24,7 @@ Public Class SettingsTests
     End Function
 
     ''' <summary>Clicks the text of a page element as the mouse does (the engine raises DomClick).</summary>
-    Private Shared Sub ClickText(b As Gecko.GeckoWebBrowser, text As String)
+    Friend Shared Sub ClickText(b As Gecko.GeckoWebBrowser, text As String)
         Dim view As RichTextBox = DirectCast(b.Controls(0), RichTextBox)
         Dim at As Point = view.GetPositionFromCharIndex(view.Text.IndexOf(text) + 1)
         at.Offset(1, 2)
