@@ -2,7 +2,8 @@ Imports System.Resources
 
 ''' <summary>
 ''' "Inspect element": the source of the page a tab shows (rtbSource) and its document (sDoc, shown
-''' in pg). The callers load the page's address into deWB and copy what it read. The form is shown
+''' in pg). The callers load the page's address into deWB, which loads it in the background; what it
+''' read is copied again when it has loaded (deWB_DocumentCompleted). The form is shown
 ''' with ShowDialog, or only its pnMajor is docked in the main window (frmMain.scBottomDev.Panel2):
 ''' there btnDockParent moves it into a window of its own and btnClose takes it out of the dock.
 ''' </summary>
@@ -23,6 +24,12 @@ Public Class frmDocExplorer
 
     Private Sub frmDocExplorer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CultureInfo()
+    End Sub
+
+    Private Sub deWB_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles deWB.DocumentCompleted
+        sDoc = deWB.Document
+        rtbSource.Text = deWB.DocumentText
+        pg.SelectedObject = sDoc
     End Sub
 
     Private Sub btnDockParent_Click(sender As Object, e As EventArgs) Handles btnDockParent.Click

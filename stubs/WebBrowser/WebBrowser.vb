@@ -1,8 +1,8 @@
 ' Stands in for the Windows Forms WebBrowser (System.Windows.Forms.WebBrowser), which has no engine
 ' under Mono: the inspector's deWB (DocExplorerBrowser) and the print form's wbPrintPreview
 ' (PrintBrowser), with only the members the program calls. Navigate reads the page's source itself
-' (http, https, file; about: gives an empty page), DocumentText returns it, and DocumentCompleted is
-' raised from the message loop afterwards, as the control raises it. Document stays Nothing.
+' (http, https, file; about: gives an empty page); as with the control, DocumentText returns it once
+' DocumentCompleted is raised from the message loop afterwards. Document stays Nothing.
 Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.IO
@@ -17,13 +17,14 @@ Public Class DocExplorerBrowser
     Inherits WebBrowser
 
     Private source As String = String.Empty
+    Private loaded As String = String.Empty
 
     Public Shadows Sub Navigate(urlString As String)
-        source = String.Empty
+        loaded = String.Empty
         Dim address As Uri = Nothing
         Try
             address = New Uri(urlString)
-            If address.Scheme <> "about" Then source = read(address)
+            If address.Scheme <> "about" Then loaded = read(address)
         Catch ex As Exception
         End Try
         Dim context As SynchronizationContext = If(SynchronizationContext.Current, New WindowsFormsSynchronizationContext())
@@ -31,6 +32,7 @@ Public Class DocExplorerBrowser
     End Sub
 
     Private Sub completed(address As Object)
+        source = loaded
         If Not IsDisposed Then OnDocumentCompleted(New WebBrowserDocumentCompletedEventArgs(CType(address, Uri)))
     End Sub
 

@@ -221,7 +221,8 @@ Public Class PageToolTests
                        Dim docked = main.scBottomDev.Panel2.Controls.OfType(Of Panel)().Single()
                        Assert.False(main.scMainBrowser.Panel2Collapsed)
                        Assert.False(main.scBottomDev.Panel2Collapsed)
-                       Assert.Equal(Page, docked.Controls.Find("rtbSource", True).Single().Text)
+                       ' The source shows once the inspector's browser has loaded the page.
+                       Assert.True(Ui.WaitFor(Function() docked.Controls.Find("rtbSource", True).Single().Text = Page))
                        DirectCast(docked.Controls.Find("btnClose", True).Single(), Button).PerformClick()
                        Assert.Empty(main.scBottomDev.Panel2.Controls)
                        Assert.True(main.scMainBrowser.Panel2Collapsed)
