@@ -309,7 +309,7 @@ Partial Public Class frmInternetOption
         ' The window state is captured before anything is changed, so the restore branch returns
         ' to the state that was in effect before the toggle.
         Dim savew As System.Windows.Forms.FormWindowState = Me.WindowState
-        If Not (Me.FormBorderStyle = 0 AndAlso Me.WindowState = FormWindowState.Maximized) Then
+        If Not (frmMain.FormBorderStyle = 0 AndAlso frmMain.WindowState = FormWindowState.Maximized) Then
             frmMain.pnTopBar.Visible = False
             frmMain.msBarMenu.Visible = False
             frmMain.msBarFav.Visible = False

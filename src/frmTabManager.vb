@@ -73,9 +73,10 @@ Public Class frmTabManager
         Dim myXmlDocument As XmlDocument = New XmlDocument()
 
         Dim newElement As XmlElement = myXmlDocument.CreateElement("link")
-        Dim generator As New System.Random()
+        Static generator As New System.Random()
         ' rdm is the key that ties a link element to a tab index in newTable and newTableSide;
-        ' Random.Next gives a value from 0 to Int32.MaxValue - 1.
+        ' Random.Next gives a value from 0 to Int32.MaxValue - 1. One generator serves every call:
+        ' new ones made within one clock tick share their seed and would give the same rdm.
         Dim rdm As Integer = generator.Next()
 
         If Not File.Exists(tabUrlXml) Then
