@@ -178,7 +178,7 @@ Partial Public Class frmMain
     '/////////////////////////////////////////////////////////////////////////////////////////////////////
     Private Sub hideControl()
         ' Because this uses Or, the controls are hidden unless both the centre and side browsers
-        ' are busy; a pane with no browser (no side tab open) counts as not busy.
+        ' are busy; a pane whose tab holds no browser (e.g. the settings) counts as not busy.
         If getCurrentBrowser() Is Nothing OrElse Not getCurrentBrowser.IsBusy OrElse getCurrentBrowserSide() Is Nothing OrElse Not getCurrentBrowserSide.IsBusy Then
             msBarFav.Visible = False
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
