@@ -339,6 +339,19 @@ Partial Public Class frmMain
     End If
   End Sub
 
+  ''' <summary>
+  ''' The picture a request answers, in its own format. The response is read out and closed: left
+  ''' open, it keeps one of the host's few connections and a later picture waits for one.
+  ''' </summary>
+  Private Function readPicture(request As WebRequest) As Image
+    Dim data As New IO.MemoryStream
+    Using response As WebResponse = request.GetResponse
+      response.GetResponseStream.CopyTo(data)
+    End Using
+    data.Position = 0
+    Return Image.FromStream(data)
+  End Function
+
   ''tsmiCopyCont
   Private Sub tsmiCopyCont_Click(sender As System.Object, e As System.EventArgs) Handles tsmiCopyCont.Click
     If IsValidUrl(valueKey) = True Then
@@ -352,11 +365,7 @@ Partial Public Class frmMain
         ' through the same proxy as other requests from this process.
         proxy.Credentials = CredentialCache.DefaultCredentials
         request.Proxy = proxy
-        Dim imagen As Image
-        ' A copy is kept and the response closed, or a later picture waits for a free connection.
-        Using response As WebResponse = request.GetResponse
-          imagen = New Bitmap(Image.FromStream(response.GetResponseStream))
-        End Using
+        Dim imagen As Image = readPicture(request)
         If imagen IsNot Nothing Then
           Clipboard.SetImage(imagen)
         End If
@@ -377,13 +386,7 @@ Partial Public Class frmMain
         request.Proxy = proxy
         ' Image.FromStream throws when the response is not an image; the empty Catch then ends
         ' the handler without a dialog.
-        ' Read out and closed, or a later picture waits for a free connection; it keeps its format.
-        Dim data As New IO.MemoryStream
-        Using response As WebResponse = request.GetResponse
-          response.GetResponseStream.CopyTo(data)
-        End Using
-        data.Position = 0
-        Dim imagen As Image = Image.FromStream(data)
+        Dim imagen As Image = readPicture(request)
         If imagen IsNot Nothing Then
           Dim tsmiSaveAsPic As New SaveFileDialog
           tsmiSaveAsPic.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
@@ -454,11 +457,7 @@ Partial Public Class frmMain
         proxy = WebRequest.DefaultWebProxy
         proxy.Credentials = CredentialCache.DefaultCredentials
         request.Proxy = proxy
-        Dim imagen As Image
-        ' A copy is kept and the response closed, or a later picture waits for a free connection.
-        Using response As WebResponse = request.GetResponse
-          imagen = New Bitmap(Image.FromStream(response.GetResponseStream))
-        End Using
+        Dim imagen As Image = readPicture(request)
         If imagen IsNot Nothing Then
           Clipboard.SetImage(imagen)
         End If
@@ -484,13 +483,7 @@ Partial Public Class frmMain
         proxy = WebRequest.DefaultWebProxy
         proxy.Credentials = CredentialCache.DefaultCredentials
         request.Proxy = proxy
-        ' Read out and closed, or a later picture waits for a free connection; it keeps its format.
-        Dim data As New IO.MemoryStream
-        Using response As WebResponse = request.GetResponse
-          response.GetResponseStream.CopyTo(data)
-        End Using
-        data.Position = 0
-        Dim imagen As Image = Image.FromStream(data)
+        Dim imagen As Image = readPicture(request)
         If imagen IsNot Nothing Then
           Dim savePicture As New SaveFileDialog
           savePicture.Filter = "PNG (*.png)|*.png | JPG (*.jpg)|*.jpg | BMP (*.bmp)|*.bmp"
