@@ -119,7 +119,8 @@ Friend Module Ui
 
     ''' <summary>
     ''' Answers every message box that shows while the watch lives by clicking the button with the
-    ''' given text ("OK", "Yes", "No" ...), and keeps the messages they showed.
+    ''' given text ("OK", "Yes", "No" ...), and keeps the messages of the boxes it answered; a box
+    ''' without that button is left to another watch (two watches tick in either order).
     ''' </summary>
     Function AnswerMessageBoxes(button As String) As MessageBoxWatch
         Return New MessageBoxWatch(button)
@@ -141,9 +142,10 @@ Friend Class MessageBoxWatch
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                        If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
                                        Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                       Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
                                        For Each b As Button In f.Controls.OfType(Of Button)()
-                                           If b.Text.Replace("&", "").Equals(button, StringComparison.OrdinalIgnoreCase) Then b.PerformClick()
+                                           If Not b.Text.Replace("&", "").Equals(button, StringComparison.OrdinalIgnoreCase) Then Continue For
+                                           Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                                           b.PerformClick()
                                        Next
                                    Next
                                End Sub
