@@ -415,7 +415,13 @@ Partial Public Class frmMain
             Dim objWebProxy As IWebProxy = System.Net.WebRequest.DefaultWebProxy
             objWebProxy.Credentials = CredentialCache.DefaultCredentials
             wr.Proxy = objWebProxy
-            Return Image.FromStream(wr.GetResponse.GetResponseStream())
+            ' The response is read out and closed: left open, it holds one of the host's few connections.
+            Dim data As New MemoryStream
+            Using response As WebResponse = wr.GetResponse
+                response.GetResponseStream.CopyTo(data)
+            End Using
+            data.Position = 0
+            Return Image.FromStream(data)
         Catch ex As Exception
             Return getFaviconFromGoogle(ImageURL, file)
         End Try
@@ -436,7 +442,13 @@ Partial Public Class frmMain
             Dim objWebProxy As IWebProxy = System.Net.WebRequest.DefaultWebProxy
             objWebProxy.Credentials = CredentialCache.DefaultCredentials
             wr.Proxy = objWebProxy
-            Return Image.FromStream(wr.GetResponse.GetResponseStream())
+            ' The response is read out and closed: left open, it holds one of the host's few connections.
+            Dim data As New MemoryStream
+            Using response As WebResponse = wr.GetResponse
+                response.GetResponseStream.CopyTo(data)
+            End Using
+            data.Position = 0
+            Return Image.FromStream(data)
         Catch ex As Exception
             Return My.Resources.empty
         End Try
