@@ -197,24 +197,22 @@ Public Class frmTabManager
         ' changed.
         Try
             Dim keys As ICollection = newTable.Keys
-            For Each de As DictionaryEntry In newTable
+            For Each de As DictionaryEntry In newTable.Cast(Of DictionaryEntry)().ToList()
                 If id = 0 Then
                     If CType(de.Value, Integer) = 0 Then
                         newTable.Remove(de.Key)
-                        If CType(de.Value, Integer) = 1 Then
-                            Dim tmp As Object = de.Key
-                            newTable.Remove(de.Key)
-                            newTable.Add(tmp, 0)
-                        End If
+                    ElseIf CType(de.Value, Integer) >= 1 Then
+                        Dim tmp As Object = de.Key
+                        newTable.Remove(de.Key)
+                        newTable.Add(tmp, CType(de.Value, Integer) - 1)
                     End If
                 Else
                     If CType(de.Value, Integer) = id Then
                         newTable.Remove(de.Key)
-                        If CType(de.Value, Integer) = id + 1 Then
-                            Dim tmp As Object = de.Key
-                            newTable.Remove(de.Key)
-                            newTable.Add(tmp, id - 1)
-                        End If
+                    ElseIf CType(de.Value, Integer) >= id + 1 Then
+                        Dim tmp As Object = de.Key
+                        newTable.Remove(de.Key)
+                        newTable.Add(tmp, CType(de.Value, Integer) - 1)
                     End If
                 End If
             Next
@@ -230,16 +228,13 @@ Public Class frmTabManager
         ' changed.
         Try
             Dim keys As ICollection = newTable.Keys
-            For Each der As DictionaryEntry In newTableSide
-                If CType(der.Value, Integer) = id Then
+            For Each der As DictionaryEntry In newTableSide.Cast(Of DictionaryEntry)().ToList()
+                If CType(der.Value, Integer) >= id Then
                     Dim tmp As Object = der.Key
                     newTableSide.Remove(der.Key)
-                    If id = 0 Then
-                        newTableSide.Add(tmp, id)
-                    Else
-                        ' The entry for that index is re-added one position lower: at index 3 it
-                        ' becomes 2, and at index 0 it stays 0.
-                        newTableSide.Add(tmp, id - 1)
+                    ' The entry for that index goes; each later one is re-added one position lower.
+                    If CType(der.Value, Integer) > id Then
+                        newTableSide.Add(tmp, CType(der.Value, Integer) - 1)
                     End If
                 End If
             Next
@@ -423,7 +418,10 @@ Public Class frmTabManager
                         ' corner.
                         btnDelete.Location = New Point(itm.Bounds.X + 45, itm.Bounds.Y + 10)
                         btnDelete.Visible = True
-                        Dim bmp As Bitmap = CType(showIcon_bmp(frmMain.getCurrentBrowser().Url.ToString()).GetThumbnailImage(16, 16, Nothing, IntPtr.Zero), Bitmap)
+                        ' Without an icon for the host the window keeps its icon.
+                        Dim found As Bitmap = showIcon_bmp(frmMain.getCurrentBrowser().Url.ToString())
+                        If found Is Nothing Then Continue For
+                        Dim bmp As Bitmap = CType(found.GetThumbnailImage(16, 16, Nothing, IntPtr.Zero), Bitmap)
                         bmp.MakeTransparent()
                         Dim ico As Icon = Icon.FromHandle(bmp.GetHicon())
                         Icon = ico
@@ -450,11 +448,9 @@ Public Class frmTabManager
             For Each newE As XmlElement In doc.DocumentElement.ChildNodes
                 For Each itm As ListViewItem In lv1.Items
                     If itm.Selected = True Then
-                        ' Matching relies on the title holding the selected item's text, which the
-                        ' selection handler sets and Me_TextChanged may cut to 35 characters plus
-                        ' "...". The first link in document order whose host contains it is
-                        ' opened.
-                        If newE.GetAttribute("host").Contains(Text) Then
+                        ' The first link in document order whose host contains the item's text is
+                        ' opened (the title may be cut to 35 characters plus "...").
+                        If newE.GetAttribute("host").Contains(itm.Text) Then
                             frmMain.addNewTabUrl(newE.GetAttribute("url"))
                             Me.Close()
                             Return
@@ -466,7 +462,7 @@ Public Class frmTabManager
             For Each newE As XmlElement In doc.DocumentElement.ChildNodes
                 For Each itm As ListViewItem In lv2.Items
                     If itm.Selected = True Then
-                        If newE.GetAttribute("host").Contains(Text) Then
+                        If newE.GetAttribute("host").Contains(itm.Text) Then
                             frmMain.addNewTabUrl(newE.GetAttribute("url"))
                             Me.Close()
                             Return
@@ -666,7 +662,10 @@ Public Class frmTabManager
                         btnDeleteSide.Location = New Point(itm.Bounds.X + 45, itm.Bounds.Y + 10)
                         btnDeleteSide.Visible = True
 
-                        Dim bmp As Bitmap = CType(showIcon_bmp(frmMain.getCurrentBrowser().Url.ToString()).GetThumbnailImage(16, 16, Nothing, IntPtr.Zero), Bitmap)
+                        ' Without an icon for the host the window keeps its icon.
+                        Dim found As Bitmap = showIcon_bmp(frmMain.getCurrentBrowser().Url.ToString())
+                        If found Is Nothing Then Continue For
+                        Dim bmp As Bitmap = CType(found.GetThumbnailImage(16, 16, Nothing, IntPtr.Zero), Bitmap)
                         bmp.MakeTransparent()
                         Dim ico As Icon = Icon.FromHandle(bmp.GetHicon())
                         Icon = ico
@@ -778,16 +777,18 @@ Public Class frmTabManager
                 removeRdm(frmMain.tcCenter200.SelectedIndex)
                 For Each itm As ListViewItem In lv1.SelectedItems
                     If itm.Selected Then
+                        ' The item's place is read first: once removed, its Index is -1.
+                        Dim index As Integer = itm.Index
                         lv1.Items.Remove(itm)
                         frmMain.closeTab(frmMain.tcCenter200.SelectedIndex)
-                        If itm.Index = 0 Then
+                        If index = 0 AndAlso lv1.Items.Count > 0 Then
                             lv1.Items.Item(0).Selected = True
-                        ElseIf itm.Index = lv1.Items.Count - 1 AndAlso lv1.Items.Count > 0 Then
-                            lv1.Items.Item(itm.Index - 1).Selected = True
-                        ElseIf itm.Index = lv1.Items.Count - 1 Then
+                        ElseIf index = lv1.Items.Count AndAlso lv1.Items.Count > 0 Then
+                            lv1.Items.Item(index - 1).Selected = True
+                        ElseIf index = lv1.Items.Count Then
                             Me.Close()
                         Else
-                            lv1.Items.Item(itm.Index + 1).Selected = True
+                            lv1.Items.Item(index).Selected = True
                         End If
                     End If
                 Next

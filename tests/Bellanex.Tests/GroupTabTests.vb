@@ -91,16 +91,18 @@ Public Class GroupTabTests
 
     <Fact>
     Public Sub TabManagerListsTabsWithThumbnailsOpensOneAndRemovesOne()
-        Dim a As String = Page("Tabone"), b As String = Page("Tabtwo")
+        ' A title over 35 letters: the window's title shows it cut short.
+        Dim a As String = Page("TaboneWithATitleOfMoreThanThirtyFiveLetters"), b As String = Page("Tabtwo")
         Ui.Run(Sub()
                    Dim main = Program.Start()
                    Program.Go(main.getCurrentBrowser(), a)
                    main.addNewTab()
                    Program.Go(main.getCurrentBrowser(), b)
+                   IO.File.Delete(Data.Sys("urlIcon.xml")) ' no stored icon: the window keeps its own
                    Modal(Of Bellanex.frmTabManager)(Sub() Click(main, "TabManagerToolStripMenuItem"),
                        Sub(m)
                            Dim list = Member(Of ListView)(m, "lv1")
-                           Assert.Equal({"Tabone|" & a, "Tabtwo|" & b}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.ToolTipText))
+                           Assert.Equal({"TaboneWithATitleOfMoreThanThirtyFiveLetters|" & a, "Tabtwo|" & b}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.ToolTipText))
                            Assert.True(list.Items.Cast(Of ListViewItem).All(Function(i) Member(Of ImageList)(m, "imgList").Images.ContainsKey("127.0.0.1") AndAlso i.ImageIndex = Member(Of ImageList)(m, "imgList").Images.IndexOfKey("127.0.0.1")))
                            Pick(list, 0)
                            Assert.Equal(0, main.tcCenter200.SelectedIndex)
@@ -114,6 +116,7 @@ Public Class GroupTabTests
                        End Sub)
                    Application.RaiseIdle(EventArgs.Empty)
                    Assert.Equal({a, a}, CentreUrls(main))
+                   Assert.Equal(1, main.tcCenter200.SelectedIndex) ' the item that took the removed one's place
                    Assert.Null(Xml("tabUrl.xml").SelectSingleNode("//link[@url='" & b & "']"))
                End Sub)
     End Sub
