@@ -859,6 +859,8 @@ Public Class frmAddSitesGroup
     ''' </summary>
     Private Sub btnSave_Click(sender As System.Object, e As System.EventArgs) Handles btnSave.Click
         If cbStartUp.Checked Then
+            ' With no group picked there is no startup group to write.
+            If tv1.SelectedNode Is Nothing Then Return
             If My.Settings.CurrentUser = "sys" Then
                 Dim doc As New System.Xml.XmlDocument
                 doc.Load(settingsXml)

@@ -77,8 +77,10 @@ Public Class GroupTabTests
                        Click(g, "btnAddSiteToGroup")
                    Next
                    Dim tv = Member(Of TreeView)(g, "tv1")
-                   tv.SelectedNode = tv.Nodes(0).Nodes("Morning")
+                   tv.SelectedNode = Nothing
                    Member(Of CheckBox)(g, "cbStartUp").Checked = True
+                   Click(g, "btnSave") ' no group picked: nothing to write
+                   tv.SelectedNode = tv.Nodes(0).Nodes("Morning")
                    Using AnswerMessageBoxes("Yes")
                        Click(g, "btnSave")
                    End Using
