@@ -75,7 +75,10 @@ Public Class frmAds
     End Function
 
     Private Function getIcon(url As String) As System.Drawing.Icon
-        Dim icon As Drawing.Bitmap = CType(showIcon_bmp(url).GetThumbnailImage(16, 16, Nothing, IntPtr.Zero), Bitmap)
+        ' Without an icon for the host the window keeps its default icon.
+        Dim found As Bitmap = showIcon_bmp(url)
+        If found Is Nothing Then Return Nothing
+        Dim icon As Drawing.Bitmap = CType(found.GetThumbnailImage(16, 16, Nothing, IntPtr.Zero), Bitmap)
         ' MakeTransparent with no argument clears the colour of the bottom-left pixel.
         icon.MakeTransparent()
         Return System.Drawing.Icon.FromHandle(icon.GetHicon)

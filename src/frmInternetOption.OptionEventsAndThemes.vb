@@ -490,8 +490,11 @@ Partial Public Class frmInternetOption
         End If
     End Function
     Private Function getIcon(gwb As Gecko.GeckoWebBrowser) As Drawing.Icon
-        ' The icon is scaled to 16x16 pixels.
-        Dim bm As Bitmap = showIcon_bmp(gwb.Url.ToString).GetThumbnailImage(16, 16, Nothing, IntPtr.Zero)
+        ' The icon is scaled to 16x16 pixels. Without an icon for the host the window keeps its
+        ' default icon.
+        Dim found As Bitmap = showIcon_bmp(gwb.Url.ToString)
+        If found Is Nothing Then Return Nothing
+        Dim bm As Bitmap = found.GetThumbnailImage(16, 16, Nothing, IntPtr.Zero)
         bm.MakeTransparent()
         Return Icon.FromHandle(bm.GetHicon())
     End Function
