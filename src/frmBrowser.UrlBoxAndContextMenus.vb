@@ -208,21 +208,21 @@ Partial Public Class frmBrowser
         Select Case getCurrentCulture()
             Case "es-AR"
                 If getSelectedBrowser() = True Then
-                    frmMain.addNewTabMenuCenter("http://translate.google.com/translate?sl=auto&tl=es&u=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuCenter("http://translate.google.com/translate?sl=auto&tl=es&u=" & Uri.EscapeDataString(g1.Url.ToString))
                 Else
-                    frmMain.addNewTabMenuSide("http://translate.google.com/translate?sl=auto&tl=es&u=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuSide("http://translate.google.com/translate?sl=auto&tl=es&u=" & Uri.EscapeDataString(g1.Url.ToString))
                 End If
             Case "en-US"
                 If getSelectedBrowser() = True Then
-                    frmMain.addNewTabMenuCenter("http://translate.google.com/translate?sl=auto&tl=en&u=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuCenter("http://translate.google.com/translate?sl=auto&tl=en&u=" & Uri.EscapeDataString(g1.Url.ToString))
                 Else
-                    frmMain.addNewTabMenuSide("http://translate.google.com/translate?sl=auto&tl=en&u=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuSide("http://translate.google.com/translate?sl=auto&tl=en&u=" & Uri.EscapeDataString(g1.Url.ToString))
                 End If
             Case "fr-FR"
                 If getSelectedBrowser() = True Then
-                    frmMain.addNewTabMenuCenter("http://translate.google.com/translate?sl=auto&tl=fr&u=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuCenter("http://translate.google.com/translate?sl=auto&tl=fr&u=" & Uri.EscapeDataString(g1.Url.ToString))
                 Else
-                    frmMain.addNewTabMenuSide("http://translate.google.com/translate?sl=auto&tl=fr&u=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuSide("http://translate.google.com/translate?sl=auto&tl=fr&u=" & Uri.EscapeDataString(g1.Url.ToString))
                 End If
 
         End Select
@@ -233,22 +233,22 @@ Partial Public Class frmBrowser
         Select Case getCurrentCulture()
             Case "es-AR"
                 If getSelectedBrowser() = True Then
-                    frmMain.addNewTabMenuCenter("http://www.microsofttranslator.com/bv.aspx?from=&to=es&a=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuCenter("http://www.microsofttranslator.com/bv.aspx?from=&to=es&a=" & Uri.EscapeDataString(g1.Url.ToString))
                 Else
-                    frmMain.addNewTabMenuSide("http://www.microsofttranslator.com/bv.aspx?from=&to=es&a=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuSide("http://www.microsofttranslator.com/bv.aspx?from=&to=es&a=" & Uri.EscapeDataString(g1.Url.ToString))
                 End If
             Case "en-US"
                 If getSelectedBrowser() = True Then
-                    frmMain.addNewTabMenuCenter("http://www.microsofttranslator.com/bv.aspx?from=&to=en&a=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuCenter("http://www.microsofttranslator.com/bv.aspx?from=&to=en&a=" & Uri.EscapeDataString(g1.Url.ToString))
 
                 Else
-                    frmMain.addNewTabMenuSide("http://www.microsofttranslator.com/bv.aspx?from=&to=en&a=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuSide("http://www.microsofttranslator.com/bv.aspx?from=&to=en&a=" & Uri.EscapeDataString(g1.Url.ToString))
                 End If
             Case "fr-FR"
                 If getSelectedBrowser() = True Then
-                    frmMain.addNewTabMenuCenter("http://www.microsofttranslator.com/bv.aspx?from=&to=fr&a=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuCenter("http://www.microsofttranslator.com/bv.aspx?from=&to=fr&a=" & Uri.EscapeDataString(g1.Url.ToString))
                 Else
-                    frmMain.addNewTabMenuSide("http://www.microsofttranslator.com/bv.aspx?from=&to=fr&a=" & g1.Url.ToString)
+                    frmMain.addNewTabMenuSide("http://www.microsofttranslator.com/bv.aspx?from=&to=fr&a=" & Uri.EscapeDataString(g1.Url.ToString))
                 End If
         End Select
 

@@ -305,11 +305,11 @@ Partial Public Class frmMain
     ' nothing.
     Select Case getCurrentCulture()
       Case "es-AR"
-        addNewTabUrl("http://translate.google.com/translate?sl=auto&tl=es&u=" & getCurrentBrowser().Url.ToString())
+        addNewTabUrl("http://translate.google.com/translate?sl=auto&tl=es&u=" & Uri.EscapeDataString(getCurrentBrowser().Url.ToString()))
       Case "en-US"
-        addNewTabUrl("http://translate.google.com/translate?sl=auto&tl=en&u=" & getCurrentBrowser().Url.ToString())
+        addNewTabUrl("http://translate.google.com/translate?sl=auto&tl=en&u=" & Uri.EscapeDataString(getCurrentBrowser().Url.ToString()))
       Case "fr-FR"
-        addNewTabUrl("http://translate.google.com/translate?sl=auto&tl=fr&u=" & getCurrentBrowser().Url.ToString())
+        addNewTabUrl("http://translate.google.com/translate?sl=auto&tl=fr&u=" & Uri.EscapeDataString(getCurrentBrowser().Url.ToString()))
     End Select
   End Sub
 
@@ -318,11 +318,11 @@ Partial Public Class frmMain
     ' Same culture rule as the Google menu. Cultures other than the three listed open no tab.
     Select Case getCurrentCulture()
       Case "es-AR"
-        addNewTabUrl("http://www.microsofttranslator.com/bv.aspx?from=&to=es&a=" & getCurrentBrowser().Url.ToString())
+        addNewTabUrl("http://www.microsofttranslator.com/bv.aspx?from=&to=es&a=" & Uri.EscapeDataString(getCurrentBrowser().Url.ToString()))
       Case "en-US"
-        addNewTabUrl("http://www.microsofttranslator.com/bv.aspx?from=&to=en&a=" & getCurrentBrowser().Url.ToString())
+        addNewTabUrl("http://www.microsofttranslator.com/bv.aspx?from=&to=en&a=" & Uri.EscapeDataString(getCurrentBrowser().Url.ToString()))
       Case "fr-FR"
-        addNewTabUrl("http://www.microsofttranslator.com/bv.aspx?from=&to=fr&a=" & getCurrentBrowser().Url.ToString())
+        addNewTabUrl("http://www.microsofttranslator.com/bv.aspx?from=&to=fr&a=" & Uri.EscapeDataString(getCurrentBrowser().Url.ToString()))
     End Select
   End Sub
 

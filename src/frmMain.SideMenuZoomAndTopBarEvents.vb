@@ -378,8 +378,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Select Case True takes the first case that is True. The cycle only advances when InitialZoom
     ''' exactly equals 1.0, 1.15 or 1.3. Any other value, such as one left by the ±0.1 steps,
-    ''' matches no case and the click does nothing. This handler only updates the value and label
-    ''' and does not apply zoom to the browser.
+    ''' matches no case and the value stays. The value is then applied to the main-pane browser.
     ''' </summary>
     Private Sub tsbtnZoom_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnZoom.ButtonClick
         Select Case True
@@ -394,6 +393,7 @@ Partial Public Class frmMain
                 InitialZoom = 1.0F
                 tsbtnZoom.Text = "100%"
         End Select
+        getCurrentBrowser.GetMarkupDocumentViewer().SetFullZoomAttribute(InitialZoom)
     End Sub
 
     ''' <summary>
@@ -500,7 +500,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CopyLinkToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyLinkToolStripMenuItem1.Click
-        If getCurrentBrowser.Document.Images.Item(0).InnerHtml <> String.Empty Then
+        If getCurrentBrowser.StatusText <> Nothing Then
             Clipboard.SetText(getCurrentBrowser.StatusText)
         End If
     End Sub
@@ -567,12 +567,12 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub tsSideFav_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsSideFav.Click
-        ' The favorite records the hovered link (StatusText), not the page URL. New Uri throws
-        ' UriFormatException when that text is empty or not absolute.
+        ' The favorite records the hovered link (StatusText), or the page URL when no link is
+        ' hovered. New Uri throws UriFormatException when that text is not absolute.
         If getCurrentBrowserSide.Url.ToString() <> String.Empty Then
             With New frmAddFavorites
-                .url = getCurrentBrowserSide.StatusText
-                Dim uriToAnalyse = New Uri(getCurrentBrowserSide.StatusText)
+                .url = If(getCurrentBrowserSide.StatusText <> String.Empty, getCurrentBrowserSide.StatusText, getCurrentBrowserSide.Url.ToString())
+                Dim uriToAnalyse = New Uri(.url)
                 .urlHost = uriToAnalyse.Host
                 .StartPosition = FormStartPosition.CenterParent
                 .Show()

@@ -183,6 +183,10 @@ Public Class BookmarkHistoryTests
                    Assert.True(WaitFor(Function() main.getCurrentBrowser().Url.ToString() = url), "Not opened in a new tab.")
                    Click(main, "AbrirEnVentanaLadoToolStripMenuItem")
                    Assert.True(WaitFor(Function() main.getCurrentBrowserSide()?.Url?.ToString() = url), "Not opened in the side pane.")
+                   main.tsSideFav.PerformClick() ' no link under the pointer: the page is offered
+                   Dim add = Shown(Of Bellanex.frmAddFavorites)()
+                   Assert.Equal(url, add.url)
+                   add.Close()
                End Sub)
     End Sub
 

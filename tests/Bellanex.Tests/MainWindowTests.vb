@@ -457,6 +457,9 @@ Public Class MainWindowTests
                        Clipboard.Clear()
                        f.CopyLinkToolStripMenuItem1.PerformClick()
                        Assert.Equal(server.Url("b"), Clipboard.GetText())
+                       Clipboard.Clear()
+                       main.CopyLinkToolStripMenuItem1.PerformClick() ' the main window's own item, on a page with no picture
+                       Assert.Equal(server.Url("b"), Clipboard.GetText())
                        ' Open in new window: a new program is started with the link.
                        Dim home As String = Path.GetDirectoryName(Environment.GetEnvironmentVariable("XDG_CONFIG_HOME"))
                        f.tsmOpenWindow.PerformClick()

@@ -152,6 +152,11 @@ Public Class PageToolTests
                        Open(server, main)
                        Dim view = main.getCurrentBrowser().Controls(0)
                        Dim size = view.Font.Size
+                       main.tsbtnZoom.PerformButtonClick()
+                       Assert.Equal(size * 1.15F, view.Font.Size, 2)
+                       main.tsbtnZoom.PerformButtonClick()
+                       main.tsbtnZoom.PerformButtonClick()
+                       Assert.Equal(size, view.Font.Size, 2)
                        Click(main, "msSideMoreZoom")
                        Assert.Equal(size * 1.1F, view.Font.Size, 2)
                        Click(main, "msSideLessZoom")
@@ -370,13 +375,16 @@ Public Class PageToolTests
                        GeckoPreferences.User("network.proxy.http") = "127.0.0.1"
                        GeckoPreferences.User("network.proxy.http_port") = New Uri(server.Base).Port
                        Try
+                           Dim page As String = server.Url("tools.html") & "?x=1&y=2"
+                           Program.Go(tab.g1, page)
                            Dim tabs = main.tcCenter200.TabCount
                            tab.GoogleToolStripMenuItem.PerformClick()
                            Assert.Equal(tabs + 1, main.tcCenter200.TabCount)
                            Dim translated = main.getCurrentBrowser()
                            Assert.NotSame(tab.g1, translated)
                            Assert.True(Ui.WaitFor(Function() Not translated.IsBusy))
-                           Assert.Equal("http://translate.google.com/translate?sl=auto&tl=en&u=" & server.Url("tools.html"), translated.Url.ToString())
+                           Assert.StartsWith("http://translate.google.com/translate?sl=auto&tl=en&u=", translated.Url.ToString())
+                           Assert.Equal(page, Uri.UnescapeDataString(translated.Url.Query.Split("&"c).Single(Function(p) p.StartsWith("u=")).Substring(2)))
                        Finally
                            GeckoPreferences.User("network.proxy.type") = Nothing
                            GeckoPreferences.User("network.proxy.http") = Nothing
