@@ -104,6 +104,8 @@ Partial Public Class frmBrowser
         AddHandler _nWb.DomContextMenu, AddressOf GeckoWb_ContextMenu
         AddHandler _nWb.NSSError, AddressOf gwBrowser_NSSError
         AddHandler LauncherDialog.Download, AddressOf geckoDetect_download
+        ' The shared event lets the tab go when its browser is disposed (the tab is closed).
+        AddHandler _nWb.Disposed, Sub() RemoveHandler LauncherDialog.Download, AddressOf geckoDetect_download
         AddHandler _nWb.DomClick, AddressOf GeckoWb_MouseDown
         AddHandler _nWb.DomMouseOver, AddressOf GekoWB_MouseOver
         AddHandler _nWb.DomMouseScroll, AddressOf gwBrowser_MouseScroll

@@ -128,8 +128,8 @@ Public Class frmDownloadContainer
 
     Private Sub btnClearList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearList.Click
         Try
-            ' Entries are cleared only when no download is running or the running one is paused.
-            If Not downloader.IsBusy OrElse downloader.IsPaused Then
+            ' Entries are cleared only when the download is neither running nor paused.
+            If Not downloader.IsBusy AndAlso Not downloader.IsPaused Then
                 ' ToArray copies the list first, since removing from the live collection while
                 ' enumerating it would fail.
                 For Each p As Panel In pnLeft.Controls.Cast(Of Control)().ToArray()

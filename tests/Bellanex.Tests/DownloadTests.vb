@@ -76,6 +76,11 @@ Public Class DownloadTests
                        f.btnDockDownload.PerformClick()
                        Dim box = Bellanex.My.MyProject.Forms.frmDownloadContainer
                        Assert.True(WaitFor(Function() box.Text.EndsWith("(1)")), box.Text)
+                       ' Paused, the download is not complete: Clear Complete keeps it.
+                       f.btnPause.PerformClick()
+                       Assert.True(WaitFor(Function() f.downloader.IsPaused))
+                       box.btnClearList.PerformClick()
+                       Assert.Equal(1, box.pnLeft.Controls.Count)
                        ' Yes to "cancel the download?" stops it and closes the window.
                        Using AnswerMessageBoxes("Yes")
                            box.Close()

@@ -585,6 +585,12 @@ Public Class PageToolTests
                            Ui.Pump(2)
                            Assert.Single(dialogs.Seen)
                        End Using
+                       ' A closed tab no longer listens to the shared download event.
+                       Dim listening = Function() DirectCast(GetType(LauncherDialog).GetField("DownloadEvent", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), [Delegate]).GetInvocationList().Length
+                       Dim before As Integer = listening()
+                       main.tcCenter200.SelectedIndex = 1
+                       main.closeTab(1)
+                       Assert.Equal(before - 1, listening())
                    End Using
                End Sub)
     End Sub
