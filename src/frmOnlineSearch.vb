@@ -465,7 +465,12 @@ Public Class frmOnlineSearch
         Else
             Dim webImgUrl As String = Trim(ImageURL)
             Try
-                Return Drawing.Image.FromStream(WebRequest.Create(webImgUrl).GetResponse().GetResponseStream())
+                Dim data As New IO.MemoryStream
+                Using response As WebResponse = WebRequest.Create(webImgUrl).GetResponse()
+                    response.GetResponseStream().CopyTo(data)
+                End Using
+                data.Position = 0
+                Return Drawing.Image.FromStream(data)
             Catch ex As Exception
                 Return My.Resources.empty
             End Try

@@ -68,7 +68,12 @@ Public Class frmOrgFav
         Dim siteUri As New Uri(u)
         Dim key As String = "http://www.google.com/s2/favicons?domain_url=" & siteUri.Host
         Try
-            Return Bitmap.FromStream(WebRequest.Create(key).GetResponse.GetResponseStream)
+            Dim data As New IO.MemoryStream
+            Using response As WebResponse = WebRequest.Create(key).GetResponse
+                response.GetResponseStream().CopyTo(data)
+            End Using
+            data.Position = 0
+            Return Bitmap.FromStream(data)
         Catch ex As Exception
             Return My.Resources.empty
         End Try
