@@ -214,6 +214,7 @@ Partial Public Class frmBrowser
         AddHandler _webBrowser.DomMouseScroll, AddressOf gwBrowserSide_MouseScroll
         AddHandler _webBrowser.DomKeyDown, AddressOf gwBrowserSide_KeyDown
         AddHandler LauncherDialog.Download, AddressOf geckoDetect_download
+        AddHandler _webBrowser.Disposed, Sub() RemoveHandler LauncherDialog.Download, AddressOf geckoDetect_download
         ' DomClick goes to this Side handler, not to GeckoWb_MouseDown.
         AddHandler _webBrowser.DomClick, AddressOf GeckoWbSide_MouseDown
         AddHandler _webBrowser.DomMouseOver, AddressOf GekoWB_MouseOver
