@@ -22,4 +22,17 @@ Friend Module ImagePaths
         End Select
         Return otherwise
     End Function
+
+    ''' <summary>
+    ''' The picture a request answers, in its own format. The response is read out and closed: left
+    ''' open, it keeps one of the host's few connections and a later picture waits for one.
+    ''' </summary>
+    Friend Function readPicture(ByVal request As Net.WebRequest) As Image
+        Dim data As New IO.MemoryStream
+        Using response As Net.WebResponse = request.GetResponse
+            response.GetResponseStream.CopyTo(data)
+        End Using
+        data.Position = 0
+        Return Image.FromStream(data)
+    End Function
 End Module

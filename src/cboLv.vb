@@ -184,13 +184,7 @@ Public Class cboLv
         Else
             Try
                 Dim nWebRequest As System.Net.WebRequest = System.Net.WebRequest.Create(Trim(ImageURL))
-                Dim data As New IO.MemoryStream
-                Using nWebReponse As System.Net.WebResponse = nWebRequest.GetResponse()
-                    Dim nWebStream As System.IO.Stream = nWebReponse.GetResponseStream()
-                    nWebStream.CopyTo(data)
-                End Using
-                data.Position = 0
-                Return Image.FromStream(data)
+                Return readPicture(nWebRequest)
             Catch ex As Exception
                 Return Global.Bellanex.My.Resources.Resources.empty
             End Try

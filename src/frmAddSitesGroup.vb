@@ -354,12 +354,7 @@ Public Class frmAddSitesGroup
         Dim path As String = "http://www.google.com/s2/favicons?domain_url=" & ux.Host
         Try
 
-            Dim data As New IO.MemoryStream
-            Using response As System.Net.WebResponse = System.Net.WebRequest.Create(path).GetResponse()
-                response.GetResponseStream().CopyTo(data)
-            End Using
-            data.Position = 0
-            Return Image.FromStream(data)
+            Return readPicture(System.Net.WebRequest.Create(path))
         Catch ex As Exception
             Return My.Resources.empty
         End Try

@@ -574,13 +574,7 @@ Partial Public Class frmBrowser
             Dim objProxy As System.Net.IWebProxy = System.Net.WebRequest.DefaultWebProxy
             objProxy.Credentials = CredentialCache.DefaultCredentials
             objImage.Proxy = objProxy
-            ' The response is read out and closed: left open, it holds one of the host's few connections.
-            Dim data As New MemoryStream
-            Using response As System.Net.WebResponse = objImage.GetResponse
-                response.GetResponseStream.CopyTo(data)
-            End Using
-            data.Position = 0
-            Return System.Drawing.Image.FromStream(data)
+            Return readPicture(objImage)
         Catch ex As Exception
             ' Any network or decode failure is passed on to the Google favicon service.
             Return getFaviconFromGoogle(ImageURL, file)
@@ -597,13 +591,7 @@ Partial Public Class frmBrowser
             Dim objProxy As System.Net.IWebProxy = System.Net.WebRequest.DefaultWebProxy
             objProxy.Credentials = CredentialCache.DefaultCredentials
             objImage.Proxy = objProxy
-            ' The response is read out and closed: left open, it holds one of the host's few connections.
-            Dim data As New MemoryStream
-            Using response As System.Net.WebResponse = objImage.GetResponse
-                response.GetResponseStream.CopyTo(data)
-            End Using
-            data.Position = 0
-            Return System.Drawing.Image.FromStream(data)
+            Return readPicture(objImage)
         Catch ex As Exception
             Return My.Resources.empty
         End Try

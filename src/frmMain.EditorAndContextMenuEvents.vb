@@ -339,19 +339,6 @@ Partial Public Class frmMain
     End If
   End Sub
 
-  ''' <summary>
-  ''' The picture a request answers, in its own format. The response is read out and closed: left
-  ''' open, it keeps one of the host's few connections and a later picture waits for one.
-  ''' </summary>
-  Private Function readPicture(request As WebRequest) As Image
-    Dim data As New IO.MemoryStream
-    Using response As WebResponse = request.GetResponse
-      response.GetResponseStream.CopyTo(data)
-    End Using
-    data.Position = 0
-    Return Image.FromStream(data)
-  End Function
-
   ''tsmiCopyCont
   Private Sub tsmiCopyCont_Click(sender As System.Object, e As System.EventArgs) Handles tsmiCopyCont.Click
     If IsValidUrl(valueKey) = True Then

@@ -415,13 +415,7 @@ Partial Public Class frmMain
             Dim objWebProxy As IWebProxy = System.Net.WebRequest.DefaultWebProxy
             objWebProxy.Credentials = CredentialCache.DefaultCredentials
             wr.Proxy = objWebProxy
-            ' The response is read out and closed: left open, it holds one of the host's few connections.
-            Dim data As New MemoryStream
-            Using response As WebResponse = wr.GetResponse
-                response.GetResponseStream.CopyTo(data)
-            End Using
-            data.Position = 0
-            Return Image.FromStream(data)
+            Return readPicture(wr)
         Catch ex As Exception
             Return getFaviconFromGoogle(ImageURL, file)
         End Try
@@ -442,13 +436,7 @@ Partial Public Class frmMain
             Dim objWebProxy As IWebProxy = System.Net.WebRequest.DefaultWebProxy
             objWebProxy.Credentials = CredentialCache.DefaultCredentials
             wr.Proxy = objWebProxy
-            ' The response is read out and closed: left open, it holds one of the host's few connections.
-            Dim data As New MemoryStream
-            Using response As WebResponse = wr.GetResponse
-                response.GetResponseStream.CopyTo(data)
-            End Using
-            data.Position = 0
-            Return Image.FromStream(data)
+            Return readPicture(wr)
         Catch ex As Exception
             Return My.Resources.empty
         End Try

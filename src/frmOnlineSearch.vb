@@ -465,12 +465,7 @@ Public Class frmOnlineSearch
         Else
             Dim webImgUrl As String = Trim(ImageURL)
             Try
-                Dim data As New IO.MemoryStream
-                Using response As WebResponse = WebRequest.Create(webImgUrl).GetResponse()
-                    response.GetResponseStream().CopyTo(data)
-                End Using
-                data.Position = 0
-                Return Drawing.Image.FromStream(data)
+                Return readPicture(WebRequest.Create(webImgUrl))
             Catch ex As Exception
                 Return My.Resources.empty
             End Try

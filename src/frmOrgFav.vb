@@ -68,12 +68,7 @@ Public Class frmOrgFav
         Dim siteUri As New Uri(u)
         Dim key As String = "http://www.google.com/s2/favicons?domain_url=" & siteUri.Host
         Try
-            Dim data As New IO.MemoryStream
-            Using response As WebResponse = WebRequest.Create(key).GetResponse
-                response.GetResponseStream().CopyTo(data)
-            End Using
-            data.Position = 0
-            Return Bitmap.FromStream(data)
+            Return readPicture(WebRequest.Create(key))
         Catch ex As Exception
             Return My.Resources.empty
         End Try

@@ -89,12 +89,7 @@ Public Class frmShowGallery
         Dim iconPath As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Data\Icons"
         Dim url As String = "http://" + uri.Host + "/favicon.ico"
         Try
-            Dim data As New IO.MemoryStream
-            Using response As WebResponse = WebRequest.Create(url).GetResponse()
-                response.GetResponseStream().CopyTo(data)
-            End Using
-            data.Position = 0
-            img = Image.FromStream(data)
+            img = readPicture(WebRequest.Create(url))
         Catch ex As Exception
             img = My.Resources.empty
         End Try
