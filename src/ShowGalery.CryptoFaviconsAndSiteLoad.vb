@@ -52,14 +52,7 @@ Partial Public Class ShowGalery
 		Dim web1 As String = "http://" & uri.Host & "/favicon.ico"
 		Dim icon As Image
 		Try
-			Using resp As WebResponse = WebRequest.Create(web1).GetResponse()
-				Using s As Stream = resp.GetResponseStream()
-					Dim ms As New MemoryStream()
-					s.CopyTo(ms)
-					ms.Position = 0
-					icon = Image.FromStream(ms)
-				End Using
-			End Using
+			icon = readPicture(WebRequest.Create(web1))
 		Catch ex As Exception
 			icon = My.Resources.empty
 		End Try
